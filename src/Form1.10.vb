@@ -8,7 +8,6 @@ Imports VB = Microsoft.VisualBasic
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Const MAXTOTALHELLO As Integer = 300
     Private Const TOTALCOMP As Integer = 627
 
 

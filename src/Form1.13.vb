@@ -15,7 +15,7 @@ Partial Public Class Form1
         HUDBmp(2).Dispose()
 
         Text = "Quixotic Mayhem:  " & gameName(gameClicked)
-        BGBmp = New Bitmap(Application.StartupPath & "\" & BGpict(gameClicked))
+        BGBmp = New Bitmap(IO.Path.Combine(Application.StartupPath, BGpict(gameClicked)))
         playMusic(music1(gameClicked))
         ' In normal play the echelon is the one recorded for this game. In play4fun mode it comes
         ' from the slider.

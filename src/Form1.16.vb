@@ -4,11 +4,6 @@ Imports System.Threading, System.Security.Cryptography, System.Text, System.IO
 Imports System.Runtime.InteropServices.Marshal, System.Math
 Partial Public Class Form1 : Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' MAXTOTALHELLO = 300, GAMEINTERVAL = 100, DZ = 0. DZ is added to array indexes, so pos(DZ +
-    ''' 5) is pos(5).
-    ''' </summary>
-    Const MAXTOTALHELLO = 10 * 30, GAMEINTERVAL = 10 * 10, DZ = 0
 
     ''' <summary>
     ''' Advances the title screen of gameClicked by one tick. progress is read but never changed

@@ -11,7 +11,6 @@ Partial Public Class Form1
 	Inherits System.Windows.Forms.Form
 
 
-	Const MAXTOTALHELLO As Integer = 300
 
     Private Sub gameTitleInit()
 
@@ -303,7 +302,7 @@ Partial Public Class Form1
                 If gameClicked = game.MZ2K5 AndAlso Not play4fun Then currentEchelon = act
 
                 someColor1 = Color.FromArgb(255, randGen(170, 255), randGen(170, 255), randGen(170, 255))
-                musixBmp = New Bitmap(Application.StartupPath & "\bgmusix.jpg")
+                musixBmp = New Bitmap(IO.Path.Combine(Application.StartupPath, "bgmusix.jpg"))
 
 
                 playMusic("intromusix.mp3")

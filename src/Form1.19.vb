@@ -1,7 +1,6 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Const MAXTOTALHELLO As Integer = 300
 
     'Graphic objects 
 

@@ -3,7 +3,6 @@ Imports System.Math, System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Const MAXTOTALHELLO As Integer = 300    'maximum height that "62" appears at during animation
 
 #Region "drawing"
     Private Sub drawLoadScreen()

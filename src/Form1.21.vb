@@ -3,15 +3,6 @@ Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' This is the ANSI entry point, and Declare marshals String arguments as ANSI by default. A
-    ''' nonzero result is an MCI error code.
-    ''' </summary>
-    Private Declare Function mciSendString Lib "winmm.dll" Alias "mciSendStringA" _
-    (ByVal lpstrCommand As String, _
-    ByVal lpstrReturnString As String, _
-    ByVal uReturnLength As Integer, _
-    ByVal hwndCallback As Integer) As Integer
 
     'Load musix.txt, musix2.txt
     Private Sub LoadMusixData()

@@ -49,7 +49,7 @@ Partial Public Class Form1
                         If progress >= 48 AndAlso selectedOption = 0 Then progress = 0 : titleXparency = 1 : gameMode = mode.TITLE2SELECT
                         If progress >= 48 AndAlso selectedOption = 1 Then progress = 0 : titleXparency = 1 : gameMode = mode.TITLE2SELECT
                         ' The bitmap made here is disposed when Escape leaves TITLEINST.
-                        If progress >= 48 AndAlso selectedOption = 2 Then instBmp = New Bitmap(Application.StartupPath & "\inst.gif") : gameMode = mode.TITLEINST
+                        If progress >= 48 AndAlso selectedOption = 2 Then instBmp = New Bitmap(IO.Path.Combine(Application.StartupPath, "inst.gif")) : gameMode = mode.TITLEINST
                         If progress >= 48 AndAlso selectedOption = 3 Then initCredits() : gameMode = mode.CREDITS
                     Case mode.LOADGAME
                     Case mode.SHOP, mode.SHOPX, mode.XSHOP
@@ -223,7 +223,7 @@ Partial Public Class Form1
                         If progress < 47 Then progress = 47 : menuLoc(0).X = 272 : menuLoc(1).X = 272 : menuLoc(2).X = 368
                         If progress >= 48 AndAlso selectedOption = 0 Then progress = 0 : titleXparency = 1 : gameMode = mode.TITLE2SELECT
                         If progress >= 48 AndAlso selectedOption = 1 Then progress = 0 : titleXparency = 1 : gameMode = mode.TITLE2SELECT
-                        If progress >= 48 AndAlso selectedOption = 2 Then instBmp = New Bitmap(Application.StartupPath & "\inst.gif") : gameMode = mode.TITLEINST
+                        If progress >= 48 AndAlso selectedOption = 2 Then instBmp = New Bitmap(IO.Path.Combine(Application.StartupPath, "inst.gif")) : gameMode = mode.TITLEINST
                         If progress >= 48 AndAlso selectedOption = 3 Then initCredits() : gameMode = mode.CREDITS
                     Case mode.SHOP, mode.SHOPX, mode.XSHOP
                     Case mode.LOADGAME

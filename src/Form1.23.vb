@@ -2,10 +2,6 @@ Option Strict Off
 Option Explicit On
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
-    ''' <summary>
-    ''' Also the upper bound of the CHOPTREE two-point band.
-    ''' </summary>
-    Const MAXTOTALHELLO As Integer = 300
 
     Private Sub dalredor_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
 

@@ -39,7 +39,7 @@ Partial Public Class Form1
                 ElseIf (menuLoc(2).IntersectsWith(New Rectangle(clickx, clicky, 1, 1))) AndAlso (progress >= 48) Then
                     ' The bitmap stays loaded while the instructions show and is disposed when the
                     ' back button leaves TITLEINST.
-                    instBmp = New Bitmap(Application.StartupPath & "\inst.gif")
+                    instBmp = New Bitmap(IO.Path.Combine(Application.StartupPath, "inst.gif"))
                     gameMode = mode.TITLEINST
                 ElseIf (menuLoc(3).IntersectsWith(New Rectangle(clickx, clicky, 1, 1))) AndAlso (progress >= 48) Then
                     initCredits()

@@ -120,6 +120,62 @@ Partial Public Class Form1
 
 #Region "Constructors"
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+        KeyPreview = True
+        AddHandler Me.Load, AddressOf dalredor_Load
+        AddHandler Me.Closed, AddressOf dalredor_Closed
+        AddHandler Me.KeyDown, AddressOf dalredor_KeyDown
+        AddHandler Me.KeyUp, AddressOf dalredor_KeyUp
+        AddHandler Me.KeyPress, AddressOf dalredor_KeyPress
+        AddHandler Me.MouseMove, AddressOf dalredor_MouseMove
+        AddHandler Me.MouseDown, AddressOf dalredor_MouseDown
+        AddHandler Me.MouseUp, AddressOf dalredor_MouseUp
+
+        ReDim stuff(MAXPOSITIONS), pos(MAXPOSITIONS), posExists(MAXPOSITIONS), posID(MAXPOSITIONS)
+        ReDim posVelocity(MAXPOSITIONS), posAccel(MAXPOSITIONS), posAccelX(MAXPOSITIONS), posAccelY(MAXPOSITIONS)
+        ReDim posVelX(MAXPOSITIONS), posVelY(MAXPOSITIONS), posString(MAXPOSITIONS), chosen(MAXPOSITIONS)
+        ReDim myVal(MAXOBJECTS), someColorArray(MAXGAMES)
+        For i As Integer = 0 To MAXPOSITIONS
+            stuff(i) = 0
+        Next
+        ReDim selRect(MAXGAMES), beat(MAXGAMES), playTime(MAXGAMES), attemptCount(MAXGAMES), phase(MAXGAMES)
+        ReDim shortName(MAXGAMES), gameName(MAXGAMES), music1(MAXGAMES), BGpict(MAXGAMES), inst1(MAXGAMES), inst2(MAXGAMES)
+        ReDim objName(MAXOBJECTS), objWeight(MAXOBJECTS), objType(MAXOBJECTS)
+        ReDim diff(MAXTOTALQUERY), artist(MAXTOTALQUERY), song(MAXTOTALQUERY), sym(MAXOBJECTS), elem(MAXOBJECTS)
+        ReDim hello(MAXTOTALHELLO), lang(MAXTOTALHELLO), diffMet(MAXTOTALMETRIX), quan(MAXTOTALMETRIX), meas(MAXTOTALMETRIX)
+        ReDim artistF(MAXTOTALFAKE), songF(MAXTOTALFAKE), quanF(MAXTOTALFAKEMETRIX), measF(MAXTOTALFAKEMETRIX)
+        ReDim misp(MAXTOTALMISP), rpsHint(RPS_SPO, MAXTOTALRPSHINT), MAXRPSHINT(RPS_SPO)
+        ReDim myword(20000), pictoWord(MAXPICTO, 1)
+        ReDim cost(65), letter(LTRSTR.Length - 1), HUDBmp(11), ESCbmp(2), ESCrect(2), mOverEsc(1), menuLoc(NUMTITLEOPTIONS - 1)
+        ReDim itemLoc(MAXITEMS), itemExists(MAXITEMS), itemID(MAXITEMS), itemTime(MAXITEMS), award(COOL_AWARD)
+        ReDim choiceString(5), oldchoiceString(5), correctPicto(1), invWORDLEN(50), invMUSIX(10), invMETRIX(10)
+
+        centered = New StringFormat : alignTopCenter = New StringFormat : alignLeft = New StringFormat
+        alignRight = New StringFormat : alignRightCenter = New StringFormat
+        ia = New Imaging.ImageAttributes
+        cm = New Imaging.ColorMatrix
+        r = New Random
+
+        penCycle = New Pen() {New Pen(Color.Yellow, 3), New Pen(Color.Orange, 3), New Pen(Color.Red, 3), New Pen(Color.Magenta, 3), New Pen(Color.Cyan, 3)}
+        penCycleThick = New Pen() {New Pen(Color.Yellow, 6), New Pen(Color.Orange, 6), New Pen(Color.Red, 6), New Pen(Color.Magenta, 6), New Pen(Color.Cyan, 6)}
+        brushCycle = New Brush() {Brushes.Yellow, Brushes.Orange, Brushes.Red, Brushes.Magenta, Brushes.Cyan}
+        colorCycle = New Brush() {Brushes.Gold, Brushes.OrangeRed, Brushes.DeepPink, Brushes.LimeGreen, Brushes.DeepSkyBlue}
+
+        SIZESTR = New String() {"S", "M", "L", "XL", "XXL"}
+        SKILLSTR = New String() {"", "numerals", "aspiration", "vocality"}
+        RANKSTR_MONEY = New String() {"[pocket change]", "[1000000aire]"}
+        RANKSTR_COOL = New String() {"[lukewarm]", "[pretty chill]", "[2 cool like scorpio!]"}
+        RANKSTR_RATE = New String() {"[button masher]", "[trier]", "[half and half]", "[sharpshooter]", "[never misses]"}
+
+        buttonStatus = New Rectangle(14, 176, 84, 32)
+        buttonShop = New Rectangle(14, 216, 84, 32)
+        buttonOption = New Rectangle(14, 256, 84, 32)
+        buttonExit = New Rectangle(14, 400, 84, 32)
+    End Sub
+
+
     'Shop
 #End Region
 
@@ -148,7 +204,7 @@ Partial Public Class Form1
 
         playMusic(IIf(act < 4, "title.mp3", "title.mp3"))
         shopMode = sm.SM_MAINMENU
-        shopBmp = New Bitmap(Application.StartupPath & "\shop.jpg")
+        shopBmp = New Bitmap(IO.Path.Combine(Application.StartupPath, "shop.jpg"))
         ' Matrix33 scales alpha, so images drawn with ia appear at 70% opacity.
         cm.Matrix33 = 0.7F
         ia.SetColorMatrix(cm)

@@ -45,13 +45,13 @@ Partial Public Class Form1
         Backbuffer = New Bitmap(800, 600)
         GFX = Graphics.FromImage(Backbuffer)
         FormGFX = Me.CreateGraphics
-        titleBmp = New Bitmap(Application.StartupPath & "\title.jpg")
-        titleBmp2 = New Bitmap(Application.StartupPath & "\title2.gif")
+        titleBmp = New Bitmap(IO.Path.Combine(Application.StartupPath, "title.jpg"))
+        titleBmp2 = New Bitmap(IO.Path.Combine(Application.StartupPath, "title2.gif"))
         ' Magenta pixels become transparent, so they act as the colour key for the sprite sheets.
         titleBmp2.MakeTransparent(Color.Magenta)
-        miscBmp = New Bitmap(Application.StartupPath & "\misc.gif")
+        miscBmp = New Bitmap(IO.Path.Combine(Application.StartupPath, "misc.gif"))
         miscBmp.MakeTransparent(Color.Magenta)
-        objBmp = New Bitmap(Application.StartupPath & "\objects.gif")
+        objBmp = New Bitmap(IO.Path.Combine(Application.StartupPath, "objects.gif"))
         objBmp.MakeTransparent(Color.Magenta)
         ' This path is relative, so it resolves against the current directory, unlike the images
         ' above that use StartupPath.

@@ -61,6 +61,9 @@ Partial Public Class Form1
     Private Const MAXPOSITIONS As Integer = 500
     Private Const MAXTOTALQUERY As Integer = 1000 'data file size!
     Private Const MAXTOTALMETRIX As Integer = 1000
+    ''' <summary>
+    ''' Also the upper bound of the CHOPTREE two-point band.
+    ''' </summary>
     Private Const MAXTOTALHELLO As Integer = 300
     Private Const MAXTOTALFAKE As Integer = 200
     Private Const MAXTOTALFAKEMETRIX As Integer = 200

@@ -21,6 +21,18 @@ Public Class cGraphicFont : Implements IDisposable
     Public RightPadding As Integer  'Padding to apply to the right of the text
     Public FirstLetter As Char      'What the first letter of the font is (if not space)
 
+    'Take the sheet: 16 cells across and 6 down, from space to tilde; mask is the sheet's background colour
+    Public Sub New(ByVal fontSheet As Bitmap, ByVal mask As Color)
+        grfFont = fontSheet
+        Background = mask
+        CellsAcross = 16
+        CellsDown = 6
+        FirstLetter = " "c
+        ScanLines = fontSheet.Height / CellsDown - 1
+        SpaceSize = fontSheet.Width / CellsAcross / 2
+        RenderSize = 1
+    End Sub
+
     'Properties (Why can't you just be normal VB6 variables)
     Public Property CellsAcross() As Integer
         Get
