@@ -10,6 +10,18 @@ Partial Public Class Form1
     Private Sub GameDraw()
         GFX.DrawImageUnscaled(BGBmp, 0, 0)
         Select Case gameClicked
+            ' games 0 to 10
+
+            ' games 11 to 20
+
+            ' games 21 to 31
+
+            ' games 32 to 41
+
+            ' games 42 to 52
+
+            ' games 53 to 62
+
         End Select
         If isItemGame() Then drawItem()
         drawYouText()
