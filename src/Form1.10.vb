@@ -76,8 +76,8 @@ Partial Public Class Form1
     Private Sub resumeGame()
         Select Case gameClicked
             Case game.ZPICTURE, game.MI1
-                ComboBox1.Hide()
-                ComboBox1.Enabled = False
+                ComboBox1.Enabled = True
+                ComboBox1.Show()
             Case game.AUDIOWORDS, game.BROKENVISAGE, game.UNSCRAMBLE, game.P4, game.BRAINMASHER, game.IN2IT, _
                     game.THEELEMENTZ, game.FINALFORTUNE, game.QUICKQUIZ, game.PHONOREVERSI, _
                     game.LETTER1, game.PICTOWORDS, game.BLOBCHUNK, game.DEL33T
@@ -167,9 +167,9 @@ Partial Public Class Form1
                 If gameClicked <> game.MZ2K5 OrElse act <> 7 Then beat(gameClicked) += 1
             End If
 
-            ' The final act of MZ2K5 adds a win only while cleared is 0. Frame 45 of the win
-            ' screen sets cleared, so later wins there are not counted.
-            If gameClicked = game.MZ2K5 AndAlso act = 7 AndAlso cleared = 0 Then beat(gameClicked) += 1
+            ' The final act of MZ2K5 adds a win only outside play4fun and while cleared is 0. Frame
+            ' 45 of the win screen sets cleared, so later wins there are not counted.
+            If gameClicked = game.MZ2K5 AndAlso act = 7 AndAlso cleared = 0 AndAlso Not play4fun Then beat(gameClicked) += 1
 
             playSFX("wingame.wav")
             initWinScreen()
@@ -278,7 +278,7 @@ Partial Public Class Form1
             cool += award(2)
             totalCool += award(2)
 
-            If gameClicked = game.MZ2K5 AndAlso act = 7 Then
+            If gameClicked = game.MZ2K5 AndAlso act = 7 AndAlso Not play4fun Then
                 If getComp() >= TOTALCOMP Then
                     ' cleared becomes 2 when getComp reaches TOTALCOMP and 1 otherwise. In both
                     ' cases the ending is shown below.

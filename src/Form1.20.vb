@@ -221,6 +221,7 @@ Partial Public Class Form1
                     ' The difficulty slider appears only for a game beaten at least once. The
                     ' stored count is clamped to the slider's 0-9 range, and MZ2K5 instead picks
                     ' an act from 1 to 7.
+                    play4fun = False
                     If beat(gameClicked) > 0 Then
                         slider.Show()
                         slider.Enabled = True
@@ -233,9 +234,8 @@ Partial Public Class Form1
                             slider.Maximum = 7
                             slider.Value = act
                         End If
-                        play4fun = False
                     End If
-                    ' This must come after the branch above, which clears play4fun. A count over 9
+                    ' This must come after the line above, which clears play4fun. A count over 9
                     ' turns it back on.
                     If beat(gameClicked) > 9 Then play4fun = True
                     gameMode = mode.GAMEINST
