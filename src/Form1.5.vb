@@ -123,6 +123,8 @@ Partial Public Class Form1
     Public Sub New()
         MyBase.New()
         InitializeComponent()
+        ' The controls keep the places the designer gave them, over the unscaled 800x600 picture.
+        AutoScaleMode = AutoScaleMode.None
         KeyPreview = True
         AddHandler Me.Load, AddressOf dalredor_Load
         AddHandler Me.Closed, AddressOf dalredor_Closed

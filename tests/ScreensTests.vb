@@ -223,6 +223,7 @@ Public Class ScreensTests
         Using p = ToSelect(3)
             p.Click(50, 270)
             Assert.Equal(Form1.mode.OPTIONSCREEN, p.Mode)
+            Assert.Equal(New Rectangle(456, 160, 232, 72), Ctl(p, "CheckBox2").Bounds)
             p.Tick()
             CType(Ctl(p, "CheckBox1"), CheckBox).Checked = False
             CType(Ctl(p, "CheckBox2"), CheckBox).Checked = False
