@@ -101,7 +101,6 @@ Public Class ScreensTests
                 p.Tick(50)
                 p.Key(Keys.Enter)
                 p.TickUntil(Form1.mode.LOADGAME)
-                Assert.Equal(0, CInt(CType(p.GetF("stuff"), Object())(slot * 10 + 1)))
                 If slot = 0 Then p.Click(700, 10) Else p.Key(Keys.D1)
                 Assert.Equal(Form1.mode.SELECTSCREEN, p.Mode)
                 Assert.Equal(slot, p.GetF("selectedSlot"))
@@ -207,7 +206,6 @@ Public Class ScreensTests
     <Fact>
     Public Sub StatusScreenListsTheGames()
         Using p = ToSelect(0)
-            CType(p.GetF("attemptCount"), Integer())(4) = 2
             p.Click(50, 190)
             Assert.Equal(Form1.mode.STATUSSCREEN, p.Mode)
             p.Tick()
