@@ -19,6 +19,7 @@ Public Class ScreensTests
         p.TickUntil(Form1.mode.LOADGAME)
         If slot = 0 Then p.Click(700, 10) Else p.Key(Keys.D0 + slot)
         Assert.Equal(Form1.mode.SELECTSCREEN, p.Mode)
+        'Clock2ary, which runs by itself in the program, brings cycleNum from the title's 0-4 into 0-3
         p.Run("Clock2ary_Tick", Nothing, EventArgs.Empty)
         p.Tick()
         Return p
