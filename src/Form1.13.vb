@@ -67,6 +67,7 @@ Partial Public Class Form1
             Case game.PHONOREVERSI, game.DEL33T
                 initTemplate(1)
                 initTemplate(2)
+                initTemplate(5)
 
                 pos(101) = New Rectangle(320, 0, 152, 48) 'time left
                 pos(102) = New Rectangle(256, 368, 280, 104) 'instructions
@@ -938,7 +939,7 @@ Partial Public Class Form1
 
             Case game.SCISSORS61
 
-                initTemplate(1)
+                initTemplate(1) : initTemplate(2)
                 maxAtOnce = 20
                 mDown = False
                 pos(0) = New Rectangle(0, 0, 64, 64)

@@ -11,6 +11,166 @@ Partial Public Class Form1
         GFX.DrawImageUnscaled(BGBmp, 0, 0)
         Select Case gameClicked
             ' games 0 to 10
+            Case game.WEIGH2GO
+                ' the objects were painted once into HUDBmp(0); the columns meet at 200, 400 and 600
+                GFX.DrawImageUnscaled(HUDBmp(0), 0, 0)
+                For i As Integer = 1 To 3 : GFX.DrawLine(Pens.Black, 200 * i, 0, 200 * i, 600) : Next
+                If interm > 0 Then
+                    drawVerdict(pos(201 + correctAns), pos(201 + yourAns))
+                    For i As Integer = 0 To 3 : GFX.DrawString(CStr(stuff(i)), timeScoreFont, Brushes.Black, New RectangleF(pos(201 + i).X, 496, 200, 48), centered) : Next
+                End If
+                drawCentered(HUDBmp(6), pos(102))
+                drawTime(pos(101))
+            Case game.MO3
+                For i As Integer = 0 To maxAtOnce
+                    If posExists(i) Then
+                        RoundRectFill(Brushes.White, pos(i).X, pos(i).Y, pos(i).Width, pos(i).Height, 6)
+                        RoundRect(Pens.Maroon, pos(i).X, pos(i).Y, pos(i).Width, pos(i).Height, 6)
+                        GFX.DrawString(IIf(posID(i) = 10, "10", getCardInitial(posID(i))), timeScoreFont, Brushes.Maroon, New RectangleF(pos(i).X, pos(i).Y, pos(i).Width, pos(i).Height), centered)
+                    End If
+                Next
+                ' "Your value:" turns red with the warning sound, 15 or less under the maximum
+                GFX.DrawString(CStr(numCorrect), timeScoreFont, IIf(stuff(0) - numCorrect <= 15, Brushes.Red, Brushes.Black), 572, 4)
+                GFX.DrawString(CStr(stuff(0)), timeScoreFont, Brushes.Black, 572, 36)
+                GFX.DrawString(CStr(required), timeScoreFont, Brushes.Black, 336, 36)
+                drawTime(New Rectangle(320, 0, 152, 48))
+            Case game.FINALFORTUNE
+                ' the word's tiles show their revealed letters, and the whole word once it is decided
+                For i As Integer = 0 To required - 1
+                    draw3DRect(Pens.Black, Color.White, Color.LightSteelBlue, pos(i), 6)
+                    If posExists(i) OrElse stuff(2) > 0 Then GFX.DrawString(Chr(posID(i)), timeScoreFont, IIf(stuff(2) = 0, Brushes.Black, IIf(stuff(3) = 1, Brushes.Green, Brushes.Red)), New RectangleF(pos(i).X, pos(i).Y, pos(i).Width, pos(i).Height), centered)
+                Next
+                ' the common letters and the player's four; translucent, for the labels above them
+                For i As Integer = 0 To 9
+                    draw3DRect(Pens.Gray, Color.FromArgb(160, Color.White), Color.FromArgb(160, Color.LightGray), pos(IIf(i < 6, 20 + i, 24 + i)), 6)
+                    If i < 6 Then GFX.DrawString("RSTLNE".Substring(i, 1), timeScoreFont, Brushes.Black, New RectangleF(pos(20 + i).X, pos(20 + i).Y, 64, 84), centered)
+                    If i >= 6 AndAlso posExists(24 + i) Then GFX.DrawString(Chr(posID(24 + i)), timeScoreFont, Brushes.Blue, New RectangleF(pos(24 + i).X, pos(24 + i).Y, 64, 84), centered)
+                Next
+                If interm > 0 AndAlso stuff(2) = 0 Then drawCentered(IIf(interm < 4, HUDBmp(6), IIf(interm = 4, HUDBmp(7), HUDBmp(8))), pos(18))
+                drawTime(pos(16))
+            Case game.MASH2EGGS
+                For i As Integer = 0 To 1
+                    If posExists(i) Then
+                        GFX.FillEllipse(Brushes.Ivory, pos(i))
+                        GFX.DrawEllipse(Pens.SaddleBrown, pos(i))
+                        ' strength left of the starting value (required holds the same number)
+                        GFX.FillRectangle(Brushes.Red, pos(i).X, pos(i).Y - 12, CInt(pos(i).Width * Math.Max(stuff(i), 0) / required), 8)
+                    End If
+                Next
+                For i As Integer = 2 To maxAtOnce
+                    If posExists(i) Then GFX.FillEllipse(Brushes.OrangeRed, pos(i))
+                Next
+                For i As Integer = GAMEINTERVAL To 104
+                    If posExists(i) Then GFX.FillRectangle(Brushes.Purple, pos(i))
+                Next
+                drawTime(New Rectangle(320, 0, 152, 48))
+            Case game.RITECOLOR
+                ' four flashing quarters, then the colour to judge on top
+                Dim b As New SolidBrush(Color.White)
+                For i As Integer = 0 To 4
+                    b.Color = someColorArray((i + 1) Mod 5)
+                    GFX.FillRectangle(b, pos(i))
+                Next
+                b.Dispose()
+                GFX.DrawRectangle(Pens.Black, pos(4))
+                drawCentered(HUDBmp(6), pos(5))
+                For i As Integer = 0 To 2
+                    RoundRectFill(Brushes.White, pos(6 + i).X, pos(6 + i).Y, pos(6 + i).Width, pos(6 + i).Height, 8)
+                    RoundRect(Pens.Black, pos(6 + i).X, pos(6 + i).Y, pos(6 + i).Width, pos(6 + i).Height, 8)
+                    drawCentered(HUDBmp(7 + i), pos(6 + i))
+                Next
+                If interm > 0 Then drawVerdict(pos(6 + correctAns), pos(6 + yourAns))
+                drawScore(numCorrect & "/" & required)
+            Case game.THEMINEZ
+                ' closed tiles in their colours; opened ones show a mine, or the count of mines beside them
+                Dim b As New SolidBrush(Color.White)
+                For i As Integer = 0 To MAXGAMES
+                    If posID(i) = 1 AndAlso (posVelY(i) = 1 OrElse interm > 0) Then
+                        drawObj(77, pos(i))
+                    ElseIf posVelY(i) = 1 Then
+                        GFX.FillRectangle(Brushes.White, pos(i))
+                        GFX.DrawString(IIf(posVelX(i) = 0, ":)", CStr(posVelX(i))), timeScoreFont18, Brushes.Black, New RectangleF(pos(i).X, pos(i).Y, 64, 64), centered)
+                    Else
+                        b.Color = someColorArray(i)
+                        GFX.FillRectangle(b, pos(i))
+                    End If
+                    GFX.DrawRectangle(Pens.Gray, pos(i))
+                Next
+                GFX.DrawString(CStr(required - numCorrect), timeScoreFont, Brushes.Black, New RectangleF(pos(102).X, pos(102).Y, pos(102).Width, pos(102).Height), centered)
+                GFX.DrawString(CStr(stuff(1)), timeScoreFont, Brushes.Black, New RectangleF(pos(104).X, pos(104).Y, pos(104).Width, pos(104).Height), centered)
+                ' the explosion grows through the intermission
+                If interm > 0 Then
+                    b.Color = Color.FromArgb(160, Color.OrangeRed)
+                    GFX.FillEllipse(b, 396 - 24 * interm, 286 - 24 * interm, 48 * interm, 48 * interm)
+                End If
+                b.Dispose()
+            Case game.MEMORYZONE
+                ' numCorrect is the number of cells here; their objects (HUDBmp(0)) show while watching and at the verdict
+                Dim b As New SolidBrush(Color.White)
+                For i As Integer = 0 To numCorrect - 1
+                    b.Color = someColorArray(i)
+                    GFX.FillRectangle(b, pos(i))
+                    GFX.DrawRectangle(Pens.Black, pos(i))
+                Next
+                b.Dispose()
+                If stuff(4) = 0 OrElse interm > 0 Then GFX.DrawImageUnscaled(HUDBmp(0), 0, 0)
+                If interm > 0 Then drawVerdict(pos(correctAns), pos(yourAns))
+                ' above the grid: the query box pos(102) would cover its lower rows
+                drawCentered(IIf(stuff(4) = 0, HUDBmp(8), HUDBmp(6)), New Rectangle(0, 64, 800, 48))
+                drawTime(pos(101))
+            Case game.THEELEMENTZ
+                drawCentered(HUDBmp(8), pos(1))
+                GFX.DrawImageUnscaled(IIf(stuff(2) = 0, HUDBmp(6), HUDBmp(7)), pos(2).X, pos(2).Y)
+                GFX.DrawString(numCorrect & "/" & required, timeScoreFont18, Brushes.Black, 690, 4)
+                GFX.DrawString(stuff(0) & "/" & stuff(1), timeScoreFont18, Brushes.Black, 690, 36)
+                If interm > 0 Then drawAnswer()
+                drawTime(pos(101))
+            Case game.PHONOREVERSI
+                drawCentered(HUDBmp(8), pos(1))
+                If interm > 0 Then drawAnswer()
+                drawTime(pos(101))
+                drawScore(numCorrect & "/" & required)
+            Case game.AUDIOWORDS
+                ' the phase in the picture box, with a dot for each letter of the word, filled once spoken
+                draw3DRect(Pens.Black, Color.White, Color.LightGray, pos(0), 12)
+                drawCentered(IIf(stuff(3) = 0, HUDBmp(8), HUDBmp(6)), New Rectangle(pos(0).X, pos(0).Y, pos(0).Width, 120))
+                For i As Integer = 0 To correctString.Length - 1
+                    If i < stuff(5) Then
+                        GFX.FillEllipse(Brushes.Green, pos(0).X + 8 + 20 * i, pos(0).Bottom - 40, 16, 16)
+                    Else
+                        GFX.DrawEllipse(Pens.Black, pos(0).X + 8 + 20 * i, pos(0).Bottom - 40, 16, 16)
+                    End If
+                Next
+                If interm > 0 Then drawAnswer()
+                drawTime(pos(101))
+                drawScore(numCorrect & "/" & required)
+            Case game.SCISSORS61
+                ' while the mouse is held, the zone pos(101) where blox are bent away
+                If mDown Then
+                    Dim zone As New SolidBrush(Color.FromArgb(64, Color.Cyan))
+                    GFX.FillRectangle(zone, pos(101))
+                    zone.Dispose()
+                End If
+                For i As Integer = 1 To maxAtOnce
+                    If posExists(i) AndAlso posID(i) = 1000 Then
+                        GFX.FillRectangle(Brushes.Green, pos(i))
+                        drawObj(13, New Rectangle(pos(i).X + pos(i).Width \ 4, pos(i).Y + pos(i).Height \ 4, pos(i).Width \ 2, pos(i).Height \ 2))
+                    ElseIf posExists(i) Then
+                        GFX.FillRectangle(brushCycle(posID(i) Mod 5), pos(i))
+                    End If
+                    If posExists(i) Then GFX.DrawRectangle(Pens.Black, pos(i))
+                Next
+                ' the head (the cursor is hidden), turned by posID(0)
+                GFX.TranslateTransform(pos(0).X + 32, pos(0).Y + 32)
+                GFX.RotateTransform(posID(0))
+                drawObj(13, New Rectangle(-32, -32, 64, 64))
+                GFX.ResetTransform()
+                ' the scissor power bar
+                GFX.FillRectangle(Brushes.Gray, pos(102))
+                GFX.FillRectangle(Brushes.Orange, pos(102).X, pos(102).Y, pos(102).Width * stuff(1) \ stuff(3), pos(102).Height)
+                GFX.DrawRectangle(Pens.Black, pos(102))
+                drawTime(New Rectangle(320, 0, 152, 48))
+                drawScore(CStr(numCorrect))
 
             ' games 11 to 20
 
@@ -37,5 +197,24 @@ Partial Public Class Form1
     'the value beside the "Score:" label of initTemplate(2)
     Private Sub drawScore(ByVal value As String)
         GFX.DrawString(value, timeScoreFont, Brushes.Black, New RectangleF(568, 4, 224, 40), alignLeft)
+    End Sub
+    'a prepared label or query bitmap, centred on the box
+    Private Sub drawCentered(ByVal bmp As Bitmap, ByVal box As Rectangle)
+        GFX.DrawImageUnscaled(bmp, box.X + (box.Width - bmp.Width) \ 2, box.Y + (box.Height - bmp.Height) \ 2)
+    End Sub
+
+    'the verdict of a pick: the right target outlined green, a wrong pick outlined red
+    Private Sub drawVerdict(ByVal right As Rectangle, ByVal picked As Rectangle)
+        Dim p As New Pen(Color.Lime, 6)
+        GFX.DrawRectangle(p, right)
+        p.Color = Color.Red
+        If picked <> right Then GFX.DrawRectangle(p, picked)
+        p.Dispose()
+    End Sub
+
+    'the typed answer's verdict in the query box pos(102) as it floats up: the right word, green when it was typed
+    Private Sub drawAnswer()
+        draw3DRect(Pens.Black, Color.White, Color.LightGray, pos(102), 10)
+        GFX.DrawString(correctString, timeScoreFont, IIf(String.Compare(yourString, correctString, True) = 0, Brushes.Green, Brushes.Red), New RectangleF(pos(102).X, pos(102).Y, pos(102).Width, pos(102).Height), centered)
     End Sub
 End Class
