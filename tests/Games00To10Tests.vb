@@ -124,4 +124,153 @@ Public Class Games00To10Tests
             Lost(p)
         End Using
     End Sub
+    <Fact>
+    Public Sub FinalFortuneGuessedWordWins()
+        Using p = Start(G.FINALFORTUNE)
+            PickLetters(p)
+            Answer(p, p.GetF("correctString"))
+            p.Tick(20)
+            Won(p)
+        End Using
+    End Sub
+
+    'after the common letters are shown: a vowel refused, three consonants, then a vowel
+    Private Shared Sub PickLetters(ByVal p As Play)
+        While p.GetF("interm") = 0 : p.Tick() : End While
+        p.Type("a"c)
+        Assert.Equal(1, p.GetF("interm"))
+        For Each c As Char In "bcda"
+            p.Type(c)
+        Next
+        Assert.Equal(5, p.GetF("interm"))
+    End Sub
+
+    <Fact>
+    Public Sub Mash2EggsBothBrokenWins()
+        Using p = Start(G.MASH2EGGS)
+            'a missile fired inside each egg hits it on the next tick
+            While p.Mode = Form1.mode.INGAME AndAlso Not p.GetF("wonGame")
+                For i = 0 To 1
+                    If p.GetF("posExists")(i) Then ClickOn(p, R(p, i))
+                Next
+                p.Tick()
+            End While
+            Won(p)
+        End Using
+    End Sub
+
+    'the clock of oneSecondTimer runs out
+    <Theory>
+    <InlineData(G.MASH2EGGS)> <InlineData(G.SCISSORS61)>
+    Public Sub TimeOutLoses(ByVal g As G)
+        Using p = Start(g)
+            While p.GetF("timeLeft") > 0 : p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty) : End While
+            Lost(p, 2)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RiteColorAllRightWins()
+        Using p = Start(G.RITECOLOR)
+            While Not p.GetF("wonGame")
+                ClickOn(p, R(p, 6 + p.GetF("correctAns")))
+                p.Tick(20)
+            End While
+            Won(p)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheMinezSafeSquaresWin()
+        Using p = Start(G.THEMINEZ)
+            For i = 0 To 63
+                If p.GetF("posID")(i) = 0 AndAlso Not p.GetF("wonGame") Then ClickOn(p, R(p, i))
+            Next
+            Won(p)
+        End Using
+    End Sub
+
+    'one mine past those allowed sets off the explosion, and the game is lost
+    <Fact>
+    Public Sub TheMinezOneMineTooManyLoses()
+        Using p = Start(G.THEMINEZ)
+            For i = 0 To 63
+                If p.GetF("posID")(i) = 1 AndAlso p.GetF("interm") = 0 Then ClickOn(p, R(p, i))
+            Next
+            Assert.Equal(-1, S(p, 1))
+            Lost(p, 25)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MemoryZoneRightSquareWins()
+        Using p = Start(G.MEMORYZONE)
+            While S(p, 4) = 0 : p.Tick() : End While
+            ClickOn(p, R(p, p.GetF("correctAns")))
+            p.Tick(21)
+            Won(p)
+        End Using
+    End Sub
+
+    'typed answers: every query answered right until the game is won
+    <Theory>
+    <InlineData(G.THEELEMENTZ)> <InlineData(G.PHONOREVERSI)> <InlineData(G.AUDIOWORDS)>
+    Public Sub TypedAnswersWin(ByVal g As G)
+        Using p = Start(g)
+            While Not p.GetF("wonGame")
+                If g = G.AUDIOWORDS Then
+                    While S(p, 3) = 0 : p.Tick() : End While
+                End If
+                Answer(p, p.GetF("correctString"))
+                p.Tick(15)
+            End While
+            Won(p)
+        End Using
+    End Sub
+
+    'a wrong answer scores nothing, and then the time runs out
+    <Theory>
+    <InlineData(G.THEELEMENTZ)> <InlineData(G.PHONOREVERSI)> <InlineData(G.AUDIOWORDS)> <InlineData(G.FINALFORTUNE)>
+    Public Sub WrongAnswerThenTimeOutLoses(ByVal g As G)
+        Using p = Start(g)
+            If g = G.FINALFORTUNE Then PickLetters(p)
+            Answer(p, "qqq")
+            Assert.Equal(0, p.GetF("numCorrect"))
+            Lost(p, 500)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Scissors61SixtyOneWins()
+        Using p = Start(G.SCISSORS61)
+            While Not p.GetF("wonGame")
+                p.Tick(10)
+                'press on an empty spot, then run the head over the blox one tick at a time
+                Move(p, 400, 550, "dalredor_MouseDown")
+                For i = 1 To 20
+                    Dim b As Rectangle = R(p, i)
+                    If p.GetF("mDown") AndAlso p.GetF("posExists")(i) AndAlso p.GetF("posID")(i) <> 1000 AndAlso Not Scissor(p, b) Then
+                        Move(p, b.X + b.Width \ 2, b.Y + b.Height \ 2, "dalredor_MouseMove")
+                        p.Tick()
+                    End If
+                Next
+                Move(p, 400, 550, "dalredor_MouseUp")
+            End While
+            Won(p)
+        End Using
+    End Sub
+
+    Private Shared Sub Move(ByVal p As Play, ByVal x As Integer, ByVal y As Integer, ByVal handler As String)
+        p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, x, y, 0))
+        p.Run(handler, p.Form, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+    End Sub
+
+    'would the head centred on this block also touch a scissor block
+    Private Shared Function Scissor(ByVal p As Play, ByVal b As Rectangle) As Boolean
+        Dim head As New Rectangle(b.X + b.Width \ 2 - 32, b.Y + b.Height \ 2 - 32, 64, 64)
+        For i = 1 To 20
+            If p.GetF("posExists")(i) AndAlso p.GetF("posID")(i) = 1000 AndAlso head.IntersectsWith(R(p, i)) Then Return True
+        Next
+        Return False
+    End Function
 End Class
