@@ -382,7 +382,7 @@ Partial Public Class Form1
 
                         For i = 0 To 2
                             If correctAns = myVal(i) Then
-                                correctAns = i
+                                correctAns = i : Exit For
                             End If
                         Next
 
@@ -397,7 +397,7 @@ Partial Public Class Form1
 
                         For i = 0 To 2
                             If correctAns = myVal(i) Then
-                                correctAns = i
+                                correctAns = i : Exit For
                             End If
                         Next
 
@@ -412,7 +412,7 @@ Partial Public Class Form1
 
                         For i = 0 To 2
                             If correctAns = myVal(i) Then
-                                correctAns = i
+                                correctAns = i : Exit For
                             End If
                         Next
 

@@ -180,6 +180,19 @@ Public Class Games00To10Tests
         End Using
     End Sub
 
+    'from echelon 6 the answer is the brightest channel, also when another channel holds 0 to 2
+    <Fact>
+    Public Sub RiteColorHighEchelonAnswerIsTheBrightest()
+        Using p = Start(G.RITECOLOR)
+            p.SetF("currentEchelon", 9)
+            For k = 1 To 1000
+                p.Run("getQuery")
+                Dim v As Integer() = p.GetF("myVal")
+                Assert.Equal(Math.Max(Math.Max(v(0), v(1)), v(2)), v(p.GetF("correctAns")))
+            Next
+        End Using
+    End Sub
+
     <Fact>
     Public Sub TheMinezSafeSquaresWin()
         Using p = Start(G.THEMINEZ)
