@@ -159,16 +159,6 @@ Public Class Games00To10Tests
         End Using
     End Sub
 
-    'the clock of oneSecondTimer runs out
-    <Theory>
-    <InlineData(G.MASH2EGGS)> <InlineData(G.SCISSORS61)>
-    Public Sub TimeOutLoses(ByVal g As G)
-        Using p = Start(g)
-            While p.GetF("timeLeft") > 0 : p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty) : End While
-            Lost(p, 2)
-        End Using
-    End Sub
-
     <Fact>
     Public Sub RiteColorAllRightWins()
         Using p = Start(G.RITECOLOR)
@@ -241,14 +231,19 @@ Public Class Games00To10Tests
         End Using
     End Sub
 
-    'a wrong answer scores nothing, and then the time runs out
+    'the clock runs out: oneSecondTimer's, or the per-tick one after a wrong answer that scores nothing
     <Theory>
+    <InlineData(G.MASH2EGGS)> <InlineData(G.SCISSORS61)>
     <InlineData(G.THEELEMENTZ)> <InlineData(G.PHONOREVERSI)> <InlineData(G.AUDIOWORDS)> <InlineData(G.FINALFORTUNE)>
-    Public Sub WrongAnswerThenTimeOutLoses(ByVal g As G)
+    Public Sub TimeOutLoses(ByVal g As G)
         Using p = Start(g)
-            If g = G.FINALFORTUNE Then PickLetters(p)
-            Answer(p, "qqq")
-            Assert.Equal(0, p.GetF("numCorrect"))
+            If g = G.MASH2EGGS OrElse g = G.SCISSORS61 Then
+                While p.GetF("timeLeft") > 0 : p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty) : End While
+            Else
+                If g = G.FINALFORTUNE Then PickLetters(p)
+                Answer(p, "qqq")
+                Assert.Equal(0, p.GetF("numCorrect"))
+            End If
             Lost(p, 500)
         End Using
     End Sub
