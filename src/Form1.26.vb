@@ -198,6 +198,7 @@ Partial Public Class Form1
     Private Sub drawScore(ByVal value As String)
         GFX.DrawString(value, timeScoreFont, Brushes.Black, New RectangleF(568, 4, 224, 40), alignLeft)
     End Sub
+
     'a prepared label or query bitmap, centred on the box
     Private Sub drawCentered(ByVal bmp As Bitmap, ByVal box As Rectangle)
         GFX.DrawImageUnscaled(bmp, box.X + (box.Width - bmp.Width) \ 2, box.Y + (box.Height - bmp.Height) \ 2)
