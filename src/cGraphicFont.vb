@@ -21,10 +21,10 @@ Public Class cGraphicFont : Implements IDisposable
     Public RightPadding As Integer  'Padding to apply to the right of the text
     Public FirstLetter As Char      'What the first letter of the font is (if not space)
 
-    'Take the sheet: 16 cells across and 6 down, from space to tilde; mask is the sheet's background colour
+    'Take the sheet: 16 cells across and 6 down, from space to tilde. mask is the sheet's blank colour,
+    'which the trim scan reads as transparent black; Background starts transparent (Color.Empty)
     Public Sub New(ByVal fontSheet As Bitmap, ByVal mask As Color)
         grfFont = fontSheet
-        Background = mask
         CellsAcross = 16
         CellsDown = 6
         FirstLetter = " "c
