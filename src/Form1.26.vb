@@ -19,6 +19,184 @@ Partial Public Class Form1
             ' games 32 to 41
 
             ' games 42 to 52
+            Case game.XL2
+                GFX.DrawImageUnscaled(HUDBmp(0), 0, 0)
+                GFX.DrawImageUnscaled(HUDBmp(6), 400 - HUDBmp(6).Width \ 2, 592 - HUDBmp(6).Height)
+                ' After a click the wrong pick is ringed red and the largest one blinks.
+                If interm > 0 Then
+                    If yourAns <> correctAns Then GFX.DrawRectangle(penCycleThick(2), pos(yourAns))
+                    If progress Mod 2 = 0 Then GFX.DrawRectangle(penCycleThick(cycleNum), pos(correctAns))
+                End If
+                drawTime(New Rectangle(320, 0, 152, 48))
+
+            Case game.P4
+                ' stuff(1) is the letter size in pixels, so the run fills about the same area at every
+                ' echelon. Rows are cut here rather than wrapped, so no row ends in a hyphen.
+                If timeLeft > 0 Then
+                    GFX.DrawImageUnscaled(HUDBmp(8), 400 - HUDBmp(8).Width \ 2, 24)
+                    Dim n As Integer = 1200 \ stuff(1)
+                    For r As Integer = 0 To (correctAns - 1) \ n
+                        GFX.DrawString(correctString.Substring(r * n, Math.Min(n, correctAns - r * n)), New Font("Courier New", CInt(stuff(1)), FontStyle.Bold, GraphicsUnit.Pixel), New SolidBrush(someColor1), 8, 96 + r * stuff(1))
+                    Next
+                Else
+                    GFX.DrawImageUnscaled(HUDBmp(6), 400 - HUDBmp(6).Width \ 2, 96)
+                End If
+                If interm > 0 Then
+                    draw3DRect(Pens.Black, Color.LightYellow, Color.Goldenrod, New Rectangle(200, 224, 400, 128), 10)
+                    GFX.DrawString("You said " & yourAns & vbCrLf & "There were " & correctAns, timeScoreFont, Brushes.Black, New RectangleF(200, 224, 400, 128), centered)
+                End If
+
+            Case game.SLOTS
+                GFX.DrawImageUnscaled(tempBmp, pos(4).X, pos(4).Y)
+                draw3DRect(Pens.Black, Color.Silver, Color.DimGray, pos(0), 10)
+                ' Each reel shows the pay table's icon for its symbol: cherry, orange, plum, bar and
+                ' seven from misc.gif, the wild from objects.gif, and nothing for a blank.
+                Dim reelIcon() As Rectangle = {New Rectangle(590, 72, 22, 21), New Rectangle(590, 94, 31, 25), New Rectangle(366, 80, 31, 18), New Rectangle(542, 48, 23, 15), New Rectangle(448, 128, 26, 28)}
+                For i As Integer = 1 To 3
+                    GFX.FillRectangle(Brushes.White, pos(i))
+                    If posID(i) < 5 Then GFX.DrawImage(miscBmp, Rectangle.Inflate(pos(i), -16, -16), reelIcon(posID(i)), GraphicsUnit.Pixel)
+                    If posID(i) = 5 Then drawObj(17, Rectangle.Inflate(pos(i), -16, -16))
+                    GFX.DrawRectangle(Pens.Black, pos(i))
+                Next
+                ' The lever is the click target; it blinks while it waits for a pull.
+                draw3DRect(Pens.Black, Color.Gold, Color.DarkGoldenrod, pos(8), 10)
+                GFX.DrawString("PULL", timeScoreFont18, Brushes.Maroon, New RectangleF(pos(8).X, pos(8).Y, pos(8).Width, pos(8).Height), centered)
+                If interm = 0 AndAlso Not wonGame Then GFX.DrawRectangle(penCycle(cycleNum), pos(8))
+                draw3DRect(Pens.Black, Color.LightYellow, Color.Khaki, pos(7), 10)
+                GFX.DrawString(IIf(interm >= 23, correctString, IIf(interm = 0, "Pull the lever or press Space!", "Spinning...")), timeScoreFont18, Brushes.DarkRed, New RectangleF(pos(7).X, pos(7).Y, pos(7).Width, pos(7).Height), centered)
+                If interm >= 23 Then GFX.DrawString("+" & stuff(12), timeScoreFont, Brushes.DarkGreen, New RectangleF(pos(6).X, pos(6).Y, pos(6).Width, pos(6).Height), centered)
+                For i As Integer = 11 To maxAtOnce
+                    If posExists(i) Then
+                        GFX.FillEllipse(Brushes.Gold, Rectangle.Inflate(pos(i), -16, -16))
+                        GFX.DrawString("$", timeScoreFont18, Brushes.DarkGoldenrod, New RectangleF(pos(i).X, pos(i).Y, pos(i).Width, pos(i).Height), centered)
+                    End If
+                Next
+                drawScore(numCorrect)
+                GFX.DrawString(yourAns, timeScoreFont, Brushes.Black, 568, 62)
+                If stuff(13) > 0 Then GFX.DrawString("+" & stuff(12), timeScoreFont, Brushes.Green, New RectangleF(scoreRect.X, scoreRect.Y, scoreRect.Width, scoreRect.Height), centered)
+
+            Case game.DISHOUT
+                ' The target; it is knocked out when its HP (numCorrect) runs out.
+                draw3DRect(Pens.Black, Color.Khaki, IIf(interm > 0 AndAlso progress Mod 2 = 0, Color.Red, Color.Peru), pos(0), 20)
+                GFX.DrawString(IIf(interm > 0, "x_x", "o_o"), New Font("Arial", 36, FontStyle.Bold), Brushes.Black, New RectangleF(pos(0).X, pos(0).Y, pos(0).Width, 96), centered)
+                For i As Integer = 1 To maxAtOnce
+                    If posExists(i) Then
+                        GFX.FillEllipse(Brushes.White, pos(i))
+                        GFX.DrawEllipse(IIf(i = stuff(2), penCycle(cycleNum), Pens.Gray), pos(i))
+                        GFX.DrawEllipse(Pens.LightGray, Rectangle.Inflate(pos(i), -pos(i).Width \ 5, -pos(i).Height \ 5))
+                    End If
+                Next
+                GFX.FillRectangle(Brushes.DarkRed, pos(102))
+                GFX.FillRectangle(Brushes.Red, New Rectangle(pos(102).X, pos(102).Y, pos(102).Width * Math.Max(numCorrect, 0) \ required, pos(102).Height))
+                GFX.DrawString(Math.Max(numCorrect, 0) & " / " & required, timeScoreFont18, Brushes.White, New RectangleF(pos(102).X, pos(102).Y, pos(102).Width, pos(102).Height), centered)
+                ' While a plate is held, its grip gauge follows the cursor.
+                If stuff(2) <> -1 Then
+                    GFX.FillRectangle(Brushes.Gray, pos(103))
+                    GFX.FillRectangle(Brushes.Lime, New Rectangle(pos(103).X, pos(103).Y, pos(103).Width * stuff(0) \ stuff(1), pos(103).Height))
+                    GFX.DrawString("grip " & stuff(0), New Font("Arial", 12, FontStyle.Bold), Brushes.Black, New RectangleF(pos(104).X, pos(104).Y, pos(104).Width, pos(104).Height), alignLeft)
+                End If
+                drawTime(New Rectangle(320, 0, 152, 48))
+
+            Case game.COLD2
+                ' Each block shows one more crack per third of its strength lost.
+                For j As Integer = 11 To 10 + stuff(1)
+                    If posID(j) > 0 Then
+                        draw3DRect(Pens.White, Color.AliceBlue, Color.SteelBlue, pos(j), 4)
+                        For k As Integer = 1 To 3 - (3 * posID(j)) \ correctAns
+                            GFX.DrawLine(Pens.Navy, pos(j).X + pos(j).Width * k \ 4, pos(j).Y, pos(j).Right - pos(j).Width * k \ 4, pos(j).Bottom)
+                        Next
+                    End If
+                Next
+                For i As Integer = 1 To stuff(0)
+                    draw3DRect(Pens.DarkRed, Color.Salmon, Color.OrangeRed, pos(i), 20)
+                Next
+                draw3DRect(Pens.Navy, Color.White, IIf(interm > 0 AndAlso progress Mod 2 = 0, Color.Red, Color.LightBlue), pos(0), 30)
+                GFX.DrawString("o o", New Font("Arial", 24, FontStyle.Bold), Brushes.Navy, New RectangleF(pos(0).X, pos(0).Y, pos(0).Width, 64), centered)
+                drawTime(New Rectangle(320, 0, 152, 48))
+                drawScore(numCorrect & "/" & required)
+
+            Case game.SOUPEY
+                ' The can shows the soup left; the sip size, charged with the right button, rides
+                ' beside the cursor.
+                draw3DRect(Pens.Black, Color.Silver, Color.Gray, pos(0), 10)
+                GFX.FillRectangle(Brushes.OrangeRed, New Rectangle(pos(0).X + 8, pos(0).Bottom - 8 - 186 * Math.Max(CInt(stuff(0)), 0) \ required, 78, 186 * Math.Max(CInt(stuff(0)), 0) \ required))
+                GFX.DrawString("SOUP", timeScoreFont18, Brushes.White, New RectangleF(pos(0).X, pos(0).Y, pos(0).Width, 48), centered)
+                GFX.FillRectangle(Brushes.Gold, New Rectangle(stuff(11) + 16, stuff(12) + 16, 4 * stuff(1), 12))
+                GFX.DrawString("sip " & stuff(1), New Font("Arial", 12, FontStyle.Bold), Brushes.Black, stuff(11) + 16, stuff(12) + 28)
+                drawTime(New Rectangle(320, 0, 152, 48))
+
+            Case game.ZPICTURE
+                ' The covers hide the picture until a name is chosen.
+                drawObj(correctAns, pos(0))
+                GFX.DrawRectangle(Pens.Black, pos(0))
+                If interm = 0 Then
+                    For i As Integer = 10 To 9 + required
+                        draw3DRect(Pens.Black, Color.SlateGray, Color.DarkSlateGray, pos(i), 4)
+                    Next
+                Else
+                    draw3DRect(Pens.Black, Color.LightYellow, Color.Goldenrod, pos(4), 10)
+                    GFX.DrawString(IIf(yourString = correctString, "Right!", "Wrong!"), timeScoreFont, Brushes.Black, New RectangleF(pos(4).X, pos(4).Y, pos(4).Width, pos(4).Height), centered)
+                    GFX.DrawString("It was: " & correctString, timeScoreFont18, Brushes.Yellow, New RectangleF(pos(3).X, pos(3).Y, pos(3).Width, pos(3).Height), alignLeft)
+                End If
+                GFX.DrawImageUnscaled(HUDBmp(6), pos(2).X, pos(2).Y)
+                drawTime(New Rectangle(320, 0, 152, 48))
+
+            Case game.THE316GAME
+                ' Each falling object carries the amount it adds when it lands.
+                RoundRect(Pens.Orange, pos(101).X, pos(101).Y, pos(101).Width, pos(101).Height, 10)
+                For i As Integer = 0 To maxAtOnce
+                    If posExists(i) Then
+                        drawObj(stuff(0), pos(i))
+                        GFX.DrawString(posID(i), timeScoreFont18, IIf(posID(i) = 1, Brushes.Black, IIf(posID(i) = 5, Brushes.Blue, Brushes.Red)), pos(i).X, pos(i).Y)
+                    End If
+                Next
+                If interm > 0 Then
+                    draw3DRect(Pens.Black, Color.LightYellow, Color.Goldenrod, New Rectangle(200, 224, 400, 128), 10)
+                    GFX.DrawString("You stopped at " & yourAns & vbCrLf & "of " & correctAns, timeScoreFont, Brushes.Black, New RectangleF(200, 224, 400, 128), centered)
+                End If
+
+            Case game.PICTOWORDS
+                draw3DRect(Pens.Black, Color.White, Color.LightGray, pos(0), 10)
+                drawPicto()
+                GFX.DrawString(IIf(interm > 0, "Right! " & correctPicto(0), "Name the picture, then press Enter."), New Font("Arial", 14, FontStyle.Bold), IIf(interm > 0, Brushes.DarkGreen, Brushes.Black), New RectangleF(pos(3).X, pos(3).Y, pos(3).Width, pos(3).Height), centered)
+                ' The time box slides down after a right answer; up to 180.0 s, so the smaller font.
+                GFX.DrawString((timeLeft / 10).ToString("0.0"), timeScoreFont18, Brushes.Black, New RectangleF(pos(5).X + 80, pos(5).Y + 8, 88, 40), alignLeft)
+                drawScore(numCorrect & "/" & required)
+
+            Case game.NUKELELE
+                ' The uke: body, neck and the four numbered strings to click.
+                GFX.FillEllipse(Brushes.SaddleBrown, pos(10))
+                GFX.FillEllipse(Brushes.Black, Rectangle.Inflate(pos(10), -112, -112))
+                draw3DRect(Pens.Black, Color.Peru, Color.Sienna, pos(11), 10)
+                For i As Integer = 0 To 3
+                    GFX.DrawLine(Pens.Silver, pos(10).X + 152, pos(i).Y + 12, pos(i).Right, pos(i).Y + 12)
+                    GFX.DrawString(posID(i), timeScoreFont18, Brushes.Yellow, New RectangleF(pos(i).X, pos(i).Y - 2, 32, 28), centered)
+                Next
+                ' The charge creeps down the box toward the bomb; the bomb goes off from interm 5.
+                draw3DRect(Pens.Black, Color.DimGray, Color.Black, pos(12), 10)
+                For i As Integer = 4 To 7
+                    GFX.FillEllipse(brushCycle(cycleNum), pos(i).X - 6, pos(i).Y - 6, 12, 12)
+                Next
+                If interm >= 5 Then GFX.FillEllipse(colorCycle(cycleNum), pos(12).Right - interm * 30, pos(12).Bottom - interm * 30, interm * 60, interm * 60)
+                GFX.DrawString(stuff(0) & " T " & stuff(1), New Font("Arial", 48, FontStyle.Bold), Brushes.White, New RectangleF(200, 24, 400, 88), centered)
+                GFX.DrawString(numCorrect & "/" & required, timeScoreFont, Brushes.White, 680, 8)
+
+            Case game.SQUAREZIA
+                For i As Integer = 1 To stuff(1)
+                    GFX.FillRectangle(Brushes.DimGray, pos(100 + i))
+                Next
+                For i As Integer = 1 To numCorrect
+                    draw3DRect(Pens.Black, Color.LightGreen, Color.SeaGreen, pos(i), 4)
+                Next
+                ' The square in hand; after a collision it is cut to the overlap and flashes red.
+                If interm > 0 Then
+                    GFX.FillRectangle(brushCycle(2 * (progress Mod 2)), pos(0))
+                Else
+                    GFX.FillRectangle(New SolidBrush(Color.FromArgb(128, Color.Orange)), pos(0))
+                    GFX.DrawRectangle(Pens.OrangeRed, pos(0))
+                End If
+                drawTime(New Rectangle(320, 0, 152, 48))
+                drawScore(numCorrect & "/" & required)
 
             ' games 53 to 62
 
