@@ -81,6 +81,8 @@ Partial Public Class Form1
             Case game.AUDIOWORDS, game.BROKENVISAGE, game.UNSCRAMBLE, game.P4, game.BRAINMASHER, game.IN2IT, _
                     game.THEELEMENTZ, game.FINALFORTUNE, game.QUICKQUIZ, game.PHONOREVERSI, _
                     game.LETTER1, game.PICTOWORDS, game.BLOBCHUNK, game.DEL33T
+                ' P4's box stays shut in the watch phase; GameUpdate opens it when timeLeft runs out.
+                If gameClicked = game.P4 AndAlso timeLeft > 0 Then Exit Select
                 ' The box is enabled and shown before Focus, because a disabled or hidden control
                 ' cannot take focus.
                 TextBox1.Enabled = True

@@ -1,0 +1,184 @@
+Imports System.Reflection
+
+''' <summary>
+''' Minigames 42 to 52, each started as a player starts it (title, unsaved new game, select tile,
+''' instructions, title screen) and played through the form's own handlers and ticks.
+''' </summary>
+Public Class Games42To52Tests
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    'a new game without a save slot, every act open, the game's echelon set, then into play
+    Private Shared Function Start(ByVal g As Form1.game, Optional ByVal echelon As Integer = 0) As Play
+        Dim p As New Play
+        p.Tick(60)
+        p.Key(Keys.Enter)
+        p.TickUntil(Form1.mode.LOADGAME)
+        p.Click(600, 10)
+        p.TickUntil(Form1.mode.SELECTSCREEN)
+        p.SetF("act", 7)
+        p.GetF("beat")(g) = echelon
+        p.Click(112 + 64 * (g Mod 9) + 32, 64 * (g \ 9) + 32)
+        p.TickUntil(Form1.mode.GAMEINST)
+        For i As Integer = 1 To 100
+            If p.Mode = Form1.mode.INGAME Then Exit For
+            p.Key(Keys.Enter)
+            p.Tick()
+        Next
+        Assert.Equal(Form1.mode.INGAME, p.Mode)
+        Return p
+    End Function
+
+    'back on the select screen: a win pays and counts an echelon, a loss neither
+    Private Shared Sub Ends(ByVal p As Play, ByVal won As Boolean, Optional ByVal echelon As Integer = 0)
+        Dim g As Integer = p.GetF("gameClicked")
+        p.TickUntil(Form1.mode.SELECTSCREEN, 1000)
+        Assert.Equal(echelon + If(won, 1, 0), p.GetF("beat")(g))
+        Assert.Equal(won, p.GetF("money") > 0)
+    End Sub
+
+    Private Shared Function Ctl(ByVal p As Play, ByVal name As String) As Object
+        Return GetType(Form1).GetProperty(name, Flags).GetValue(p.Form)
+    End Function
+
+    Private Shared Function Pos(ByVal p As Play, ByVal i As Integer) As Rectangle
+        Return p.GetF("pos")(i)
+    End Function
+
+    Private Shared Function Mid(ByVal r As Rectangle) As Point
+        Return New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2)
+    End Function
+
+    Private Shared Sub Mouse(ByVal p As Play, ByVal handler As String, ByVal at As Point, Optional ByVal button As MouseButtons = MouseButtons.Left)
+        p.Run("dalredor_" & handler, p.Form, New MouseEventArgs(button, 1, at.X, at.Y, 0))
+    End Sub
+
+    'types into the game's text box and presses Enter there
+    Private Shared Sub Answer(ByVal p As Play, ByVal text As String)
+        Dim box As TextBox = Ctl(p, "TextBox1")
+        box.Text = text
+        p.Run("TextBox1_KeyDown", box, New KeyEventArgs(Keys.Enter))
+    End Sub
+
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub XL2ClickTheLargest(ByVal right As Boolean)
+        Using p = Start(Form1.game.XL2)
+            Dim target As Rectangle = Pos(p, p.GetF("correctAns"))
+            Dim at As Point = Mid(target)
+            If Not right Then
+                For i As Integer = 0 To p.GetF("numCorrect") - 1
+                    If Not target.Contains(Pos(p, i).Location) Then at = Pos(p, i).Location : Exit For
+                Next
+            End If
+            p.Click(at.X, at.Y)
+            Ends(p, right)
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData(0)>
+    <InlineData(1)>
+    Public Sub P4CountTheLetters(ByVal missBy As Integer)
+        Using p = Start(Form1.game.P4)
+            While p.GetF("timeLeft") > 0
+                p.Tick()
+            End While
+            Answer(p, p.GetF("correctAns") + missBy * (p.GetF("required") + 1))
+            Ends(p, missBy = 0)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub P4PauseInTheWatchPhaseKeepsTheAnswerBoxShut()
+        Using p = Start(Form1.game.P4)
+            p.Key(Keys.Escape)
+            p.Key(Keys.Escape)
+            Assert.Equal(Form1.mode.INGAME, p.Mode)
+            Assert.False(CType(Ctl(p, "TextBox1"), TextBox).Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SlotsPullTheLeverUntilTheSpinsRunOut()
+        Using p = Start(Form1.game.SLOTS)
+            While p.Mode = Form1.mode.INGAME AndAlso Not p.GetF("wonGame")
+                p.Click(Mid(Pos(p, 8)).X, Mid(Pos(p, 8)).Y)
+                p.Tick(36)
+            End While
+            'at echelon 0 all ten spins miss only about once in a million games
+            Ends(p, True)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DishOutKnockOutTheTarget()
+        Using p = Start(Form1.game.DISHOUT)
+            For i As Integer = 1 To 2000
+                If p.GetF("wonGame") Then Exit For
+                p.Tick()
+                For j As Integer = 1 To 20
+                    If p.GetF("posExists")(j) AndAlso p.GetF("interm") = 0 Then
+                        Mouse(p, "MouseDown", Mid(Pos(p, j)))
+                        Mouse(p, "MouseMove", Mid(Pos(p, 0)))
+                        Mouse(p, "MouseUp", Mid(Pos(p, 0)))
+                    End If
+                Next
+            Next
+            Ends(p, True)
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData(Form1.game.DISHOUT)>
+    <InlineData(Form1.game.COLD2)>
+    <InlineData(Form1.game.SOUPEY)>
+    Public Sub OutOfTimeLoses(ByVal g As Form1.game)
+        Using p = Start(g)
+            While p.Mode = Form1.mode.INGAME
+                p.Run("oneSecondTimer_Tick", p.Form, EventArgs.Empty)
+                p.Tick()
+            End While
+            Ends(p, False)
+        End Using
+    End Sub
+
+    'walks the skull so one nose sits on one block, for two blocks, and keeps it there until it breaks
+    <Fact>
+    Public Sub Cold2BreakTheBlocksWithTheNoses()
+        For tries As Integer = 1 To 10
+            Using p = Start(Form1.game.COLD2)
+                Dim broken As Integer = 0
+                Do
+                    Dim s As Object() = p.GetF("stuff"), player As Rectangle = Pos(p, 0), move As Point, found As Boolean = False
+                    For i As Integer = 1 To s(0)
+                        For j As Integer = 11 To 10 + s(1)
+                            For mx As Integer = -player.X \ 25 To (724 - player.X) \ 25
+                                For my As Integer = -player.Y \ 25 To (480 - player.Y) \ 25
+                                    Dim nose As Rectangle = Pos(p, i)
+                                    nose.Offset(25 * mx, 25 * my)
+                                    If Not found AndAlso p.GetF("posID")(j) > 0 AndAlso nose.IntersectsWith(Pos(p, j)) Then move = New Point(mx, my) : found = True
+                                Next
+                            Next
+                        Next
+                    Next
+                    If Not found Then Exit Do
+                    Walk(p, If(move.X < 0, Keys.Left, Keys.Right), Math.Abs(move.X))
+                    Walk(p, If(move.Y < 0, Keys.Up, Keys.Down), Math.Abs(move.Y))
+                    While p.GetF("numCorrect") = broken
+                        p.Tick()
+                    End While
+                    broken = p.GetF("numCorrect")
+                Loop Until p.GetF("wonGame")
+                If p.GetF("wonGame") Then Ends(p, True) : Return
+            End Using
+        Next
+        Assert.True(False, "no layout in ten let two blocks be reached")
+    End Sub
+
+    Private Shared Sub Walk(ByVal p As Play, ByVal k As Keys, ByVal steps As Integer)
+        p.Run("dalredor_KeyDown", p.Form, New KeyEventArgs(k))
+        p.Tick(steps)
+        p.Run("dalredor_KeyUp", p.Form, New KeyEventArgs(k))
+    End Sub
+End Class
