@@ -596,7 +596,7 @@ Partial Public Class Form1
                         End If
                     Case game.SQUAREZIA
                         Dim collided As Boolean = False
-                        If (numCorrect > 0) AndAlso (interm = 0) AndAlso (Not wonGame) Then
+                        If (interm = 0) AndAlso (Not wonGame) Then
                             ' pos(1) to pos(numCorrect) are placed pieces, and the stuff(1)
                             ' obstacles start at pos(GAMEINTERVAL + 1).
                             For i As Integer = 1 To numCorrect

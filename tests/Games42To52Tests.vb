@@ -135,9 +135,8 @@ Public Class Games42To52Tests
     <InlineData(Form1.game.SOUPEY)>
     Public Sub OutOfTimeLoses(ByVal g As Form1.game)
         Using p = Start(g)
-            While p.Mode = Form1.mode.INGAME
+            While p.GetF("timeLeft") > 0
                 p.Run("oneSecondTimer_Tick", p.Form, EventArgs.Empty)
-                p.Tick()
             End While
             Ends(p, False)
         End Using
@@ -174,6 +173,118 @@ Public Class Games42To52Tests
             End Using
         Next
         Assert.True(False, "no layout in ten let two blocks be reached")
+    End Sub
+
+    'right-button charge to a full sip, then a left click on the can wherever it has jumped
+    <Fact>
+    Public Sub SoupeyDrinkTheSoup()
+        Using p = Start(Form1.game.SOUPEY)
+            While Not p.GetF("wonGame")
+                Mouse(p, "MouseDown", New Point(0, 0), MouseButtons.Right)
+                p.Tick(20)
+                Mouse(p, "MouseUp", New Point(0, 0), MouseButtons.Right)
+                p.Click(Mid(Pos(p, 0)).X, Mid(Pos(p, 0)).Y)
+            End While
+            Ends(p, True)
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub ZPictureNameThePicture(ByVal right As Boolean)
+        Using p = Start(Form1.game.ZPICTURE)
+            Dim box As ComboBox = Ctl(p, "ComboBox1")
+            Dim answer As String = p.GetF("correctString")
+            box.SelectedItem = If(right, answer, box.Items.Cast(Of String).First(Function(n) n <> answer))
+            Ends(p, right)
+        End Using
+    End Sub
+
+    'the total so far is what a player adds up from the tags of the landed objects
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub The316GameStopAt316(ByVal right As Boolean)
+        Using p = Start(Form1.game.THE316GAME)
+            While right AndAlso p.GetF("numCorrect") < 316 - p.GetF("required") \ 2
+                p.Tick()
+            End While
+            p.Key(Keys.Space)
+            Ends(p, right)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PictowordsNameThePictures()
+        Using p = Start(Form1.game.PICTOWORDS)
+            While Not p.GetF("wonGame")
+                Answer(p, p.GetF("correctPicto")(0))
+                p.Tick(20)
+            End While
+            Ends(p, True)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PictowordsWrongAnswersOnlyBuzzUntilTimeRunsOut()
+        Using p = Start(Form1.game.PICTOWORDS)
+            Answer(p, "not it")
+            Assert.Equal(0, p.GetF("numCorrect"))
+            Assert.Equal(0, p.GetF("interm"))
+            p.TickUntil(Form1.mode.SELECTSCREEN, 1000)
+            Ends(p, False)
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub NukeleleClickTheCalledString(ByVal right As Boolean)
+        Using p = Start(Form1.game.NUKELELE)
+            While p.Mode = Form1.mode.INGAME AndAlso Not p.GetF("wonGame")
+                Dim s As Object() = p.GetF("stuff"), id As Integer() = p.GetF("posID")
+                Dim hit As Integer = Enumerable.Range(0, 4).First(Function(i) (id(i) = s(0) OrElse id(i) = s(1)) = right)
+                p.Click(Mid(Pos(p, hit)).X, Mid(Pos(p, hit)).Y)
+                p.Tick()
+            End While
+            Ends(p, right)
+        End Using
+    End Sub
+
+    'each square goes to the first free spot, scanning rows from the top left
+    <Fact>
+    Public Sub SquareziaFillTheFloor()
+        For tries As Integer = 1 To 10
+            Using p = Start(Form1.game.SQUAREZIA)
+                While Not p.GetF("wonGame")
+                    Dim side As Integer = Pos(p, 0).Width, spot As Rectangle = Rectangle.Empty
+                    For y As Integer = 0 To 600 - side Step 8
+                        For x As Integer = 0 To 800 - side Step 8
+                            Dim r As New Rectangle(x, y, side + 1, side + 1)
+                            If spot.IsEmpty AndAlso Enumerable.Range(1, p.GetF("numCorrect")).All(Function(i) Not Pos(p, i).IntersectsWith(r)) Then spot = r
+                        Next
+                    Next
+                    If spot.IsEmpty Then Exit While
+                    p.Click(spot.X + side \ 2 + 1, spot.Y + side \ 2 + 1)
+                End While
+                If p.GetF("wonGame") Then Ends(p, True) : Return
+            End Using
+        Next
+        Assert.True(False, "no deal in ten could be packed")
+    End Sub
+
+    'echelon 0: the second square dropped on the first; echelon 1: the first square dropped on an obstacle
+    <Theory>
+    <InlineData(0, 1)>
+    <InlineData(1, 101)>
+    Public Sub SquareziaOverlapLoses(ByVal echelon As Integer, ByVal onto As Integer)
+        Using p = Start(Form1.game.SQUAREZIA, echelon)
+            If echelon = 0 Then p.Click(100, 100)
+            p.Click(Mid(Pos(p, onto)).X, Mid(Pos(p, onto)).Y)
+            Assert.Equal(1, p.GetF("interm"))
+            Ends(p, False, echelon)
+        End Using
     End Sub
 
     Private Shared Sub Walk(ByVal p As Play, ByVal k As Keys, ByVal steps As Integer)
