@@ -59,6 +59,24 @@ Public Class Games42To52Tests
         p.Run("TextBox1_KeyDown", box, New KeyEventArgs(Keys.Enter))
     End Sub
 
+    'what the player must hit or watch is painted over the background
+    <Theory>
+    <InlineData(Form1.game.SLOTS, 8)>
+    <InlineData(Form1.game.DISHOUT, 0)>
+    <InlineData(Form1.game.COLD2, 0)>
+    <InlineData(Form1.game.SOUPEY, 0)>
+    <InlineData(Form1.game.ZPICTURE, 10)>
+    <InlineData(Form1.game.PICTOWORDS, 0)>
+    <InlineData(Form1.game.NUKELELE, 0)>
+    <InlineData(Form1.game.SQUAREZIA, 0)>
+    Public Sub PaintsWhatThePlayerHits(ByVal g As Form1.game, ByVal i As Integer)
+        Using p = Start(g)
+            p.Tick()
+            Dim c As Point = Mid(Pos(p, i))
+            Assert.NotEqual(CType(p.GetF("BGBmp"), Bitmap).GetPixel(c.X, c.Y), CType(p.GetF("Backbuffer"), Bitmap).GetPixel(c.X, c.Y))
+        End Using
+    End Sub
+
     <Theory>
     <InlineData(True)>
     <InlineData(False)>
