@@ -1044,9 +1044,9 @@ Partial Public Class Form1
                                     stuff(5) = -(timeLeft / 10)
                                     interm += 1
                                 End If
-                            ' Right button: a single click answers commands 1, 3, 4 and 6. So 1
-                            ' takes either single click, 4 takes a right single or a left double,
-                            ' and 5 needs the left double.
+                            ' Right button: a single click answers commands 1 and 3, and a double
+                            ' click answers 4 and 6. So 1 takes either single click, 4 either
+                            ' double click, and 5 needs the left double.
                             Case MouseButtons.Right
                                 If e.Clicks = 1 AndAlso (correctAns = 1 OrElse correctAns = 3) Then 'added 2/24/08
                                     If stuff(3) > 0 Then
@@ -1064,7 +1064,7 @@ Partial Public Class Form1
                                         interm += 1
                                     End If
                                 End If
-                                If e.Clicks = 1 AndAlso (correctAns = 4 OrElse correctAns = 6) Then 'added 2/24/08
+                                If e.Clicks = 2 AndAlso (correctAns = 4 OrElse correctAns = 6) Then 'added 2/24/08
                                     If stuff(3) > 0 Then
                                         playSFX("correct.mp3")
                                         stuff(4) += (timeLeft / 10)
@@ -1072,7 +1072,7 @@ Partial Public Class Form1
                                         interm += 1
                                     End If
                                 End If
-                                If e.Clicks = 1 AndAlso (correctAns = 4 OrElse correctAns = 6) Then 'added 2/24/08
+                                If e.Clicks = 2 AndAlso (correctAns = 4 OrElse correctAns = 6) Then 'added 2/24/08
                                     If stuff(3) = 0 Then
                                         playSFX("wrong.mp3", 3)
                                         stuff(4) -= (timeLeft / 10)

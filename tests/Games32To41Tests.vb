@@ -234,6 +234,24 @@ Public Class Games32To41Tests
     End Sub
 
     <Fact>
+    Public Sub SimonSezTakesOnlyADoubleRightClickForATwoClick()
+        ' commands 4 ("2-click") and 6 ("2-right-click") come from echelon 2; a game that ends
+        ' before one comes up is started again
+        Do
+            Using p = Start(Form1.game.SIMONSEZ, 2)
+                TickTill(p, Function() p.Mode <> Form1.mode.INGAME OrElse (p.GetF("interm") = 0 AndAlso p.GetF("correctAns") Mod 2 = 0 AndAlso p.GetF("correctAns") >= 4), 3000)
+                If p.Mode = Form1.mode.INGAME Then
+                    p.Click(400, 300, MouseButtons.Right)
+                    Assert.Equal(0, p.GetF("interm"))
+                    p.Run("dalredor_MouseDown", p.Form, New MouseEventArgs(MouseButtons.Right, 2, 400, 300, 0))
+                    Assert.Equal(1, p.GetF("interm"))
+                    Return
+                End If
+            End Using
+        Loop
+    End Sub
+
+    <Fact>
     Public Sub RpsWinsOnTheTellAndLosesAgainstIt()
         For Each play As Boolean In {True, False}
             Using p = Start(Form1.game.RPS)
