@@ -21,7 +21,7 @@ Partial Public Class Form1
                 ' The avatar flashes red for the 2 ticks after a hit; pos(1) shows the last cue
                 ' heard, since a click scores only after "2" and before "face".
                 draw3DRect(Pens.Black, IIf(stuff(6) > 0, Color.Red, Color.PeachPuff), IIf(stuff(6) > 0, Color.DarkRed, Color.SandyBrown), pos(0), 20)
-                GFX.DrawString(Choose(CInt(stuff(5)) + 1, "but", "2", "face"), timeScoreFont, IIf(stuff(5) = 1, Brushes.DarkOrange, Brushes.Gray), New RectangleF(pos(1).X, pos(1).Y, pos(1).Width, pos(1).Height), centered)
+                GFX.DrawString(Choose(CInt(stuff(5)) + 1, "but", "2", "face"), timeScoreFont, IIf(stuff(5) = 1, Brushes.DarkOrange, Brushes.SteelBlue), New RectangleF(pos(1).X, pos(1).Y, pos(1).Width, pos(1).Height), centered)
                 drawScore(numCorrect & "/" & required)
 
             Case game.FALLINGBLOX
