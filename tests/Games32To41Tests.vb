@@ -42,6 +42,18 @@ Public Class Games32To41Tests
         Assert.False(p.GetF("wonGame"))
     End Sub
 
+    'plays game g to a win and then to a loss, a turn at a time, until each game ends
+    Private Shared Sub PlayBothWays(ByVal g As Form1.game, ByVal turn As Action(Of Play, Boolean))
+        For Each play As Boolean In {True, False}
+            Using p = Start(g)
+                Do While p.Mode = Form1.mode.INGAME AndAlso Not p.GetF("wonGame")
+                    turn(p, play)
+                Loop
+                If play Then Won(p) Else Lost(p)
+            End Using
+        Next
+    End Sub
+
     Private Shared Function Stuff(ByVal p As Play, ByVal i As Integer) As Integer
         Return CInt(p.GetF("stuff")(i))
     End Function
@@ -129,16 +141,11 @@ Public Class Games32To41Tests
 
     <Fact>
     Public Sub Mo1WinsOnHappinessAndLosesWithout()
-        For Each play As Boolean In {True, False}
-            Using p = Start(Form1.game.MO1)
-                Do While p.Mode = Form1.mode.INGAME AndAlso Not p.GetF("wonGame")
-                    If play AndAlso Mo1Pick(p) >= 0 Then ClickIn(p, Pos(p, Mo1Pick(p)))
-                    p.Tick(4)
-                    p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty)
-                Loop
-                If play Then Won(p) Else Lost(p)
-            End Using
-        Next
+        PlayBothWays(Form1.game.MO1, Sub(p, play)
+            If play AndAlso Mo1Pick(p) >= 0 Then ClickIn(p, Pos(p, Mo1Pick(p)))
+            p.Tick(4)
+            p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty)
+        End Sub)
     End Sub
 
     <Fact>
@@ -220,17 +227,12 @@ Public Class Games32To41Tests
 
     <Fact>
     Public Sub SimonSezWinsObeyingAndLosesIdle()
-        For Each play As Boolean In {True, False}
-            Using p = Start(Form1.game.SIMONSEZ)
-                Do While p.Mode = Form1.mode.INGAME AndAlso Not p.GetF("wonGame")
-                    ' below echelon 2 every command counts: 1 is any click, 2 a left one, 3 a right one
-                    If play Then ClickIn(p, New Rectangle(400, 300, 1, 1), IIf(p.GetF("correctAns") = 3, MouseButtons.Right, MouseButtons.Left))
-                    TickTill(p, Function() p.GetF("interm") > 0, 200)
-                    TickTill(p, Function() p.GetF("interm") = 0, 30)
-                Loop
-                If play Then Won(p) Else Lost(p)
-            End Using
-        Next
+        PlayBothWays(Form1.game.SIMONSEZ, Sub(p, play)
+            ' below echelon 2 every command counts: 1 is any click, 2 a left one, 3 a right one
+            If play Then ClickIn(p, New Rectangle(400, 300, 1, 1), IIf(p.GetF("correctAns") = 3, MouseButtons.Right, MouseButtons.Left))
+            TickTill(p, Function() p.GetF("interm") > 0, 200)
+            TickTill(p, Function() p.GetF("interm") = 0, 30)
+        End Sub)
     End Sub
 
     <Fact>
@@ -253,18 +255,13 @@ Public Class Games32To41Tests
 
     <Fact>
     Public Sub RpsWinsOnTheTellAndLosesAgainstIt()
-        For Each play As Boolean In {True, False}
-            Using p = Start(Form1.game.RPS)
-                Do While p.Mode = Form1.mode.INGAME AndAlso Not p.GetF("wonGame")
-                    ' the tell shows the CPU's move; (cpu Mod 3) is the button that beats it
-                    TickTill(p, Function() Stuff(p, 6) = 1)
-                    ClickIn(p, Pos(p, (p.GetF("correctAns") + IIf(play, 0, 1)) Mod 3))
-                    TickTill(p, Function() p.GetF("interm") > 0)
-                    TickTill(p, Function() p.GetF("interm") = 0)
-                Loop
-                If play Then Won(p) Else Lost(p)
-            End Using
-        Next
+        PlayBothWays(Form1.game.RPS, Sub(p, play)
+            ' the tell shows the CPU's move; (cpu Mod 3) is the button that beats it
+            TickTill(p, Function() Stuff(p, 6) = 1)
+            ClickIn(p, Pos(p, (p.GetF("correctAns") + IIf(play, 0, 1)) Mod 3))
+            TickTill(p, Function() p.GetF("interm") > 0)
+            TickTill(p, Function() p.GetF("interm") = 0)
+        End Sub)
     End Sub
 
     <Fact>
