@@ -45,7 +45,7 @@ Partial Public Class Form1
                 RoundRectFill(Brushes.Beige, pos(11).X, pos(11).Y, pos(11).Width, pos(11).Height, 10)
                 GFX.DrawImageUnscaled(HUDBmp(8), pos(11).X + 16, pos(11).Y + (pos(11).Height - HUDBmp(8).Height) \ 2)
                 For i As Integer = 0 To 5
-                    ' Cards 0 to 4 are the hand (0 is an empty slot); card 5 is the target stuff(11).
+                    ' Cards 0 to 4 are the hand (a value of 0 is an empty slot); card 5 is the target stuff(11).
                     Dim card As Rectangle = IIf(i < 5, pos(i Mod 5), New Rectangle(pos(11).Right - 87, pos(11).Y, 71, 96))
                     Dim c As Integer = IIf(i < 5, stuff(i Mod 5), stuff(11))
                     If c > 0 Then
@@ -109,7 +109,9 @@ Partial Public Class Form1
 
             Case game.SIMONSEZ
                 GFX.DrawImage(miscBmp, pos(0), New Rectangle(42, 491, 81, 85), GraphicsUnit.Pixel)
-                RoundRectFill(New SolidBrush(someColor1), pos(1).X, pos(1).Y, pos(1).Width, pos(1).Height, 16)
+                Dim bubble As New SolidBrush(someColor1)
+                RoundRectFill(bubble, pos(1).X, pos(1).Y, pos(1).Width, pos(1).Height, 16)
+                bubble.Dispose()
                 RoundRect(Pens.White, pos(1).X, pos(1).Y, pos(1).Width, pos(1).Height, 16)
                 GFX.DrawImageUnscaled(HUDBmp(8), pos(1).X + (pos(1).Width - HUDBmp(8).Width) \ 2, pos(1).Y + (pos(1).Height - HUDBmp(8).Height) \ 2)
                 ' The points this round gained or lost.
@@ -131,7 +133,7 @@ Partial Public Class Form1
                 If interm = 0 Then
                     GFX.DrawImage(miscBmp, pos(7), rps(0), GraphicsUnit.Pixel)
                     GFX.DrawImage(miscBmp, pos(6), rps(0), GraphicsUnit.Pixel)
-                    GFX.DrawString(Math.Min(CInt(stuff(4)) \ 10 + 1, 3), New Font("Arial", 48, FontStyle.Bold), Brushes.DarkOrange, New RectangleF(pos(4).X, pos(4).Y, pos(4).Width, pos(4).Height), centered)
+                    GFX.DrawString(Math.Min((CInt(stuff(4)) - 1) \ 10 + 1, 3), New Font("Arial", 48, FontStyle.Bold), Brushes.DarkOrange, New RectangleF(pos(4).X, pos(4).Y, pos(4).Width, pos(4).Height), centered)
                 Else
                     GFX.DrawImage(miscBmp, pos(7), rps(correctAns - 1), GraphicsUnit.Pixel)
                     If yourAns > 0 Then GFX.DrawImage(miscBmp, pos(6), rps(yourAns - 1), GraphicsUnit.Pixel)
