@@ -1551,6 +1551,7 @@ Partial Public Class Form1
                         If pos(0).IntersectsWith(New Rectangle(Cursor.Position.X - Me.Left, Cursor.Position.Y - Me.Top - 20, 1, 1)) Then
                             playSFX("wrong.mp3", 3)
                             exitGame(False, 0, 0)
+                            Exit Select   'a lost game is over: no move, win or second exit this tick
                         End If
                     End If
 
@@ -1586,6 +1587,7 @@ Partial Public Class Form1
                             numCorrect += 1
                             If numCorrect >= required Then
                                 exitGame(True, 0, 0) 'You win the game!
+                                Exit Select   'no cursor check after the win
                             End If
                         End If
                     End If

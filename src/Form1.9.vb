@@ -581,8 +581,12 @@ Partial Public Class Form1
                         If stuff(1) Mod 90 = 0 Then stuff(1) -= 1
                         correctAns = Convert.ToInt32(stuff(0) * Tan(stuff(1) * (PI / 180)))
                     Case 7
+                        ' Like tan and cot, csc and sec have no finite value at some multiples of
+                        ' 90 (csc at 180, sec at 90 and 270), so those are nudged down one degree.
+                        If stuff(1) Mod 90 = 0 Then stuff(1) -= 1
                         correctAns = Convert.ToInt32(stuff(0) * 1 / Sin(stuff(1) * (PI / 180)))
                     Case 8
+                        If stuff(1) Mod 90 = 0 Then stuff(1) -= 1
                         correctAns = Convert.ToInt32(stuff(0) * 1 / Cos(stuff(1) * (PI / 180)))
                     Case 9
                         ' Cotangent is infinite at 0, 180 and so on; the same nudge turns 180 into
