@@ -76,14 +76,15 @@ Partial Public Class Form1
                 Next
                 If stuff(3) = 1 AndAlso interm = 0 Then GFX.DrawImageUnscaled(HUDBmp(6), pos(3).X, pos(3).Y)
                 If interm = 0 AndAlso stuff(4) > 0 Then GFX.DrawString(IIf(stuff(4) < 11, "1", IIf(stuff(4) < 21, "2", "3")), New Font("Arial", 48, FontStyle.Bold), Brushes.DarkOrange, New RectangleF(pos(4).X, pos(4).Y, pos(4).Width, pos(4).Height), centered)
-                ' The CPU's tell, once his waiting time is over.
-                If stuff(6) = 1 AndAlso interm = 0 Then
-                    RoundRectFill(Brushes.White, pos(5).X - 200, pos(5).Y + 4, 448, 40, 8)
-                    GFX.DrawString(rpsHint(correctAns, stuff(25)), New Font("Arial", 12, FontStyle.Italic), Brushes.Black, New RectangleF(pos(5).X - 200, pos(5).Y + 4, 448, 40), centered)
-                End If
                 ' The hands shake while the round runs and show both moves in the intermission.
                 drawRPSMove(IIf(interm = 0, RPS_ROCK, yourAns), pos(6))
                 drawRPSMove(IIf(interm = 0, RPS_ROCK, correctAns), pos(7))
+                ' The CPU's tell, once his waiting time is over.
+                If stuff(6) = 1 AndAlso interm = 0 Then
+                    GFX.FillEllipse(Brushes.White, pos(5))
+                    RoundRectFill(Brushes.White, pos(5).X - 344, pos(5).Y + 24, 368, 40, 8)
+                    GFX.DrawString(rpsHint(correctAns, stuff(25)), New Font("Arial", 12, FontStyle.Italic), Brushes.Black, New RectangleF(pos(5).X - 344, pos(5).Y + 24, 368, 40), centered)
+                End If
                 GFX.DrawString(stuff(0), New Font("Verdana", 36, FontStyle.Bold), Brushes.Blue, New RectangleF(pos(10).X, pos(10).Y + 40, pos(10).Width, 64), centered)
                 GFX.DrawString(stuff(1), New Font("Verdana", 36, FontStyle.Bold), Brushes.Red, New RectangleF(pos(11).X, pos(11).Y + 40, pos(11).Width, 64), centered)
                 GFX.DrawString("Round " & numCorrect, timeScoreFont18, Brushes.Black, New RectangleF(pos(25).X, pos(25).Y, pos(25).Width, pos(25).Height), centered)
@@ -137,7 +138,7 @@ Partial Public Class Form1
                     If posExists(i) Then drawObj(posID(i), pos(i))
                 Next
                 GFX.DrawString(numCorrect & "/" & required, timeScoreFont18, Brushes.Black, New RectangleF(pos(101).X, pos(101).Y, 90, pos(101).Height), alignLeft)
-                GFX.DrawString(correctAns, timeScoreFont, Brushes.Black, New RectangleF(pos(102).X + 136, 32, 160, 40), alignLeft)
+                GFX.DrawString(correctAns, timeScoreFont, Brushes.Black, New RectangleF(pos(102).X, 28, 160, 40), alignLeft)
 
             Case game.MZ2K5
 
