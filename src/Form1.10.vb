@@ -54,13 +54,16 @@ Partial Public Class Form1
     End Sub
 
     Private Sub pauseGame()
+        ' Tag keeps whether the box was open, for resumeGame to give back only an open box.
         Select Case gameClicked
             Case game.ZPICTURE, game.MI1
+                ComboBox1.Tag = ComboBox1.Visible
                 ComboBox1.Hide()
                 ComboBox1.Enabled = False
             Case game.AUDIOWORDS, game.BROKENVISAGE, game.UNSCRAMBLE, game.P4, game.BRAINMASHER, game.IN2IT, _
                     game.THEELEMENTZ, game.FINALFORTUNE, game.QUICKQUIZ, game.PHONOREVERSI, _
                     game.LETTER1, game.PICTOWORDS, game.BLOBCHUNK, game.DEL33T
+                TextBox1.Tag = TextBox1.Visible
                 TextBox1.Hide()
                 TextBox1.Enabled = False
             Case game.SCISSORS61, game.SWATMAN, game.CHOPTREE, game.NUQULAR 'mouse-aiming games
@@ -76,17 +79,20 @@ Partial Public Class Form1
     Private Sub resumeGame()
         Select Case gameClicked
             Case game.ZPICTURE, game.MI1
-                ComboBox1.Hide()
-                ComboBox1.Enabled = False
+                ComboBox1.Enabled = ComboBox1.Tag
+                ComboBox1.Visible = ComboBox1.Tag
             Case game.AUDIOWORDS, game.BROKENVISAGE, game.UNSCRAMBLE, game.P4, game.BRAINMASHER, game.IN2IT, _
                     game.THEELEMENTZ, game.FINALFORTUNE, game.QUICKQUIZ, game.PHONOREVERSI, _
                     game.LETTER1, game.PICTOWORDS, game.BLOBCHUNK, game.DEL33T
                 ' The box is enabled and shown before Focus, because a disabled or hidden control
-                ' cannot take focus.
-                TextBox1.Enabled = True
-                TextBox1.Show()
-                TextBox1.SelectAll()
-                TextBox1.Focus()
+                ' cannot take focus. A box that was closed (an answer being judged, a watch or
+                ' listen phase) stays closed, or its last answer could be entered again.
+                If TextBox1.Tag Then
+                    TextBox1.Enabled = True
+                    TextBox1.Show()
+                    TextBox1.SelectAll()
+                    TextBox1.Focus()
+                End If
             Case game.SCISSORS61, game.SWATMAN, game.CHOPTREE, game.NUQULAR  'mouse-aiming games
                 Cursor.Hide()
         End Select

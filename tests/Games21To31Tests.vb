@@ -270,6 +270,22 @@ Public Class Games21To31Tests
         Next
     End Sub
 
+    'a pause gives back the answer box or list only if it was open: not the box of a word being
+    'judged (it could be entered again), but MI1's open list
+    <Fact>
+    Public Sub PauseGivesBackOnlyAnOpenBox()
+        Using p = Start(Form1.game.UNSCRAMBLE)
+            Answer(p, p.GetF("correctString"))
+            p.Key(Keys.Escape) : p.Key(Keys.Escape)
+            Assert.Equal(Form1.mode.INGAME, p.Mode)
+            Assert.False(p.Form.Controls("TextBox1").Visible)
+        End Using
+        Using p = Start(Form1.game.MI1)
+            p.Key(Keys.Escape) : p.Key(Keys.Escape)
+            Assert.True(p.Form.Controls("ComboBox1").Visible)
+        End Using
+    End Sub
+
     'MZ2K5's last act: answer every question with its key until time is up, page through Aswan's
     'closing talk; the win screen then leads to the ending
     <Fact>
