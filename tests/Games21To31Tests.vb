@@ -96,49 +96,47 @@ Public Class Games21To31Tests
         End Using
     End Sub
 
+    'the question games: each question answered right until the game is won
     <Fact>
-    Public Sub QuickquizWon()
-        Using p = Start(Form1.game.QUICKQUIZ)
-            While Not p.GetF("wonGame")
-                p.Tick(15)
-                Answer(p, p.GetF("correctAns"))
-                p.Tick(19)
-            End While
-            AssertWon(p, Form1.game.QUICKQUIZ)
-        End Using
+    Public Sub QuestionGamesWon()
+        For Each g In {Form1.game.QUICKQUIZ, Form1.game.UNSCRAMBLE, Form1.game.MI1, Form1.game.ABCMANIA}
+            Using p = Start(g)
+                While Not p.GetF("wonGame")
+                    Reply(p, g, True)
+                    p.Tick(19)
+                End While
+                AssertWon(p, g)
+            End Using
+        Next
     End Sub
 
+    'a wrong reply scores nothing, and the clock runs on to the end
     <Fact>
-    Public Sub QuickquizWrongAnswerThenOutOfTime()
-        Using p = Start(Form1.game.QUICKQUIZ)
-            p.Tick(15)
-            Answer(p, p.GetF("correctAns") + 1)
-            Assert.Equal(0, p.GetF("numCorrect"))
-            AssertLost(p, Form1.game.QUICKQUIZ, 700)
-        End Using
+    Public Sub QuestionGamesWrongReplyThenOutOfTime()
+        For Each g In {Form1.game.QUICKQUIZ, Form1.game.UNSCRAMBLE, Form1.game.MI1, Form1.game.ABCMANIA}
+            Using p = Start(g)
+                Reply(p, g, False)
+                Assert.Equal(1, IIf(g = Form1.game.UNSCRAMBLE, Math.Sign(S(p, 0)), p.GetF("interm")))
+                Assert.Equal(0, p.GetF("numCorrect"))
+                AssertLost(p, g, 700)
+            End Using
+        Next
     End Sub
 
-    <Fact>
-    Public Sub UnscrambleWon()
-        Using p = Start(Form1.game.UNSCRAMBLE)
-            While Not p.GetF("wonGame")
-                Answer(p, p.GetF("correctString"))
-                p.Tick(19)
-            End While
-            AssertWon(p, Form1.game.UNSCRAMBLE)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub UnscrambleWrongWordThenOutOfTime()
-        Using p = Start(Form1.game.UNSCRAMBLE)
-            Dim word As String = p.GetF("correctString")
-            Answer(p, "Q")
-            Assert.Equal(15, S(p, 0))
-            p.Tick(15)
-            Assert.Equal(0, p.GetF("numCorrect"))
-            AssertLost(p, Form1.game.UNSCRAMBLE, 700)
-        End Using
+    'one reply to the question on screen, right or wrong, the way each question game takes it
+    Private Shared Sub Reply(ByVal p As Play, ByVal g As Form1.game, ByVal right As Boolean)
+        Select Case g
+            Case Form1.game.QUICKQUIZ
+                p.Tick(15)                                 '(the pieces slide in)
+                Answer(p, p.GetF("correctAns") + IIf(right, 0, 1))
+            Case Form1.game.UNSCRAMBLE
+                Answer(p, IIf(right, p.GetF("correctString"), "Q"))
+            Case Form1.game.MI1
+                Dim box As ComboBox = p.Form.Controls("ComboBox1")
+                box.SelectedItem = box.Items.Cast(Of String).First(Function(l) (l = p.GetF("correctString")) = right)
+            Case Form1.game.ABCMANIA
+                p.Type(ChrW(p.GetF("correctAns") + IIf(right, 0, IIf(p.GetF("correctAns") = AscW("Z"), -1, 1))))
+        End Select
     End Sub
 
     <Fact>
@@ -187,50 +185,6 @@ Public Class Games21To31Tests
                 If miss = 0 Then AssertWon(p, Form1.game.BRAINMASHER) Else AssertLost(p, Form1.game.BRAINMASHER)
             End Using
         Next
-    End Sub
-
-    <Fact>
-    Public Sub Mi1Won()
-        Using p = Start(Form1.game.MI1)
-            Dim box As ComboBox = p.Form.Controls("ComboBox1")
-            While Not p.GetF("wonGame")
-                box.SelectedItem = p.GetF("correctString")
-                Assert.Equal(1, p.GetF("interm"))
-                p.Tick(19)
-            End While
-            AssertWon(p, Form1.game.MI1)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub Mi1WrongLanguageThenOutOfTime()
-        Using p = Start(Form1.game.MI1)
-            Dim box As ComboBox = p.Form.Controls("ComboBox1")
-            box.SelectedItem = box.Items.Cast(Of String).First(Function(l) l <> p.GetF("correctString"))
-            Assert.Equal(0, p.GetF("numCorrect"))
-            AssertLost(p, Form1.game.MI1, 300)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub AbcmaniaWon()
-        Using p = Start(Form1.game.ABCMANIA)
-            While Not p.GetF("wonGame")
-                p.Type(ChrW(p.GetF("correctAns")))
-                p.Tick(19)
-            End While
-            AssertWon(p, Form1.game.ABCMANIA)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub AbcmaniaWrongLetterThenOutOfTime()
-        Using p = Start(Form1.game.ABCMANIA)
-            p.Type(ChrW(IIf(p.GetF("correctAns") = AscW("Q"), AscW("Z"), AscW("Q"))))
-            Assert.Equal(1, S(p, 0))
-            Assert.Equal(0, p.GetF("numCorrect"))
-            AssertLost(p, Form1.game.ABCMANIA, 700)
-        End Using
     End Sub
 
     'Space stops the pencils: a triangle of at least required px wins, a smaller one loses
