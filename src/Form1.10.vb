@@ -54,16 +54,14 @@ Partial Public Class Form1
     End Sub
 
     Private Sub pauseGame()
-        ' Tag keeps whether the box was open, for resumeGame to give back only an open box.
         Select Case gameClicked
             Case game.ZPICTURE, game.MI1
-                ComboBox1.Tag = ComboBox1.Visible
                 ComboBox1.Hide()
                 ComboBox1.Enabled = False
             Case game.AUDIOWORDS, game.BROKENVISAGE, game.UNSCRAMBLE, game.P4, game.BRAINMASHER, game.IN2IT, _
                     game.THEELEMENTZ, game.FINALFORTUNE, game.QUICKQUIZ, game.PHONOREVERSI, _
                     game.LETTER1, game.PICTOWORDS, game.BLOBCHUNK, game.DEL33T
-                TextBox1.Tag = TextBox1.Visible
+                TextBox1.Tag = TextBox1.Visible   'whether resumeGame gives the box back
                 TextBox1.Hide()
                 TextBox1.Enabled = False
             Case game.SCISSORS61, game.SWATMAN, game.CHOPTREE, game.NUQULAR 'mouse-aiming games
@@ -79,8 +77,8 @@ Partial Public Class Form1
     Private Sub resumeGame()
         Select Case gameClicked
             Case game.ZPICTURE, game.MI1
-                ComboBox1.Enabled = ComboBox1.Tag
-                ComboBox1.Visible = ComboBox1.Tag
+                ComboBox1.Enabled = True
+                ComboBox1.Show()
             Case game.AUDIOWORDS, game.BROKENVISAGE, game.UNSCRAMBLE, game.P4, game.BRAINMASHER, game.IN2IT, _
                     game.THEELEMENTZ, game.FINALFORTUNE, game.QUICKQUIZ, game.PHONOREVERSI, _
                     game.LETTER1, game.PICTOWORDS, game.BLOBCHUNK, game.DEL33T
