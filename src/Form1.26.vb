@@ -33,7 +33,7 @@ Partial Public Class Form1
                 drawBmpIn(HUDBmp(7), pos(13))
                 drawBmpIn(HUDBmp(8), pos(12))
                 If interm = 0 AndAlso stuff(3) = 0 Then GFX.DrawString("Answer:", instFont, Brushes.Black, New RectangleF(pos(2).X, pos(2).Y, pos(2).Width, pos(2).Height), alignRight)
-                If interm > 0 Then drawVerdict(pos(6), yourAns = correctAns, "You: " & yourAns & vbCrLf & "Answer: " & correctAns)
+                If interm > 0 Then drawReply(pos(6), yourAns = correctAns, "You: " & yourAns & vbCrLf & "Answer: " & correctAns)
                 drawTime(pos(10))
                 drawScore(numCorrect & " / " & required)
 
@@ -61,7 +61,7 @@ Partial Public Class Form1
                 ElseIf interm = 0 Then
                     drawBmpIn(HUDBmp(6), New Rectangle(0, 96, 800, 48))
                 Else
-                    drawVerdict(New Rectangle(256, 200, 288, 120), Math.Abs(yourAns - correctAns) <= required, "You: " & yourAns & vbCrLf & "There were: " & correctAns)
+                    drawReply(New Rectangle(256, 200, 288, 120), Math.Abs(yourAns - correctAns) <= required, "You: " & yourAns & vbCrLf & "There were: " & correctAns)
                 End If
 
             Case game.RPS7
@@ -97,12 +97,12 @@ Partial Public Class Form1
                 drawBmpIn(IIf(stuff(3) <> -1, HUDBmp(8), HUDBmp(6)), pos(0))
                 GFX.DrawString(numCorrect & " / " & required, timeScoreFont18, Brushes.White, New RectangleF(pos(0).X, pos(0).Bottom - 40, pos(0).Width, 32), centered)
                 If stuff(3) = -1 Then drawTime(pos(1))
-                If interm > 0 Then drawVerdict(pos(2), yourAns = correctAns, "You: " & yourAns & vbCrLf & "Sum: " & correctAns)
+                If interm > 0 Then drawReply(pos(2), yourAns = correctAns, "You: " & yourAns & vbCrLf & "Sum: " & correctAns)
 
             Case game.MI1
 
                 drawBmpIn(HUDBmp(8), pos(0))
-                If interm > 0 Then drawVerdict(pos(102), String.Compare(yourString, correctString, True) = 0, correctString)
+                If interm > 0 Then drawReply(pos(102), String.Compare(yourString, correctString, True) = 0, correctString)
                 drawTime(pos(101))
                 drawScore(numCorrect & " / " & required)
 
@@ -111,7 +111,7 @@ Partial Public Class Form1
                 drawBmpIn(HUDBmp(8), pos(2))
                 If interm = 0 Then GFX.DrawString("Type the missing first letter!", instFont, Brushes.Black, New RectangleF(pos(3).X, pos(3).Y, pos(3).Width, pos(3).Height), centered)
                 ' stuff(0) is 0 for a right key and 1 for a wrong one.
-                If interm > 0 Then drawVerdict(pos(6), stuff(0) = 0, ChrW(correctAns) & scrambled.Substring(1))
+                If interm > 0 Then drawReply(pos(6), stuff(0) = 0, ChrW(correctAns) & scrambled.Substring(1))
                 drawTime(pos(10))
                 drawScore(numCorrect & " / " & required)
 
@@ -173,8 +173,8 @@ Partial Public Class Form1
                     GFX.DrawString(stuff(1) & " / " & required, New Font("Arial", 14, FontStyle.Bold), Brushes.Black, New RectangleF(pos(10).X, pos(10).Y, pos(10).Width + 8, pos(10).Height), alignRight)
                     GFX.DrawString(numCorrect, timeScoreFont18, Brushes.Black, New RectangleF(pos(9).X, pos(9).Y + 16, pos(9).Width, 32), centered)
                     GFX.DrawString(timeLeft \ 10, timeScoreFont, Brushes.White, New RectangleF(pos(7).X, pos(7).Y, pos(7).Width, pos(7).Height + 8), alignRight)
-                    If interm > 0 Then drawVerdict(pos(17), True, "+" & stuff(2) & " EP")
-                    If stuff(0) > 0 Then drawVerdict(pos(18), False, "-" & stuff(2) & " EP")
+                    If interm > 0 Then drawReply(pos(17), True, "+" & stuff(2) & " EP")
+                    If stuff(0) > 0 Then drawReply(pos(18), False, "-" & stuff(2) & " EP")
                     If stuff(13) > 0 Then
                         draw3DRect(Pens.White, Color.Orange, Color.DarkRed, pos(22), 8)
                         GFX.DrawString("Time's up!", New Font("Arial", 16, FontStyle.Bold), Brushes.White, New RectangleF(pos(22).X, pos(22).Y, pos(22).Width, pos(22).Height), centered)
@@ -209,23 +209,13 @@ Partial Public Class Form1
         If wonGame Then drawWinScreen()
     End Sub
 
-    'the value beside the "Time:" label of initTemplate(1), in tenths of a second; box is the game's time box
-    Private Sub drawTime(ByVal box As Rectangle)
-        GFX.DrawString((timeLeft / 10).ToString("0.0"), timeScoreFont, Brushes.Black, New RectangleF(box.X + 80, box.Y + 4, 80, 40), alignLeft)
-    End Sub
-
-    'the value beside the "Score:" label of initTemplate(2)
-    Private Sub drawScore(ByVal value As String)
-        GFX.DrawString(value, timeScoreFont, Brushes.Black, New RectangleF(568, 4, 224, 40), alignLeft)
-    End Sub
-
     'a prepared text bitmap (HUDBmp) centred in box
     Private Sub drawBmpIn(ByVal bmp As Bitmap, ByVal box As Rectangle)
         GFX.DrawImageUnscaled(bmp, box.X + (box.Width - bmp.Width) \ 2, box.Y + (box.Height - bmp.Height) \ 2)
     End Sub
 
     'the answer panel of the question games in their intermission: green when right, red when wrong
-    Private Sub drawVerdict(ByVal box As Rectangle, ByVal right As Boolean, ByVal txt As String)
+    Private Sub drawReply(ByVal box As Rectangle, ByVal right As Boolean, ByVal txt As String)
         draw3DRect(Pens.White, IIf(right, Color.PaleGreen, Color.LightPink), IIf(right, Color.DarkGreen, Color.DarkRed), box, 10)
         GFX.DrawString(IIf(right, "Right!", "Wrong!") & vbCrLf & txt, New Font("Verdana", 14, FontStyle.Bold), Brushes.White, New RectangleF(box.X, box.Y, box.Width, box.Height), centered)
     End Sub
@@ -238,5 +228,15 @@ Partial Public Class Form1
             Case RPS_SCIS : GFX.DrawImage(miscBmp, where, New Rectangle(196, 491, 69, 89), GraphicsUnit.Pixel)
         End Select
         If m >= RPS_ROCK AndAlso m <= RPS_SPO Then GFX.DrawString(Choose(m, "rock", "paper", "scissors", "fire", "water", "air", "sponge"), New Font("Arial", 11, FontStyle.Bold), Brushes.Black, New RectangleF(where.X, where.Bottom - 20, where.Width, 20), centered)
+    End Sub
+
+    'the value beside the "Time:" label of initTemplate(1), in tenths of a second; box is the game's time box
+    Private Sub drawTime(ByVal box As Rectangle)
+        GFX.DrawString((timeLeft / 10).ToString("0.0"), timeScoreFont, Brushes.Black, New RectangleF(box.X + 80, box.Y + 4, 80, 40), alignLeft)
+    End Sub
+
+    'the value beside the "Score:" label of initTemplate(2)
+    Private Sub drawScore(ByVal value As String)
+        GFX.DrawString(value, timeScoreFont, Brushes.Black, New RectangleF(568, 4, 224, 40), alignLeft)
     End Sub
 End Class
