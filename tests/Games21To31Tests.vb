@@ -166,7 +166,7 @@ Public Class Games21To31Tests
                     Dim b = Pos(p, buttons(move - 1))
                     p.Click(b.X + 36, b.Y + 36)
                     Assert.Equal(move, p.GetF("yourAns"))
-                    p.Tick(36 - S(p, 2) + 29)
+                    p.Tick(36 - S(p, 2) + 28)                '(to the reset at interm 30)
                 Next
                 If lose Then AssertLost(p, Form1.game.RPS7) Else AssertWon(p, Form1.game.RPS7)
             End Using
