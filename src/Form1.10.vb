@@ -61,6 +61,7 @@ Partial Public Class Form1
             Case game.AUDIOWORDS, game.BROKENVISAGE, game.UNSCRAMBLE, game.P4, game.BRAINMASHER, game.IN2IT, _
                     game.THEELEMENTZ, game.FINALFORTUNE, game.QUICKQUIZ, game.PHONOREVERSI, _
                     game.LETTER1, game.PICTOWORDS, game.BLOBCHUNK, game.DEL33T
+                TextBox1.Tag = TextBox1.Visible   'whether resumeGame gives the box back
                 TextBox1.Hide()
                 TextBox1.Enabled = False
             Case game.SCISSORS61, game.SWATMAN, game.CHOPTREE, game.NUQULAR 'mouse-aiming games
@@ -84,11 +85,14 @@ Partial Public Class Form1
                 ' P4's box stays shut in the watch phase; GameUpdate opens it when timeLeft runs out.
                 If gameClicked = game.P4 AndAlso timeLeft > 0 Then Exit Select
                 ' The box is enabled and shown before Focus, because a disabled or hidden control
-                ' cannot take focus.
-                TextBox1.Enabled = True
-                TextBox1.Show()
-                TextBox1.SelectAll()
-                TextBox1.Focus()
+                ' cannot take focus. A box that was closed (an answer being judged, a watch or
+                ' listen phase) stays closed, or its last answer could be entered again.
+                If TextBox1.Tag Then
+                    TextBox1.Enabled = True
+                    TextBox1.Show()
+                    TextBox1.SelectAll()
+                    TextBox1.Focus()
+                End If
             Case game.SCISSORS61, game.SWATMAN, game.CHOPTREE, game.NUQULAR  'mouse-aiming games
                 Cursor.Hide()
         End Select
