@@ -189,9 +189,9 @@ Partial Public Class Form1
 
                 ' The left operand, the operator and the right operand slide in from three sides
                 ' while stuff(3) counts down. A trig operator reads "a sin b", i.e. a * sin(b deg).
-                drawBmpIn(HUDBmp(6), pos(11))
-                drawBmpIn(HUDBmp(7), pos(13))
-                drawBmpIn(HUDBmp(8), pos(12))
+                drawCentered(HUDBmp(6), pos(11))
+                drawCentered(HUDBmp(7), pos(13))
+                drawCentered(HUDBmp(8), pos(12))
                 If interm = 0 AndAlso stuff(3) = 0 Then GFX.DrawString("Answer:", instFont, Brushes.Black, New RectangleF(pos(2).X, pos(2).Y, pos(2).Width, pos(2).Height), alignRight)
                 If interm > 0 Then drawReply(pos(6), yourAns = correctAns, "You: " & yourAns & vbCrLf & "Answer: " & correctAns)
                 drawTime(pos(10))
@@ -199,11 +199,11 @@ Partial Public Class Form1
 
             Case game.UNSCRAMBLE
 
-                drawBmpIn(HUDBmp(8), pos(2))
+                drawCentered(HUDBmp(8), pos(2))
                 ' The right word shows for the 15 ticks after a wrong answer (stuff(0)) and through
                 ' the intermission after a right one.
                 If stuff(0) > 0 OrElse interm > 0 Then
-                    drawBmpIn(HUDBmp(6), pos(3))
+                    drawCentered(HUDBmp(6), pos(3))
                     GFX.DrawString(IIf(interm > 0, "Right!", "Wrong!"), New Font("Verdana", 18, FontStyle.Bold), IIf(interm > 0, Brushes.Green, Brushes.Red), New RectangleF(pos(5).X, pos(5).Y, pos(5).Width, pos(5).Height), centered)
                 End If
                 drawTime(pos(10))
@@ -216,10 +216,10 @@ Partial Public Class Form1
                 ' intermission they come back beside the verdict.
                 If timeLeft > 0 OrElse interm > 0 Then GFX.DrawImageUnscaled(HUDBmp(0), 0, 0)
                 If timeLeft > 0 Then
-                    drawBmpIn(HUDBmp(8), New Rectangle(0, 520, 800, 64))
+                    drawCentered(HUDBmp(8), New Rectangle(0, 520, 800, 64))
                     GFX.FillRectangle(Brushes.Green, New Rectangle(100, 584, timeLeft * 8, 12))
                 ElseIf interm = 0 Then
-                    drawBmpIn(HUDBmp(6), New Rectangle(0, 96, 800, 48))
+                    drawCentered(HUDBmp(6), New Rectangle(0, 96, 800, 48))
                 Else
                     drawReply(New Rectangle(256, 200, 288, 120), Math.Abs(yourAns - correctAns) <= required, "You: " & yourAns & vbCrLf & "There were: " & correctAns)
                 End If
@@ -254,21 +254,21 @@ Partial Public Class Form1
                 ' The numbers are only heard: the listen phase shows no digit, and the answer
                 ' (sum of what was heard) appears only in the intermission.
                 draw3DRect(Pens.White, Color.SlateBlue, Color.MidnightBlue, pos(0), 10)
-                drawBmpIn(IIf(stuff(3) <> -1, HUDBmp(8), HUDBmp(6)), pos(0))
+                drawCentered(IIf(stuff(3) <> -1, HUDBmp(8), HUDBmp(6)), pos(0))
                 GFX.DrawString(numCorrect & " / " & required, timeScoreFont18, Brushes.White, New RectangleF(pos(0).X, pos(0).Bottom - 40, pos(0).Width, 32), centered)
                 If stuff(3) = -1 Then drawTime(pos(1))
                 If interm > 0 Then drawReply(pos(2), yourAns = correctAns, "You: " & yourAns & vbCrLf & "Sum: " & correctAns)
 
             Case game.MI1
 
-                drawBmpIn(HUDBmp(8), pos(0))
+                drawCentered(HUDBmp(8), pos(0))
                 If interm > 0 Then drawReply(pos(102), String.Compare(yourString, correctString, True) = 0, correctString)
                 drawTime(pos(101))
                 drawScore(numCorrect & " / " & required)
 
             Case game.ABCMANIA
 
-                drawBmpIn(HUDBmp(8), pos(2))
+                drawCentered(HUDBmp(8), pos(2))
                 If interm = 0 Then GFX.DrawString("Type the missing first letter!", instFont, Brushes.Black, New RectangleF(pos(3).X, pos(3).Y, pos(3).Width, pos(3).Height), centered)
                 ' stuff(0) is 0 for a right key and 1 for a wrong one.
                 If interm > 0 Then drawReply(pos(6), stuff(0) = 0, ChrW(correctAns) & scrambled.Substring(1))
@@ -308,7 +308,7 @@ Partial Public Class Form1
                     ' The prompt (stuff(9) picks which side is asked) over the masked query, the
                     ' value of the question as a bar, and the five answers lettered A to E 30 px
                     ' left of their platforms, where the click boxes are.
-                    drawBmpIn(IIf(stuff(9) = 0, HUDBmp(7), HUDBmp(6)), New Rectangle(pos(6).X, pos(6).Y - 40, pos(6).Width, 40))
+                    drawCentered(IIf(stuff(9) = 0, HUDBmp(7), HUDBmp(6)), New Rectangle(pos(6).X, pos(6).Y - 40, pos(6).Width, 40))
                     GFX.DrawString(queryString, instFont, Brushes.White, New RectangleF(pos(6).X - 120, pos(6).Y, pos(6).Width + 400, pos(6).Height), centered)
                     GFX.FillRectangle(musixTex, New Rectangle(pos(0).X, pos(0).Y, pos(0).Width * stuff(2) \ 1000, pos(0).Height))
                     GFX.DrawRectangle(Pens.White, pos(0))
@@ -711,11 +711,6 @@ Partial Public Class Form1
         drawYouText()
         drawErrText()
         If wonGame Then drawWinScreen()
-    End Sub
-
-    'a prepared text bitmap (HUDBmp) centred in box
-    Private Sub drawBmpIn(ByVal bmp As Bitmap, ByVal box As Rectangle)
-        GFX.DrawImageUnscaled(bmp, box.X + (box.Width - bmp.Width) \ 2, box.Y + (box.Height - bmp.Height) \ 2)
     End Sub
 
     'the answer panel of the question games in their intermission: green when right, red when wrong

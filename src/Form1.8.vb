@@ -231,7 +231,6 @@ Partial Public Class Form1
             Case game.UNSCRAMBLE '"fight to unscramble the words!"
                 'query scrambled word and the correct letters so far
                 fntFromBmp.Shadow = True
-                fntFromBmp.Background = Transparent   'black text on the sheet's black would not show
                 fntFromBmp.Foreground = Black
                 fntFromBmp.RenderSize = 1.5
                 HUDBmp(8) = fntFromBmp.getString(scrambled)
@@ -242,7 +241,6 @@ Partial Public Class Form1
                 HUDBmp(6) = fntFromBmp.getString(correctString)
             Case game.ABCMANIA '"iz [scrambld] jumbo mixd up n sum letters miss some. fix it! z-A"
                 fntFromBmp.Shadow = True
-                fntFromBmp.Background = Transparent
                 fntFromBmp.Foreground = Black
                 fntFromBmp.RenderSize = 1.5
                 HUDBmp(8) = fntFromBmp.getString(scrambled)
