@@ -2851,7 +2851,8 @@ Partial Public Class Form1
                     pos(25).Y -= 7 'Rotate this globe....
                     If interm = 10 Then
                         interm = 0 ' No intermission
-                        pos(10) = New Rectangle(320, 0, 152, 48)
+                        pos(24) = New Rectangle(272, 32, 240, 56)
+                        pos(25) = New Rectangle(256, 368, 280, 104)
                         If yourString <> correctString Then   'get it together, sonny...
                             TextBox1.Enabled = True
                             TextBox1.Show()

@@ -67,6 +67,7 @@ Partial Public Class Form1
             Case game.PHONOREVERSI, game.DEL33T
                 initTemplate(1)
                 initTemplate(2)
+                If gameClicked = game.DEL33T Then initTemplate(5)
 
                 pos(101) = New Rectangle(320, 0, 152, 48) 'time left
                 pos(102) = New Rectangle(256, 368, 280, 104) 'instructions

@@ -1,0 +1,341 @@
+''' <summary>
+''' Minigames 53 to 62 through the real Form1: each is started from its instructions screen as a
+''' player starts it, played to a win that pays and returns to the select screen, and, where the
+''' game has one, to a wrong answer or a loss. Rnd is seeded at the start, and the answers are
+''' read from the form's state as a player reads them from the screen.
+''' </summary>
+Public Class Games53To62Tests
+
+    'a new game in act 5 (all tiles open), a click on the tile of game g (echelon = its beat
+    'count), Space on its instructions, then Space on its title
+    Private Function Start(ByVal g As Form1.game, Optional ByVal echelon As Integer = 0) As Play
+        Rnd(-1) : Randomize(53)
+        Dim p As New Play
+        p.Run("LoadGame")
+        p.SetF("act", 5)
+        p.GetF("beat")(g) = echelon
+        p.Click(144 + 64 * (g Mod 9), 32 + 64 * (g \ 9))
+        p.TickUntil(Form1.mode.GAMEINST)
+        p.Key(Keys.Space)
+        For i As Integer = 1 To 100
+            If p.Mode <> Form1.mode.GAMETITLE OrElse p.GetF("pressSpace2Play") Then Exit For
+            p.Tick()
+        Next
+        If p.Mode = Form1.mode.GAMETITLE Then p.Key(Keys.Space)
+        Assert.Equal(Form1.mode.INGAME, p.Mode)
+        Return p
+    End Function
+
+    'ticks on to the select screen; true when the game was won and the win screen paid
+    Private Function Finish(ByVal p As Play, Optional ByVal limit As Integer = 1500) As Boolean
+        p.TickUntil(Form1.mode.SELECTSCREEN, limit)
+        Return p.GetF("money") > 0
+    End Function
+
+    Private Function Playing(ByVal p As Play) As Boolean
+        Return p.Mode = Form1.mode.INGAME AndAlso Not p.GetF("wonGame")
+    End Function
+
+    Private Function Pos(ByVal p As Play, ByVal i As Integer) As Rectangle
+        Return p.GetF("pos")(i)
+    End Function
+
+    'the first live piece from a to b that fits, or -1
+    Private Function Live(ByVal p As Play, ByVal a As Integer, ByVal b As Integer, ByVal fits As Func(Of Integer, Boolean)) As Integer
+        For i As Integer = a To b
+            If p.GetF("posExists")(i) AndAlso fits(i) Then Return i
+        Next
+        Return -1
+    End Function
+
+    Private Sub ClickOn(ByVal p As Play, ByVal r As Rectangle, Optional ByVal button As MouseButtons = MouseButtons.Left)
+        p.Click(r.X + r.Width \ 2, r.Y + r.Height \ 2, button)
+    End Sub
+
+    'types into the game's text box and presses Enter there
+    Private Sub Answer(ByVal p As Play, ByVal text As String)
+        Dim box As TextBox = GetType(Form1).GetProperty("TextBox1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(p.Form)
+        box.Text = text
+        p.Run("TextBox1_KeyDown", box, New KeyEventArgs(Keys.Enter))
+    End Sub
+
+    <Fact>
+    Public Sub ChopTreeWins()
+        Using p = Start(Form1.game.CHOPTREE)
+            'a swipe of 80 px toward the trunk that ends on the branch is one chop
+            For i As Integer = 1 To 100
+                If Not Playing(p) Then Exit For
+                Dim b As Rectangle = Pos(p, 3), x As Integer = b.X + b.Width \ 2
+                Cursor.Position = New Point(p.Form.Left + x + IIf(b.X < 400, -80, 80), 100) : p.Tick()
+                Cursor.Position = New Point(p.Form.Left + x, 100) : p.Tick()
+                p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, x, b.Y + b.Height \ 2, 0))
+            Next
+            Assert.True(Finish(p))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChopTreeLosesOnTime()
+        Using p = Start(Form1.game.CHOPTREE)
+            Assert.False(Finish(p))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NuqularWins()
+        Using p = Start(Form1.game.NUQULAR)
+            For i As Integer = 1 To 3000
+                If Not Playing(p) Then Exit For
+                Dim w As Integer = Live(p, 1, 20, Function(k) p.GetF("posID")(k) = 1)
+                If w >= 0 AndAlso p.GetF("interm") = 0 Then ClickOn(p, Pos(p, w))
+                p.Tick()
+            Next
+            Assert.True(Finish(p))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NuqularRealWordCostsAndTimeRunsOut()
+        Using p = Start(Form1.game.NUQULAR)
+            'a real word alone under the crosshair takes its length off the points
+            Dim before As Integer = -1
+            For i As Integer = 1 To 3000
+                Dim want As Integer = IIf(p.GetF("numCorrect") > 0, 0, 1)
+                Dim w As Integer = Live(p, 1, 20, Function(k) p.GetF("posID")(k) = want AndAlso Live(p, 1, 20, Function(j) j <> k AndAlso Pos(p, j).IntersectsWith(Rectangle.Inflate(Pos(p, k), 32, 32))) < 0)
+                If w >= 0 AndAlso p.GetF("interm") = 0 Then
+                    before = p.GetF("numCorrect")
+                    ClickOn(p, Pos(p, w))
+                    If want = 0 Then
+                        Assert.Equal(Math.Max(before - p.GetF("posString")(w).Length, 0), p.GetF("numCorrect"))
+                        Exit For
+                    End If
+                End If
+                p.Tick()
+            Next
+            Assert.True(before > 0)
+            p.Tick(5)
+            For i As Integer = 1 To 30 : p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty) : Next
+            Assert.False(Finish(p))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExtendoWins()
+        Using p = Start(Form1.game.EXTENDO)
+            'the shot leaves 27 px left of the mouse; aim where the block will be when it arrives
+            For i As Integer = 1 To 200
+                If Not Playing(p) Then Exit For
+                Dim b As Rectangle = Pos(p, 1)
+                p.Click(b.X + b.Width \ 2 + 27 + p.GetF("posVelX")(1) * 12, 300)
+                p.Tick(2)
+            Next
+            Assert.True(Finish(p))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExtendoLosesOnAClickWithNoAmmo()
+        Using p = Start(Form1.game.EXTENDO)
+            For i As Integer = 1 To 70 : p.Click(0, 300) : Next
+            Assert.Equal(0, p.GetF("yourAns"))
+            Assert.Equal(Form1.mode.INGAME, p.Mode)
+            p.Click(0, 300)
+            Assert.False(Finish(p))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SlimeWins()
+        Using p = Start(Form1.game.SLIME)
+            p.Run("dalredor_KeyDown", p.Form, New KeyEventArgs(Keys.Down))
+            Assert.True(Finish(p))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SlimeLosesToHits()
+        Using p = Start(Form1.game.SLIME)
+            'grow halfway, then stop it and let the objects hit it
+            p.Run("dalredor_KeyDown", p.Form, New KeyEventArgs(Keys.Down))
+            While Pos(p, 0).Bottom < 300 : p.Tick() : End While
+            p.Run("dalredor_KeyUp", p.Form, New KeyEventArgs(Keys.Down))
+            p.Run("dalredor_KeyDown", p.Form, New KeyEventArgs(Keys.Up))
+            Assert.False(Finish(p, 5000))
+            Assert.Equal(p.GetF("stuff")(0), p.GetF("numCorrect"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PressZButtonWins()
+        Using p = Start(Form1.game.PRESSZBUTTON)
+            For i As Integer = 1 To 100
+                If Not Playing(p) Then Exit For
+                ClickOn(p, Pos(p, 0))
+                p.Tick()
+            Next
+            Assert.True(Finish(p))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PressZButtonLosesOnAFake()
+        Using p = Start(Form1.game.PRESSZBUTTON, 1)
+            'a corner of the fake that the real button does not cover
+            For i As Integer = 1 To 100
+                Dim f As Rectangle = Pos(p, 1)
+                For Each c As Point In {New Point(f.Left + 1, f.Top + 1), New Point(f.Right - 2, f.Top + 1), New Point(f.Left + 1, f.Bottom - 2), New Point(f.Right - 2, f.Bottom - 2)}
+                    If Not Pos(p, 0).Contains(c) Then p.Click(c.X, c.Y) : Exit For
+                Next
+                If p.Mode <> Form1.mode.INGAME Then Exit For
+                p.Tick()
+            Next
+            Assert.False(Finish(p))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Letter1Wins()
+        Using p = Start(Form1.game.LETTER1)
+            p.Tick(20)
+            Answer(p, p.GetF("correctString"))
+            Assert.True(Finish(p))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Letter1WrongGuessReopensTheBoxThenTimeRunsOut()
+        Using p = Start(Form1.game.LETTER1)
+            Answer(p, "zzzz")
+            p.Tick(9)
+            'the verdict panels slid apart in the intermission and are back in place
+            Assert.Equal(New Rectangle(272, 32, 240, 56), Pos(p, 24))
+            Assert.Equal(New Rectangle(256, 368, 280, 104), Pos(p, 25))
+            Assert.True(GetType(Form1).GetProperty("TextBox1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(p.Form).Visible)
+            Assert.False(Finish(p))
+        End Using
+    End Sub
+
+    'drags tile t onto answer slot s; false (and the tile let go) when another tile lies on top of it
+    Private Function Drop(ByVal p As Play, ByVal t As Integer, ByVal s As Integer) As Boolean
+        Dim a As Rectangle = Pos(p, t), b As Rectangle = Pos(p, 101 + s)
+        p.Run("dalredor_MouseDown", p.Form, New MouseEventArgs(MouseButtons.Left, 1, a.X + 40, a.Y + 56, 0))
+        Dim held As Boolean = p.GetF("stuff")(200) = t
+        If held Then p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.Left, 0, b.X + 40, b.Y + 56, 0))
+        p.Run("dalredor_MouseUp", p.Form, New MouseEventArgs(MouseButtons.Left, 1, b.X + 40, IIf(held, b.Y + 56, 0), 0))
+        Return held
+    End Function
+
+    'spells a real word (from the word list) or a non-word out of the tiles flying now
+    Private Sub Spell(ByVal p As Play, ByVal real As Boolean)
+        Dim word As String = Nothing, n As Integer = p.GetF("required")
+        For i As Integer = 1 To 3000
+            If p.GetF("interm") > 0 Then Exit For
+            p.Tick()
+            Dim letters As String = ""
+            For t As Integer = 0 To 50
+                If p.GetF("posExists")(t) Then letters &= ChrW(p.GetF("posID")(t))
+            Next
+            If word Is Nothing AndAlso real Then
+                word = Array.Find(Of String)(p.GetF("myword"), Function(w) w IsNot Nothing AndAlso w.Length = n AndAlso w.ToUpper.All(Function(c) w.ToUpper.Count(Function(d) d = c) <= letters.Count(Function(d) d = c)))
+            ElseIf word Is Nothing AndAlso letters.Length >= n AndAlso Not p.Run("isWord", letters.Substring(0, n)) Then
+                word = letters.Substring(0, n)
+            End If
+            If word IsNot Nothing Then
+                Dim k As Integer = p.GetF("numCorrect")
+                Dim t As Integer = Live(p, 0, 50, Function(j) ChrW(p.GetF("posID")(j)) = Char.ToUpper(word(k)))
+                If t >= 0 Then Drop(p, t, k)
+            End If
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ZWordsWins()
+        Using p = Start(Form1.game.ZWORDS)
+            Spell(p, True)
+            Assert.True(Finish(p))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ZWordsLosesOnANonWord()
+        Using p = Start(Form1.game.ZWORDS)
+            Spell(p, False)
+            Assert.Equal(1, p.GetF("interm"))
+            Assert.False(Finish(p))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BlobChunkWins()
+        Using p = Start(Form1.game.BLOBCHUNK)
+            Answer(p, p.GetF("correctAns").ToString)
+            Assert.True(Finish(p))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BlobChunkLosesOnAFarGuess()
+        Using p = Start(Form1.game.BLOBCHUNK)
+            Answer(p, (p.GetF("correctAns") + p.GetF("required") + 1).ToString)
+            Assert.False(Finish(p))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Space3Wins()
+        Using p = Start(Form1.game.SPACE3)
+            'the bar under the ball; class 2, the one set at the start, is the commonest
+            For i As Integer = 1 To 5000
+                If Not Playing(p) Then Exit For
+                p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, Pos(p, 1).X + 16, 560, 0))
+                p.Tick()
+            Next
+            Assert.True(Finish(p))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Space3ClicksSetTheClassAndTheBallFalls()
+        Using p = Start(Form1.game.SPACE3)
+            p.Click(0, 560, MouseButtons.Right) : p.Click(0, 560, MouseButtons.Right) : p.Click(0, 560, MouseButtons.Right)
+            Assert.Equal(4, p.GetF("yourAns"))
+            p.Click(0, 560)
+            Assert.Equal(3, p.GetF("yourAns"))
+            'the bar kept on the far side from the ball
+            For i As Integer = 1 To 500
+                If p.Mode <> Form1.mode.INGAME Then Exit For
+                p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, IIf(Pos(p, 1).X < 400, 780, 20), 560, 0))
+                p.Tick()
+            Next
+            Assert.False(Finish(p))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Del33tWins()
+        Using p = Start(Form1.game.DEL33T)
+            'the "Decode this!" label of initTemplate(5) is on the background at (48, 448)
+            Dim bg As Bitmap = p.GetF("BGBmp"), marked As Boolean = False
+            For x As Integer = 48 To 200
+                If bg.GetPixel(x, 456) <> bg.GetPixel(40, 500) Then marked = True
+            Next
+            Assert.True(marked)
+            For i As Integer = 1 To p.GetF("required")
+                Answer(p, p.GetF("correctString"))
+                p.Tick(15)
+            Next
+            Assert.True(Finish(p))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Del33tWrongAnswerMovesOnThenTimeRunsOut()
+        Using p = Start(Form1.game.DEL33T)
+            Answer(p, "x")
+            p.Tick(15)
+            Assert.Equal(0, p.GetF("numCorrect"))
+            Assert.Equal(0, p.GetF("interm"))
+            Assert.False(Finish(p))
+        End Using
+    End Sub
+End Class
