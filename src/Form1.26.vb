@@ -29,7 +29,7 @@ Partial Public Class Form1
                 GFX.FillRectangle(Brushes.Peru, pos(3))
                 GFX.DrawRectangle(penCycle(cycleNum), pos(3))
                 GFX.FillRectangle(Brushes.Sienna, pos(0).X + 28, pos(0).Y + 16, 8, 48)
-                GFX.FillPie(Brushes.Silver, pos(0).X + 4, pos(0).Y, 56, 40, 180, 180)
+                GFX.FillPie(Brushes.Silver, pos(0).X + 8, pos(0).Y + 8, 40, 32, 90, 180)
                 GFX.DrawString("chops: " & stuff(0) & " / " & required, timeScoreFont18, Brushes.Maroon, 8, 40)
                 drawTime(New Rectangle(584, 0, 152, 48))
             Case game.NUQULAR
@@ -38,6 +38,7 @@ Partial Public Class Form1
                 For i As Integer = 1 To maxAtOnce
                     If posExists(i) Then
                         RoundRectFill(Brushes.Khaki, pos(i).X, pos(i).Y, pos(i).Width, pos(i).Height, 12)
+                        RoundRect(Pens.DarkOrange, pos(i).X, pos(i).Y, pos(i).Width, pos(i).Height, 12)
                         GFX.DrawString(posString(i), New Font("Arial", 18, FontStyle.Regular), Brushes.Black, pos(i), centered)
                     End If
                 Next
@@ -77,11 +78,11 @@ Partial Public Class Form1
                 ' real one), with its halo pos(50) growing by the clicks and a flash while pressed.
                 For i As Integer = 1 To stuff(1)
                     draw3DRect(Pens.Black, Color.Gainsboro, Color.DimGray, pos(i), 8)
-                    GFX.DrawString("PRESS ME", instFont, Brushes.DarkGray, pos(i), centered)
+                    GFX.DrawString("PRESS ME", selectScrFont, Brushes.DarkGray, pos(i), centered)
                 Next
                 RoundRect(penCycle(cycleNum), pos(50).X, pos(50).Y, pos(50).Width, pos(50).Height, 12)
                 draw3DRect(Pens.Black, IIf(stuff(2) > 0, Color.Yellow, Color.Tomato), Color.DarkRed, pos(0), 12)
-                GFX.DrawString("PRESS ME", timeScoreFont, Brushes.White, pos(0), centered)
+                GFX.DrawString("PRESS ME", timeScoreFont18, Brushes.White, pos(0), centered)
                 drawScore(numCorrect & " / " & required)
             Case game.LETTER1
                 ' The word's tiles with the letters given so far, the time bar pos(24), and the
@@ -92,8 +93,8 @@ Partial Public Class Form1
                     draw3DRect(Pens.Black, Color.White, Color.LightGray, pos(i), 6)
                     If stuff(i) = 1 Then GFX.DrawString(correctString.Substring(i, 1).ToUpper, New Font("Arial", 32, FontStyle.Bold), Brushes.DarkGreen, pos(i), centered)
                 Next
-                GFX.DrawRectangle(Pens.Black, pos(24).X, pos(24).Y, pos(24).Width, 16)
-                GFX.FillRectangle(Brushes.Red, pos(24).X, pos(24).Y, CInt(pos(24).Width * timeLeft / GAMEINTERVAL), 16)
+                GFX.DrawRectangle(Pens.Black, pos(24).X, pos(24).Y + 24, pos(24).Width, 16)
+                GFX.FillRectangle(Brushes.Red, pos(24).X, pos(24).Y + 24, CInt(pos(24).Width * timeLeft / GAMEINTERVAL), 16)
                 drawTime(New Rectangle(320, 0, 152, 48))
                 draw3DRect(Pens.Black, Color.PaleGreen, Color.SeaGreen, pos(25), 10)
                 If interm = 0 Then
