@@ -163,10 +163,12 @@ Partial Public Class Form1
                                         playSFX("saved.wav")
                                         posExists(101 + i) = True
                                         ' The slot takes the held tile's character code, and its
-                                        ' letterScore value is added to the running answer.
+                                        ' letterScore value is added to the running answer. The
+                                        ' tile is used up.
                                         posID(101 + i) = posID(stuff(200))
                                         yourAns += letterScore(posID(stuff(200)))
                                         numCorrect += 1
+                                        posExists(stuff(200)) = False
                                         Exit For
                                     End If
                                 End If
@@ -197,8 +199,7 @@ Partial Public Class Form1
                             End If
                         End If
                         ' The dragged tile's stuff entry is cleared and the drag index reset
-                        ' whether or not it landed in a slot, so a released tile is always
-                        ' consumed.
+                        ' whether or not it landed in a slot.
                         If stuff(200) <> -1 Then stuff(stuff(200)) = 0
                         stuff(200) = -1
                     End If

@@ -215,15 +215,16 @@ Public Class Games53To62Tests
         End Using
     End Sub
 
-    'drags tile t onto answer slot s; false (and the tile let go) when another tile lies on top of it
-    Private Function Drop(ByVal p As Play, ByVal t As Integer, ByVal s As Integer) As Boolean
+    'drags tile t onto answer slot s, or lets it go when another tile lies on top of it
+    Private Sub Drop(ByVal p As Play, ByVal t As Integer, ByVal s As Integer)
         Dim a As Rectangle = Pos(p, t), b As Rectangle = Pos(p, 101 + s)
         p.Run("dalredor_MouseDown", p.Form, New MouseEventArgs(MouseButtons.Left, 1, a.X + 40, a.Y + 56, 0))
         Dim held As Boolean = p.GetF("stuff")(200) = t
         If held Then p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.Left, 0, b.X + 40, b.Y + 56, 0))
         p.Run("dalredor_MouseUp", p.Form, New MouseEventArgs(MouseButtons.Left, 1, b.X + 40, IIf(held, b.Y + 56, 0), 0))
-        Return held
-    End Function
+        'a tile that filled a slot is used up
+        If held Then Assert.False(p.GetF("posExists")(t))
+    End Sub
 
     'spells a real word (from the word list) or a non-word out of the tiles flying now
     Private Sub Spell(ByVal p As Play, ByVal real As Boolean)
