@@ -29,7 +29,7 @@ Partial Public Class Form1
                 GFX.FillRectangle(Brushes.Peru, pos(3))
                 GFX.DrawRectangle(penCycle(cycleNum), pos(3))
                 GFX.FillRectangle(Brushes.Sienna, pos(0).X + 28, pos(0).Y + 16, 8, 48)
-                GFX.FillPie(Brushes.Silver, pos(0).X + 8, pos(0).Y + 8, 40, 32, 90, 180)
+                GFX.FillPie(Brushes.Silver, pos(0).X, pos(0).Y + 4, 56, 40, 90, 180)
                 GFX.DrawString("chops: " & stuff(0) & " / " & required, timeScoreFont18, Brushes.Maroon, 8, 40)
                 drawTime(New Rectangle(584, 0, 152, 48))
             Case game.NUQULAR

@@ -36,6 +36,16 @@ Public Class Games53To62Tests
         Return p.Mode = Form1.mode.INGAME AndAlso Not p.GetF("wonGame")
     End Function
 
+    'a move, then a tick, until the game is won or over; true when it was won and paid
+    Private Function PlayOut(ByVal p As Play, ByVal move As Action, Optional ByVal limit As Integer = 3000) As Boolean
+        For i As Integer = 1 To limit
+            If Not Playing(p) Then Exit For
+            move()
+            p.Tick()
+        Next
+        Return Finish(p)
+    End Function
+
     Private Function Pos(ByVal p As Play, ByVal i As Integer) As Rectangle
         Return p.GetF("pos")(i)
     End Function
@@ -63,14 +73,12 @@ Public Class Games53To62Tests
     Public Sub ChopTreeWins()
         Using p = Start(Form1.game.CHOPTREE)
             'a swipe of 80 px toward the trunk that ends on the branch is one chop
-            For i As Integer = 1 To 100
-                If Not Playing(p) Then Exit For
-                Dim b As Rectangle = Pos(p, 3), x As Integer = b.X + b.Width \ 2
-                Cursor.Position = New Point(p.Form.Left + x + IIf(b.X < 400, -80, 80), 100) : p.Tick()
-                Cursor.Position = New Point(p.Form.Left + x, 100) : p.Tick()
-                p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, x, b.Y + b.Height \ 2, 0))
-            Next
-            Assert.True(Finish(p))
+            Assert.True(PlayOut(p, Sub()
+                                     Dim b As Rectangle = Pos(p, 3), x As Integer = b.X + b.Width \ 2
+                                     Cursor.Position = New Point(p.Form.Left + x + IIf(b.X < 400, -80, 80), 100) : p.Tick()
+                                     Cursor.Position = New Point(p.Form.Left + x, 100) : p.Tick()
+                                     p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, x, b.Y + b.Height \ 2, 0))
+                                 End Sub, 100))
         End Using
     End Sub
 
@@ -84,13 +92,10 @@ Public Class Games53To62Tests
     <Fact>
     Public Sub NuqularWins()
         Using p = Start(Form1.game.NUQULAR)
-            For i As Integer = 1 To 3000
-                If Not Playing(p) Then Exit For
-                Dim w As Integer = Live(p, 1, 20, Function(k) p.GetF("posID")(k) = 1)
-                If w >= 0 AndAlso p.GetF("interm") = 0 Then ClickOn(p, Pos(p, w))
-                p.Tick()
-            Next
-            Assert.True(Finish(p))
+            Assert.True(PlayOut(p, Sub()
+                                     Dim w As Integer = Live(p, 1, 20, Function(k) p.GetF("posID")(k) = 1)
+                                     If w >= 0 AndAlso p.GetF("interm") = 0 Then ClickOn(p, Pos(p, w))
+                                 End Sub))
         End Using
     End Sub
 
@@ -123,13 +128,10 @@ Public Class Games53To62Tests
     Public Sub ExtendoWins()
         Using p = Start(Form1.game.EXTENDO)
             'the shot leaves 27 px left of the mouse; aim where the block will be when it arrives
-            For i As Integer = 1 To 200
-                If Not Playing(p) Then Exit For
-                Dim b As Rectangle = Pos(p, 1)
-                p.Click(b.X + b.Width \ 2 + 27 + p.GetF("posVelX")(1) * 12, 300)
-                p.Tick(2)
-            Next
-            Assert.True(Finish(p))
+            Assert.True(PlayOut(p, Sub()
+                                     p.Click(Pos(p, 1).X + Pos(p, 1).Width \ 2 + 27 + p.GetF("posVelX")(1) * 12, 300)
+                                     p.Tick()
+                                 End Sub, 200))
         End Using
     End Sub
 
@@ -168,12 +170,7 @@ Public Class Games53To62Tests
     <Fact>
     Public Sub PressZButtonWins()
         Using p = Start(Form1.game.PRESSZBUTTON)
-            For i As Integer = 1 To 100
-                If Not Playing(p) Then Exit For
-                ClickOn(p, Pos(p, 0))
-                p.Tick()
-            Next
-            Assert.True(Finish(p))
+            Assert.True(PlayOut(p, Sub() ClickOn(p, Pos(p, 0)), 100))
         End Using
     End Sub
 
@@ -181,15 +178,12 @@ Public Class Games53To62Tests
     Public Sub PressZButtonLosesOnAFake()
         Using p = Start(Form1.game.PRESSZBUTTON, 1)
             'a corner of the fake that the real button does not cover
-            For i As Integer = 1 To 100
-                Dim f As Rectangle = Pos(p, 1)
-                For Each c As Point In {New Point(f.Left + 1, f.Top + 1), New Point(f.Right - 2, f.Top + 1), New Point(f.Left + 1, f.Bottom - 2), New Point(f.Right - 2, f.Bottom - 2)}
-                    If Not Pos(p, 0).Contains(c) Then p.Click(c.X, c.Y) : Exit For
-                Next
-                If p.Mode <> Form1.mode.INGAME Then Exit For
-                p.Tick()
-            Next
-            Assert.False(Finish(p))
+            Assert.False(PlayOut(p, Sub()
+                                        Dim f As Rectangle = Pos(p, 1)
+                                        For Each c As Point In {New Point(f.Left + 1, f.Top + 1), New Point(f.Right - 2, f.Top + 1), New Point(f.Left + 1, f.Bottom - 2), New Point(f.Right - 2, f.Bottom - 2)}
+                                            If Not Pos(p, 0).Contains(c) Then p.Click(c.X, c.Y) : Exit For
+                                        Next
+                                    End Sub, 100))
         End Using
     End Sub
 
@@ -286,12 +280,7 @@ Public Class Games53To62Tests
     Public Sub Space3Wins()
         Using p = Start(Form1.game.SPACE3)
             'the bar under the ball; class 2, the one set at the start, is the commonest
-            For i As Integer = 1 To 5000
-                If Not Playing(p) Then Exit For
-                p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, Pos(p, 1).X + 16, 560, 0))
-                p.Tick()
-            Next
-            Assert.True(Finish(p))
+            Assert.True(PlayOut(p, Sub() p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, Pos(p, 1).X + 16, 560, 0)), 5000))
         End Using
     End Sub
 
@@ -303,12 +292,7 @@ Public Class Games53To62Tests
             p.Click(0, 560)
             Assert.Equal(3, p.GetF("yourAns"))
             'the bar kept on the far side from the ball
-            For i As Integer = 1 To 500
-                If p.Mode <> Form1.mode.INGAME Then Exit For
-                p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, IIf(Pos(p, 1).X < 400, 780, 20), 560, 0))
-                p.Tick()
-            Next
-            Assert.False(Finish(p))
+            Assert.False(PlayOut(p, Sub() p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, IIf(Pos(p, 1).X < 400, 780, 20), 560, 0)), 500))
         End Using
     End Sub
 
