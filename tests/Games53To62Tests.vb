@@ -1,7 +1,7 @@
 ''' <summary>
-''' Minigames 53 to 62 through the real Form1: each is started from its instructions screen as a
-''' player starts it, played to a win that pays and returns to the select screen, and, where the
-''' game has one, to a wrong answer or a loss. Rnd is seeded at the start, and the answers are
+''' Minigames 53 to 62 through the real Form1: each is started as a player starts it (its tile,
+''' its instructions, its title), played to a win that pays and returns to the select screen, and,
+''' where the game has one, to a wrong answer or a loss. Rnd is seeded at the start, and the answers are
 ''' read from the form's state as a player reads them from the screen.
 ''' </summary>
 Public Class Games53To62Tests
@@ -32,14 +32,10 @@ Public Class Games53To62Tests
         Return p.GetF("money") > 0
     End Function
 
-    Private Function Playing(ByVal p As Play) As Boolean
-        Return p.Mode = Form1.mode.INGAME AndAlso Not p.GetF("wonGame")
-    End Function
-
     'a move, then a tick, until the game is won or over; true when it was won and paid
     Private Function PlayOut(ByVal p As Play, ByVal move As Action, Optional ByVal limit As Integer = 3000) As Boolean
         For i As Integer = 1 To limit
-            If Not Playing(p) Then Exit For
+            If p.Mode <> Form1.mode.INGAME OrElse p.GetF("wonGame") Then Exit For
             move()
             p.Tick()
         Next
