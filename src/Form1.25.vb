@@ -588,9 +588,8 @@ Partial Public Class Form1
                     End If
 
                     If e.KeyCode = Keys.Enter Then
-                        ' Convert.ToInt32 throws FormatException for empty text or a lone minus,
-                        ' so Enter relies on a number having been typed.
-                        yourAns = Convert.ToInt32(TextBox1.Text)
+                        ' Val reads empty text or a lone minus as 0.
+                        yourAns = Val(TextBox1.Text)
                         TextBox1.Hide()
                         TextBox1.Enabled = False
 
@@ -612,7 +611,7 @@ Partial Public Class Form1
                         End If
                     End If
                     If e.KeyCode = Keys.Enter Then
-                        yourAns = Convert.ToInt32(TextBox1.Text)
+                        yourAns = Val(TextBox1.Text)
                         TextBox1.Hide()
                         TextBox1.Enabled = False
                         ' These two games only record the typed number here and do not score it.
@@ -655,7 +654,7 @@ Partial Public Class Form1
                         End If
                     End If
                     If e.KeyCode = Keys.Enter Then
-                        yourAns = Convert.ToInt32(TextBox1.Text)
+                        yourAns = Val(TextBox1.Text)
                         If yourAns = correctAns Then
                             playSFX("correct.mp3")
                         Else
@@ -675,7 +674,7 @@ Partial Public Class Form1
                         End If
                     End If
                     If e.KeyCode = Keys.Enter Then
-                        yourAns = Convert.ToInt32(TextBox1.Text)
+                        yourAns = Val(TextBox1.Text)
                         If yourAns = correctAns Then
                             playSFX("correct.mp3")
                             numCorrect += 1
@@ -698,7 +697,7 @@ Partial Public Class Form1
                         End If
                     End If
                     If e.KeyCode = Keys.Enter Then
-                        yourAns = Convert.ToInt32(TextBox1.Text)
+                        yourAns = Val(TextBox1.Text)
                         ' For example, an answer of 3 with an object weight of 4 stores 3 * 4 * 10
                         ' = 120.
                         stuff(1) = yourAns * objWeight(posID(101)) * 10

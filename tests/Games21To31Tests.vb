@@ -128,7 +128,7 @@ Public Class Games21To31Tests
         Select Case g
             Case Form1.game.QUICKQUIZ
                 p.Tick(15)                                 '(the pieces slide in)
-                Answer(p, p.GetF("correctAns") + IIf(right, 0, 1))
+                Answer(p, IIf(right, p.GetF("correctAns"), IIf(p.GetF("correctAns") = 0, 1, "")))   '(an empty box is a wrong reply)
             Case Form1.game.UNSCRAMBLE
                 Answer(p, IIf(right, p.GetF("correctString"), "Q"))
             Case Form1.game.MI1
