@@ -1,5 +1,7 @@
 Imports System.Reflection
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Drives the real Form1 as a player would: the form is built and shown as Main builds it, then
 ''' its own timer and input handlers are called by name, one tick or event at a time.
