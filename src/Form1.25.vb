@@ -212,7 +212,7 @@ Partial Public Class Form1
                             ' The + 1 keeps the launch speed above zero even when stuff(2) is 0,
                             ' for example stuff(2) = 2 gives a speed of 7 with acceleration 2.
                             posVelY(3) = (3 * stuff(2)) + 1
-                            posAccel(3) = stuff(2)
+                            posAccelY(3) = stuff(2)
                         End If
                         If e.Button = MouseButtons.Right Then
                             piss = False

@@ -1,0 +1,380 @@
+''' <summary>
+''' Minigames 11 to 20, each started as a player starts it and played through the real handlers:
+''' one test plays it to a win, one misses or loses it. Where a game is random, the test reads
+''' what it set (the answer, the positions) as a player reads the screen.
+''' </summary>
+Public Class Games11To20Tests
+    'title menu, a new game in slot 0, the game's tile, its instructions and title, then play;
+    'act 7 opens every tile, as a save at the last act would
+    Private Shared Function Start(ByVal g As Form1.game) As Play
+        Dim p As New Play
+        p.Tick(60)
+        p.Key(Keys.Enter)
+        p.TickUntil(Form1.mode.LOADGAME)
+        p.Click(600, 10)
+        p.SetF("act", 7)
+        p.Click(112 + (g Mod 9) * 64 + 32, (g \ 9) * 64 + 32)
+        p.TickUntil(Form1.mode.GAMEINST)
+        p.Key(Keys.Space)
+        TickWhile(p, Function() Not p.GetF("pressSpace2Play"), 60)
+        p.Key(Keys.Space)
+        Assert.Equal(Form1.mode.INGAME, p.Mode)
+        Return p
+    End Function
+
+    'the win screen pays and hands back to the select screen
+    Private Shared Sub Wins(ByVal p As Play)
+        Assert.True(p.GetF("wonGame"))
+        Dim money As Integer = p.GetF("money")
+        p.TickUntil(Form1.mode.SELECTSCREEN, 80)
+        Assert.True(p.GetF("money") > money)
+    End Sub
+
+    Private Shared Sub Lost(ByVal p As Play)
+        Assert.Equal(Form1.mode.SELECTSCREEN, p.Mode)
+        Assert.False(p.GetF("wonGame"))
+    End Sub
+
+    'the frame shows a piece of the game's own at (x, y), over the picture initTemplate stamped
+    Private Shared Sub Shows(ByVal p As Play, ByVal x As Integer, ByVal y As Integer)
+        Assert.NotEqual(CType(p.GetF("BGBmp"), Bitmap).GetPixel(x, y), CType(p.GetF("Backbuffer"), Bitmap).GetPixel(x, y))
+    End Sub
+
+    Private Shared Sub TickWhile(ByVal p As Play, ByVal cond As Func(Of Boolean), Optional ByVal limit As Integer = 400)
+        For i As Integer = 1 To limit
+            If Not cond() Then Return
+            p.Tick()
+        Next
+        Assert.False(cond())
+    End Sub
+
+    Private Shared Function Stuff(ByVal p As Play, ByVal i As Integer) As Integer
+        Return CInt(CType(p.GetF("stuff"), Object())(i))
+    End Function
+
+    Private Shared Function PosOf(ByVal p As Play, ByVal i As Integer) As Rectangle
+        Return CType(p.GetF("pos"), Rectangle())(i)
+    End Function
+
+    Private Shared Sub ClickOn(ByVal p As Play, ByVal r As Rectangle)
+        p.Click(r.X + r.Width \ 2, r.Y + r.Height \ 2)
+    End Sub
+
+    'one tick with a key held down
+    Private Shared Sub Hold(ByVal p As Play, ByVal k As Keys)
+        p.Run("dalredor_KeyDown", p.Form, New KeyEventArgs(k))
+        p.Tick()
+        p.Run("dalredor_KeyUp", p.Form, New KeyEventArgs(k))
+    End Sub
+
+    Private Shared Sub Seconds(ByVal p As Play, ByVal count As Integer)
+        For i As Integer = 1 To count
+            p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty)
+            p.Tick()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Q3ClickTheWayTheQubeWentToWin()
+        Using p = Start(Form1.game.Q3)
+            p.Tick()
+            Shows(p, PosOf(p, 5).X + 4, PosOf(p, 5).Y + 4)
+            For round As Integer = 1 To p.GetF("required")
+                TickWhile(p, Function() Stuff(p, 0) > 0 OrElse p.GetF("interm") > 0)
+                ClickOn(p, PosOf(p, p.GetF("correctAns")))
+                Assert.Equal(round, p.GetF("numCorrect"))
+            Next
+            TickWhile(p, Function() Not p.GetF("wonGame"), 20)
+            Wins(p)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Q3WrongWayLoses()
+        Using p = Start(Form1.game.Q3)
+            TickWhile(p, Function() Stuff(p, 0) > 0)
+            ClickOn(p, PosOf(p, p.GetF("correctAns") Mod 8 + 1))
+            Lost(p)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InkeysTypeEachKeyAtTheTapToWin()
+        Using p = Start(Form1.game.INKEYS)
+            p.Tick()
+            Shows(p, PosOf(p, 20).X + 2, PosOf(p, 20).Y + 2)
+            For i As Integer = 0 To p.GetF("required") - 1
+                TickWhile(p, Function() p.GetF("interm") > 0)
+                p.Type(Chr(Stuff(p, i)))
+            Next
+            p.Tick()
+            Wins(p)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InkeysWrongKeyIsIgnoredAndTimeRunsOut()
+        Using p = Start(Form1.game.INKEYS)
+            TickWhile(p, Function() p.GetF("interm") > 0)
+            p.Type(Chr(IIf(Stuff(p, 0) = 65, 66, 65)))
+            Assert.Equal(0, p.GetF("numCorrect"))
+            p.TickUntil(Form1.mode.SELECTSCREEN, 400)
+            Lost(p)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NumberCrazeKeepBigNumbersToWin()
+        Using p = Start(Form1.game.NUMBERCRAZE)
+            p.Tick()
+            Shows(p, PosOf(p, 3).X + 4, PosOf(p, 3).Y + 4)
+            For round As Integer = 1 To 8
+                TickWhile(p, Function() p.GetF("interm") > 0 OrElse p.GetF("yourAns") < 60)
+                p.Key(Keys.Space)
+            Next
+            Wins(p)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NumberCrazeSmallNumbersLose()
+        Using p = Start(Form1.game.NUMBERCRAZE)
+            For round As Integer = 1 To 8
+                TickWhile(p, Function() p.GetF("interm") > 0 OrElse p.GetF("yourAns") >= 40)
+                p.Key(Keys.Space)
+            Next
+            Lost(p)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OwnedDodgeTheBallsToWin()
+        Using p = Start(Form1.game.OWNED)
+            p.Tick()
+            Shows(p, PosOf(p, 0).X + 38, PosOf(p, 0).Y + 24)
+            For t As Integer = 1 To 150
+                Dim pos() As Rectangle = p.GetF("pos"), live() As Boolean = p.GetF("posExists")
+                ' the nearest spot, in the player's 25 px steps, that no ball above him is over, on
+                ' a way under no ball that is already low
+                Dim under = Function(a As Integer, b As Integer, top As Integer) Enumerable.Range(1, 30).Any( _
+                    Function(i) live(i) AndAlso pos(i).Bottom > top AndAlso pos(i).Top < pos(0).Bottom AndAlso pos(i).Right > a - 10 AndAlso pos(i).Left < b + 86)
+                Dim spot As Integer = Enumerable.Range(0, 32).SelectMany(Function(d) {pos(0).X - 25 * d, pos(0).X + 25 * d}).Where( _
+                    Function(x) x >= 0 AndAlso x <= 724 AndAlso Not under(x, x, 0) AndAlso Not under(Math.Min(x, pos(0).X), Math.Max(x, pos(0).X), pos(0).Top - 60)).DefaultIfEmpty(pos(0).X).First()
+                Hold(p, IIf(spot < pos(0).X, Keys.Left, IIf(spot > pos(0).X, Keys.Right, Keys.None)))
+                If t Mod 10 = 0 Then p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty)
+                If p.GetF("interm") > 0 Then Console.WriteLine("HIT t=" & t & " me=" & pos(0).ToString & " spot=" & spot & " balls=" & String.Join(";", Enumerable.Range(1, 30).Where(Function(i) live(i)).Select(Function(i) pos(i).ToString))) : Exit For
+            Next
+            Assert.Equal(0, p.GetF("interm"))
+            p.Tick()
+            Wins(p)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OwnedHitByABallLoses()
+        Using p = Start(Form1.game.OWNED)
+            p.Run("dalredor_KeyDown", p.Form, New KeyEventArgs(Keys.Up))
+            For t As Integer = 1 To 600
+                If p.GetF("interm") > 0 Then Exit For
+                Dim pos() As Rectangle = p.GetF("pos"), live() As Boolean = p.GetF("posExists")
+                Dim ball As Integer = Enumerable.Range(1, 30).Where(Function(i) live(i)).DefaultIfEmpty(0).First()
+                Hold(p, IIf(pos(ball).X < pos(0).X, Keys.Left, Keys.Right))
+            Next
+            p.TickUntil(Form1.mode.SELECTSCREEN, 25)
+            Lost(p)
+        End Using
+    End Sub
+
+    'a tap launches with no power, so the object rises 49 px to y 391; a restart rolls a new square
+    'until one reaches down there, then the tap is made under it
+    <Fact>
+    Public Sub VectorLandInTheSquareToWin()
+        Using p = Start(Form1.game.VECTOR)
+            p.Tick()
+            Shows(p, PosOf(p, 2).X + 4, PosOf(p, 2).Y + 4)
+            For i As Integer = 1 To 40
+                If PosOf(p, 2).Bottom > 391 Then Exit For
+                p.Run("GameInit")
+            Next
+            Dim tree As Rectangle = PosOf(p, 2)
+            TickWhile(p, Function() p.GetF("progress") < 10 OrElse Math.Abs(PosOf(p, 1).X + 32 - tree.X - tree.Width \ 2) > tree.Width \ 2 - 8)
+            p.Click(400, 300)
+            TickWhile(p, Function() Not p.GetF("wonGame"), 60)
+            Wins(p)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VectorMissEveryTryLoses()
+        Using p = Start(Form1.game.VECTOR)
+            Dim tree As Rectangle = PosOf(p, 2)
+            For i As Integer = 1 To 10
+                TickWhile(p, Function() p.GetF("progress") < 10 OrElse (PosOf(p, 1).Right > tree.X AndAlso PosOf(p, 1).X < tree.Right))
+                p.Click(400, 300)
+                TickWhile(p, Function() p.GetF("interm") > 0 AndAlso p.Mode = Form1.mode.INGAME, 60)
+            Next
+            Lost(p)
+        End Using
+    End Sub
+
+    Private Shared Sub AnswerVisages(ByVal p As Play, ByVal count As Integer)
+        TickWhile(p, Function() Stuff(p, 3) = 0)
+        Dim box As TextBox = p.GetF("_TextBox1")
+        box.Text = count.ToString
+        p.Run("TextBox1_KeyDown", box, New KeyEventArgs(Keys.Enter))
+    End Sub
+
+    <Fact>
+    Public Sub BrokenVisageCountTheBrokenFacesToWin()
+        Using p = Start(Form1.game.BROKENVISAGE)
+            p.Tick()
+            Shows(p, PosOf(p, 0).X + 128, PosOf(p, 0).Y + 40)
+            AnswerVisages(p, p.GetF("correctAns"))
+            TickWhile(p, Function() Not p.GetF("wonGame"), 30)
+            Wins(p)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BrokenVisageWrongCountLoses()
+        Using p = Start(Form1.game.BROKENVISAGE)
+            AnswerVisages(p, p.GetF("correctAns") + 1)
+            p.TickUntil(Form1.mode.SELECTSCREEN, 30)
+            Lost(p)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SafeZoneClickJustLeftOfTheBlasterToWin()
+        Using p = Start(Form1.game.SAFEZONE)
+            p.Tick()
+            Shows(p, 10, 300)
+            For t As Integer = 1 To 400
+                If p.GetF("wonGame") Then Exit For
+                If PosOf(p, 0).X > 0 Then p.Click(PosOf(p, 0).X - 1, 300)
+                p.Tick()
+            Next
+            Wins(p)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SafeZoneClickOnTheBlasterLoses()
+        Using p = Start(Form1.game.SAFEZONE)
+            p.Click(PosOf(p, 0).X + 10, 300)
+            Assert.True(p.GetF("yourAns") < 0)
+            p.TickUntil(Form1.mode.SELECTSCREEN, 400)
+            Lost(p)
+        End Using
+    End Sub
+
+    'full charge, fired just after the zines jump so they hold still in flight, from under the
+    'first zine left (the launcher sits 80 px left of the mouse, its shot 27 px left)
+    <Fact>
+    Public Sub Burn3ZinesBurnAllThreeToWin()
+        Using p = Start(Form1.game.BURN3ZINES)
+            p.Tick()
+            Shows(p, PosOf(p, 0).X + 58, PosOf(p, 0).Y + 100)
+            For shot As Integer = 1 To 40
+                If p.GetF("wonGame") Then Exit For
+                p.Run("dalredor_MouseDown", p.Form, New MouseEventArgs(MouseButtons.Left, 1, 400, 500, 0))
+                TickWhile(p, Function() Stuff(p, 2) < Stuff(p, 4) OrElse Stuff(p, 0) < 10)
+                Dim live() As Boolean = p.GetF("posExists")
+                Dim zine As Rectangle = PosOf(p, Enumerable.Range(0, 3).First(Function(i) live(i)))
+                Dim x As Integer = zine.X + zine.Width \ 2 + 27
+                p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, x, 500, 0))
+                p.Run("dalredor_MouseUp", p.Form, New MouseEventArgs(MouseButtons.Left, 1, x, 500, 0))
+                p.Tick()
+                ' the shot speeds up by its charge each tick: 3 * 20 + 1, then 20 more
+                Assert.Equal(81, CType(p.GetF("posVelY"), Integer())(3))
+                TickWhile(p, Function() p.GetF("interm") > 0 AndAlso Not p.GetF("wonGame"), 20)
+            Next
+            Wins(p)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Burn3ZinesTimeRunsOutLoses()
+        Using p = Start(Form1.game.BURN3ZINES)
+            Seconds(p, 45)
+            p.Tick()
+            Lost(p)
+        End Using
+    End Sub
+
+    'a card fully on screen whose value is (or is not) called, and a point on it that is on no
+    'other card; -1 when there is none this tick
+    Private Shared Function CardSpot(ByVal p As Play, ByVal called As Boolean) As Point
+        Dim pos() As Rectangle = p.GetF("pos"), live() As Boolean = p.GetF("posExists"), id() As Integer = p.GetF("posID")
+        For Each i As Integer In Enumerable.Range(0, 51).Where(Function(k) live(k) AndAlso pos(k).Y >= 0 AndAlso pos(k).Bottom < 600 AndAlso (Stuff(p, id(k)) = 1) = called)
+            For Each pt As Point In {New Point(4, 4), New Point(26, 36), New Point(48, 68), New Point(48, 4), New Point(4, 68)}
+                Dim spot As New Point(pos(i).X + pt.X, pos(i).Y + pt.Y)
+                If Not Enumerable.Range(0, 51).Any(Function(k) k <> i AndAlso live(k) AndAlso pos(k).Contains(spot)) Then Return spot
+            Next
+        Next
+        Return New Point(-1, -1)
+    End Function
+
+    <Fact>
+    Public Sub Mo2ClickCalledCardsToWin()
+        Using p = Start(Form1.game.MO2)
+            p.Tick()
+            Shows(p, PosOf(p, 101).X + 10, PosOf(p, 101).Y + 4)
+            For t As Integer = 1 To 3000
+                If p.GetF("wonGame") Then Exit For
+                Dim spot As Point = CardSpot(p, True)
+                If spot.X >= 0 Then p.Click(spot.X, spot.Y)
+                p.Tick()
+            Next
+            Wins(p)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Mo2UncalledCardCostsAndTimeRunsOut()
+        Using p = Start(Form1.game.MO2)
+            TickWhile(p, Function() CardSpot(p, False).X < 0)
+            Dim spot As Point = CardSpot(p, False)
+            p.Click(spot.X, spot.Y)
+            Assert.True(p.GetF("correctAns") < 0)
+            Seconds(p, 55)
+            p.Tick()
+            Lost(p)
+        End Using
+    End Sub
+
+    'all three dice inside the box, and the three of them either scoring (a pair or better, not
+    '1-1-1) or not (all different, not 4-5-6)
+    Private Shared Function DiceShow(ByVal p As Play, ByVal scoring As Boolean) As Boolean
+        Dim d() As Integer = {Stuff(p, 0), Stuff(p, 1), Stuff(p, 2)}
+        If Not Enumerable.Range(0, 3).All(Function(i) PosOf(p, 4).Contains(PosOf(p, i))) Then Return False
+        If scoring Then Return d.Distinct().Count() < 3 AndAlso d.Sum() > 3
+        Return d.Distinct().Count() = 3 AndAlso d.Sum() <> 15
+    End Function
+
+    <Fact>
+    Public Sub DiceGameStopOnPairsToWin()
+        Using p = Start(Form1.game.DICEGAME)
+            p.Tick()
+            Shows(p, PosOf(p, 4).X, PosOf(p, 4).Y + 100)
+            For roll As Integer = 1 To 5
+                TickWhile(p, Function() p.GetF("interm") > 0 OrElse Not DiceShow(p, True))
+                p.Key(Keys.Space)
+            Next
+            TickWhile(p, Function() Not p.GetF("wonGame"), 30)
+            Wins(p)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DiceGameNoScoreLoses()
+        Using p = Start(Form1.game.DICEGAME)
+            For roll As Integer = 1 To 5
+                TickWhile(p, Function() p.GetF("interm") > 0 OrElse Not DiceShow(p, False))
+                p.Key(Keys.Space)
+            Next
+            p.TickUntil(Form1.mode.SELECTSCREEN, 30)
+            Lost(p)
+        End Using
+    End Sub
+End Class
