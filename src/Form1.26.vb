@@ -173,17 +173,20 @@ Partial Public Class Form1
                 drawTime(New Rectangle(320, 0, 152, 48))
                 drawScore(correctAns & "/" & required)
                 ' The falling cards. getCardInitial gives 10 a one-character glyph, so it is spelt.
+                ' The value is in the corner too, which stays in sight where cards overlap.
                 For i As Integer = 0 To maxAtOnce
                     If posExists(i) Then
                         RoundRectFill(Brushes.White, pos(i).X, pos(i).Y, pos(i).Width, pos(i).Height, 6)
                         RoundRect(Pens.Black, pos(i).X, pos(i).Y, pos(i).Width, pos(i).Height, 6)
                         GFX.DrawString(IIf(posID(i) = 10, "10", getCardInitial(posID(i))), New Font("Arial", 24, FontStyle.Bold), Brushes.Black, New RectangleF(pos(i).X, pos(i).Y, pos(i).Width, pos(i).Height), centered)
+                        GFX.DrawString(IIf(posID(i) = 10, "10", getCardInitial(posID(i))), New Font("Arial", 10, FontStyle.Bold), Brushes.Black, pos(i).X, pos(i).Y + 2)
                     End If
                 Next i
-                ' The player info box pos(101) lists the 13 values; the called (magic) ones light up.
+                ' The 13 values, the called (magic) ones lit, in a row just above the player info box
+                ' pos(101), where the penalty texts show.
                 For i As Integer = 1 To 13
-                    RoundRectFill(IIf(numberWasCalled(i), Brushes.Gold, Brushes.Gainsboro), pos(101).X + (i - 1) * 52 + 6, pos(101).Y, 40, pos(101).Height, 6)
-                    GFX.DrawString(IIf(i = 10, "10", getCardInitial(i)), instFont, IIf(numberWasCalled(i), Brushes.Black, Brushes.DarkGray), New RectangleF(pos(101).X + (i - 1) * 52 + 6, pos(101).Y, 40, pos(101).Height), centered)
+                    RoundRectFill(IIf(numberWasCalled(i), Brushes.Gold, Brushes.Gainsboro), pos(101).X + (i - 1) * 52 + 6, pos(101).Y - 32, 40, pos(101).Height, 6)
+                    GFX.DrawString(IIf(i = 10, "10", getCardInitial(i)), instFont, IIf(numberWasCalled(i), Brushes.Black, Brushes.DarkGray), New RectangleF(pos(101).X + (i - 1) * 52 + 6, pos(101).Y - 32, 40, pos(101).Height), centered)
                 Next i
 
             Case game.DICEGAME
@@ -191,7 +194,7 @@ Partial Public Class Form1
                 Dim boxPen As New Pen(Color.Gold, 4)
                 GFX.DrawRectangle(boxPen, pos(4))
                 boxPen.Dispose()
-                GFX.DrawString("Press SPACE to stop the dice", instFont, Brushes.Black, New RectangleF(pos(7).X, pos(7).Y, pos(7).Width, pos(7).Height), centered)
+                GFX.DrawString("Press SPACE to stop the dice", instFont2, Brushes.Black, New RectangleF(pos(7).X, pos(7).Y, pos(7).Width, pos(7).Height), centered)
                 For i As Integer = 0 To 2
                     GFX.DrawImage(miscBmp, pos(i), New Rectangle(228 + ((stuff(i) - 1) * 48), 371, 48, 48), GraphicsUnit.Pixel)
                     GFX.DrawRectangle(Pens.Black, pos(i))

@@ -35,8 +35,9 @@ Public Class Games11To20Tests
         Assert.False(p.GetF("wonGame"))
     End Sub
 
-    'the frame shows a piece of the game's own at (x, y), over the picture initTemplate stamped
+    'the next frame shows a piece of the game's own at (x, y), over the picture initTemplate stamped
     Private Shared Sub Shows(ByVal p As Play, ByVal x As Integer, ByVal y As Integer)
+        p.Tick()
         Assert.NotEqual(CType(p.GetF("BGBmp"), Bitmap).GetPixel(x, y), CType(p.GetF("Backbuffer"), Bitmap).GetPixel(x, y))
     End Sub
 
@@ -46,6 +47,14 @@ Public Class Games11To20Tests
             p.Tick()
         Next
         Assert.False(cond())
+    End Sub
+
+    'Space, count times, each once the intermission is over and the game shows what is wanted
+    Private Shared Sub SpaceWhen(ByVal p As Play, ByVal count As Integer, ByVal wanted As Func(Of Boolean))
+        For i As Integer = 1 To count
+            TickWhile(p, Function() p.GetF("interm") > 0 OrElse Not wanted())
+            p.Key(Keys.Space)
+        Next
     End Sub
 
     Private Shared Function Stuff(ByVal p As Play, ByVal i As Integer) As Integer
@@ -77,7 +86,6 @@ Public Class Games11To20Tests
     <Fact>
     Public Sub Q3ClickTheWayTheQubeWentToWin()
         Using p = Start(Form1.game.Q3)
-            p.Tick()
             Shows(p, PosOf(p, 5).X + 4, PosOf(p, 5).Y + 4)
             For round As Integer = 1 To p.GetF("required")
                 TickWhile(p, Function() Stuff(p, 0) > 0 OrElse p.GetF("interm") > 0)
@@ -101,7 +109,6 @@ Public Class Games11To20Tests
     <Fact>
     Public Sub InkeysTypeEachKeyAtTheTapToWin()
         Using p = Start(Form1.game.INKEYS)
-            p.Tick()
             Shows(p, PosOf(p, 20).X + 2, PosOf(p, 20).Y + 2)
             For i As Integer = 0 To p.GetF("required") - 1
                 TickWhile(p, Function() p.GetF("interm") > 0)
@@ -126,12 +133,8 @@ Public Class Games11To20Tests
     <Fact>
     Public Sub NumberCrazeKeepBigNumbersToWin()
         Using p = Start(Form1.game.NUMBERCRAZE)
-            p.Tick()
             Shows(p, PosOf(p, 3).X + 4, PosOf(p, 3).Y + 4)
-            For round As Integer = 1 To 8
-                TickWhile(p, Function() p.GetF("interm") > 0 OrElse p.GetF("yourAns") < 60)
-                p.Key(Keys.Space)
-            Next
+            SpaceWhen(p, 8, Function() p.GetF("yourAns") >= 60)
             Wins(p)
         End Using
     End Sub
@@ -139,10 +142,7 @@ Public Class Games11To20Tests
     <Fact>
     Public Sub NumberCrazeSmallNumbersLose()
         Using p = Start(Form1.game.NUMBERCRAZE)
-            For round As Integer = 1 To 8
-                TickWhile(p, Function() p.GetF("interm") > 0 OrElse p.GetF("yourAns") >= 40)
-                p.Key(Keys.Space)
-            Next
+            SpaceWhen(p, 8, Function() p.GetF("yourAns") < 40)
             Lost(p)
         End Using
     End Sub
@@ -150,7 +150,6 @@ Public Class Games11To20Tests
     <Fact>
     Public Sub OwnedDodgeTheBallsToWin()
         Using p = Start(Form1.game.OWNED)
-            p.Tick()
             Shows(p, PosOf(p, 0).X + 38, PosOf(p, 0).Y + 24)
             For t As Integer = 1 To 150
                 Dim pos() As Rectangle = p.GetF("pos"), live() As Boolean = p.GetF("posExists")
@@ -190,7 +189,6 @@ Public Class Games11To20Tests
     <Fact>
     Public Sub VectorLandInTheSquareToWin()
         Using p = Start(Form1.game.VECTOR)
-            p.Tick()
             Shows(p, PosOf(p, 2).X + 4, PosOf(p, 2).Y + 4)
             For i As Integer = 1 To 40
                 If PosOf(p, 2).Bottom > 391 Then Exit For
@@ -227,7 +225,6 @@ Public Class Games11To20Tests
     <Fact>
     Public Sub BrokenVisageCountTheBrokenFacesToWin()
         Using p = Start(Form1.game.BROKENVISAGE)
-            p.Tick()
             Shows(p, PosOf(p, 0).X + 128, PosOf(p, 0).Y + 40)
             AnswerVisages(p, p.GetF("correctAns"))
             TickWhile(p, Function() Not p.GetF("wonGame"), 30)
@@ -247,7 +244,6 @@ Public Class Games11To20Tests
     <Fact>
     Public Sub SafeZoneClickJustLeftOfTheBlasterToWin()
         Using p = Start(Form1.game.SAFEZONE)
-            p.Tick()
             Shows(p, 10, 300)
             For t As Integer = 1 To 400
                 If p.GetF("wonGame") Then Exit For
@@ -273,7 +269,6 @@ Public Class Games11To20Tests
     <Fact>
     Public Sub Burn3ZinesBurnAllThreeToWin()
         Using p = Start(Form1.game.BURN3ZINES)
-            p.Tick()
             Shows(p, PosOf(p, 0).X + 58, PosOf(p, 0).Y + 100)
             For shot As Integer = 1 To 40
                 If p.GetF("wonGame") Then Exit For
@@ -318,8 +313,7 @@ Public Class Games11To20Tests
     <Fact>
     Public Sub Mo2ClickCalledCardsToWin()
         Using p = Start(Form1.game.MO2)
-            p.Tick()
-            Shows(p, PosOf(p, 101).X + 10, PosOf(p, 101).Y + 4)
+            Shows(p, PosOf(p, 101).X + 10, PosOf(p, 101).Y - 28)
             For t As Integer = 1 To 3000
                 If p.GetF("wonGame") Then Exit For
                 Dim spot As Point = CardSpot(p, True)
@@ -355,12 +349,8 @@ Public Class Games11To20Tests
     <Fact>
     Public Sub DiceGameStopOnPairsToWin()
         Using p = Start(Form1.game.DICEGAME)
-            p.Tick()
             Shows(p, PosOf(p, 4).X, PosOf(p, 4).Y + 100)
-            For roll As Integer = 1 To 5
-                TickWhile(p, Function() p.GetF("interm") > 0 OrElse Not DiceShow(p, True))
-                p.Key(Keys.Space)
-            Next
+            SpaceWhen(p, 5, Function() DiceShow(p, True))
             TickWhile(p, Function() Not p.GetF("wonGame"), 30)
             Wins(p)
         End Using
@@ -369,10 +359,7 @@ Public Class Games11To20Tests
     <Fact>
     Public Sub DiceGameNoScoreLoses()
         Using p = Start(Form1.game.DICEGAME)
-            For roll As Integer = 1 To 5
-                TickWhile(p, Function() p.GetF("interm") > 0 OrElse Not DiceShow(p, False))
-                p.Key(Keys.Space)
-            Next
+            SpaceWhen(p, 5, Function() DiceShow(p, False))
             p.TickUntil(Form1.mode.SELECTSCREEN, 30)
             Lost(p)
         End Using
