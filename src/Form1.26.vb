@@ -71,7 +71,8 @@ Partial Public Class Form1
                 GFX.DrawString("Total", instFont, Brushes.Black, New RectangleF(pos(6).X, pos(6).Y, pos(6).Width, pos(6).Height), alignLeft)
                 GFX.DrawString(correctAns.ToString, timeScoreFont, IIf(correctAns >= required, Brushes.Green, Brushes.Black), New RectangleF(pos(7).X, pos(7).Y, pos(7).Width, pos(7).Height), alignLeft)
                 GFX.DrawString("Goal: " & required, timeScoreFont18, Brushes.Black, New RectangleF(pos(1).X, pos(1).Y, pos(1).Width, pos(1).Height), centered)
-                drawRound(Math.Min(numCorrect, 8) & "/8")
+                ' the round beside the "Round:" label of initTemplate(4), under the score
+                GFX.DrawString(Math.Min(numCorrect, 8) & "/8", timeScoreFont, Brushes.Black, New RectangleF(568, 36, 224, 40), alignLeft)
 
             Case game.OWNED
                 ' "Survive for:" is stamped at (240, 8); the echelon's word floats behind the play.
@@ -146,7 +147,7 @@ Partial Public Class Form1
                 zapBrush.Dispose()
                 draw3DRect(Pens.Black, Color.OrangeRed, Color.DarkRed, pos(0), 5)
                 drawScore(yourAns & "/" & required)
-                drawRound(Math.Min(numCorrect + 1, correctAns) & "/" & correctAns)
+                GFX.DrawString(Math.Min(numCorrect + 1, correctAns) & "/" & correctAns, timeScoreFont, Brushes.Black, New RectangleF(568, 36, 224, 40), alignLeft)
 
             Case game.BURN3ZINES
                 drawTime(New Rectangle(320, 0, 152, 48))
@@ -213,7 +214,7 @@ Partial Public Class Form1
                 GFX.DrawString("Total: " & yourAns, instFont, Brushes.White, New RectangleF(pos(8).X, pos(8).Y, pos(8).Width, pos(8).Height), alignLeft)
                 GFX.DrawString("Need: " & required, instFont, Brushes.White, New RectangleF(pos(9).X, pos(9).Y, pos(9).Width, pos(9).Height), alignLeft)
                 drawScore(yourAns.ToString)
-                drawRound(Math.Min(numCorrect, 5) & "/5")
+                GFX.DrawString(Math.Min(numCorrect, 5) & "/5", timeScoreFont, Brushes.Black, New RectangleF(568, 36, 224, 40), alignLeft)
 
             ' games 21 to 31
 
@@ -238,10 +239,5 @@ Partial Public Class Form1
     'the value beside the "Score:" label of initTemplate(2)
     Private Sub drawScore(ByVal value As String)
         GFX.DrawString(value, timeScoreFont, Brushes.Black, New RectangleF(568, 4, 224, 40), alignLeft)
-    End Sub
-
-    'the value beside the "Round:" label of initTemplate(4)
-    Private Sub drawRound(ByVal value As String)
-        GFX.DrawString(value, timeScoreFont, Brushes.Black, New RectangleF(568, 36, 224, 40), alignLeft)
     End Sub
 End Class
