@@ -130,6 +130,19 @@ Public Class Games11To20Tests
         End Using
     End Sub
 
+    'a space, which the key roll (32 to 126) can pick, shows on its cap and is typed with the bar
+    <Fact>
+    Public Sub InkeysSpaceKeyIsShownAndTyped()
+        Using p = Start(Form1.game.INKEYS)
+            CType(p.GetF("stuff"), Object())(0) = 32
+            TickWhile(p, Function() p.GetF("interm") > 0)
+            Dim cap As Rectangle = PosOf(p, 20), frame As Bitmap = p.GetF("Backbuffer")
+            Assert.True(Enumerable.Range(cap.X + 3, cap.Width - 6).Any(Function(x) Enumerable.Range(cap.Y + 3, cap.Height - 6).Any(Function(y) frame.GetPixel(x, y).R < 100)))
+            p.Type(" "c)
+            Assert.Equal(1, p.GetF("numCorrect"))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub NumberCrazeKeepBigNumbersToWin()
         Using p = Start(Form1.game.NUMBERCRAZE)
