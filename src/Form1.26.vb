@@ -274,7 +274,7 @@ Partial Public Class Form1
             Case game.BROKENVISAGE
                 drawTime(pos(2))
                 If stuff(3) = 0 Then
-                    GFX.DrawImageUnscaled(HUDBmp(8), pos(4).X + (pos(4).Width - HUDBmp(8).Width) \ 2, pos(4).Y + (pos(4).Height - HUDBmp(8).Height) \ 2)
+                    drawCentered(HUDBmp(8), pos(4))
                     ' stuff(4) ends one past the last face, at stuff(0), so no face is read there.
                     If stuff(4) < stuff(0) Then
                         ' Face kinds 0 to 3 differ in colour and mouth; a broken one is cracked.
