@@ -378,7 +378,6 @@ Partial Public Class Form1
 
             ' games 21 to 31
             Case game.ZPOINTER
-
                 ' While waiting (interm = 0) the z fades in with the alpha GameUpdate keeps in
                 ' cm.Matrix33; DrawString cannot take ia, so the alpha goes into the brush. It is
                 ' opaque while it moves. pos(0) is the box the cursor must stay out of.
@@ -388,7 +387,6 @@ Partial Public Class Form1
                 GFX.DrawString(numCorrect & " / " & required, timeScoreFont, Brushes.Black, 560, 32)
 
             Case game.QUICKQUIZ
-
                 ' The left operand, the operator and the right operand slide in from three sides
                 ' while stuff(3) counts down. A trig operator reads "a sin b", i.e. a * sin(b deg).
                 drawCentered(HUDBmp(6), pos(11))
@@ -400,7 +398,6 @@ Partial Public Class Form1
                 drawScore(numCorrect & " / " & required)
 
             Case game.UNSCRAMBLE
-
                 drawCentered(HUDBmp(8), pos(2))
                 ' The right word shows for the 15 ticks after a wrong answer (stuff(0)) and through
                 ' the intermission after a right one.
@@ -412,7 +409,6 @@ Partial Public Class Form1
                 drawScore(numCorrect & " / " & required)
 
             Case game.IN2IT
-
                 ' Watch phase: the prebuilt picture of the objects with a bar for the time left.
                 ' Answer phase: the objects are gone and the question sits above the box. In the
                 ' intermission they come back beside the verdict.
@@ -427,7 +423,6 @@ Partial Public Class Form1
                 End If
 
             Case game.RPS7
-
                 ' The seven move buttons, grey until stuff(3) opens the choice; the picked one
                 ' blinks. pos(4) counts 1-2-3 with the sounds of ticks 1, 11 and 21.
                 Dim moves() As Rectangle = {pos(0), pos(1), pos(2), pos(20), pos(21), pos(22), pos(23)}
@@ -452,7 +447,6 @@ Partial Public Class Form1
                 GFX.DrawString("Round " & numCorrect, timeScoreFont18, Brushes.Black, New RectangleF(pos(25).X, pos(25).Y, pos(25).Width, pos(25).Height), centered)
 
             Case game.BRAINMASHER
-
                 ' The numbers are only heard: the listen phase shows no digit, and the answer
                 ' (sum of what was heard) appears only in the intermission.
                 draw3DRect(Pens.White, Color.SlateBlue, Color.MidnightBlue, pos(0), 10)
@@ -462,14 +456,12 @@ Partial Public Class Form1
                 If interm > 0 Then drawReply(pos(2), yourAns = correctAns, "You: " & yourAns & vbCrLf & "Sum: " & correctAns)
 
             Case game.MI1
-
                 drawCentered(HUDBmp(8), pos(0))
                 If interm > 0 Then drawReply(pos(102), String.Compare(yourString, correctString, True) = 0, correctString)
                 drawTime(pos(101))
                 drawScore(numCorrect & " / " & required)
 
             Case game.ABCMANIA
-
                 drawCentered(HUDBmp(8), pos(2))
                 If interm = 0 Then GFX.DrawString("Type the missing first letter!", instFont, Brushes.Black, New RectangleF(pos(3).X, pos(3).Y, pos(3).Width, pos(3).Height), centered)
                 ' stuff(0) is 0 for a right key and 1 for a wrong one.
@@ -478,7 +470,6 @@ Partial Public Class Form1
                 drawScore(numCorrect & " / " & required)
 
             Case game.PENCILGAME
-
                 ' Three pencils; once Space stops them, one side is measured every 10 ticks
                 ' (interm 1 to 3) from tip to tip, and numCorrect sums the sides.
                 For i As Integer = 0 To 2
@@ -495,7 +486,6 @@ Partial Public Class Form1
                 drawScore(numCorrect)
 
             Case game.ITSGOING2BREAK
-
                 For i As Integer = 0 To maxAtOnce
                     If posExists(i) Then drawObj(posID(i), pos(i))
                 Next
@@ -503,7 +493,6 @@ Partial Public Class Form1
                 GFX.DrawString(correctAns, timeScoreFont, Brushes.Black, New RectangleF(pos(102).X, 28, 160, 40), alignLeft)
 
             Case game.MZ2K5
-
                 ' Its labels are on musixBmp, not BGBmp.
                 GFX.DrawImageUnscaled(musixBmp, 0, 0)
                 If stuff(11) = 0 Then
