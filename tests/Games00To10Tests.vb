@@ -8,58 +8,12 @@ Imports G = Dalredor.Form1.game
 ''' </summary>
 Public Class Games00To10Tests
 
-    Friend Shared Function Start(ByVal g As G) As Play
-        Dim p As New Play
-        p.Tick(60) : p.Key(Keys.Space)
-        p.TickUntil(Form1.mode.LOADGAME)
-        p.Click(600, 10)                        'play without saving
-        p.SetF("act", 7)                        'as on a save at the last act: every tile is open
-        p.Click(144 + 64 * (g Mod 9), 32 + 64 * (g \ 9))
-        p.TickUntil(Form1.mode.GAMEINST)
-        p.Key(Keys.Enter)
-        While Not p.GetF("pressSpace2Play") : p.Tick() : End While
-        p.Key(Keys.Space)
-        Assert.Equal(Form1.mode.INGAME, p.Mode)
-        Return p
-    End Function
-
-    'the win screen pays, then returns to the select screen
-    Friend Shared Sub Won(ByVal p As Play)
-        Dim money As Integer = p.GetF("money")
-        Assert.True(p.GetF("wonGame"))
-        p.TickUntil(Form1.mode.SELECTSCREEN, 60)
-        Assert.True(p.GetF("money") > money)
-    End Sub
-
-    Friend Shared Sub Lost(ByVal p As Play, Optional ByVal limit As Integer = 400)
-        p.TickUntil(Form1.mode.SELECTSCREEN, limit)
-        Assert.False(p.GetF("wonGame"))
-    End Sub
-
-    Friend Shared Function R(ByVal p As Play, ByVal i As Integer) As Rectangle
-        Return p.GetF("pos")(i)
-    End Function
-
-    Friend Shared Sub ClickOn(ByVal p As Play, ByVal r As Rectangle)
-        p.Click(r.X + r.Width \ 2, Math.Max(r.Y + r.Height \ 2, r.Y + 10))
-    End Sub
-    'typed into the answer box, then Enter
-    Friend Shared Sub Answer(ByVal p As Play, ByVal text As String)
-        Dim box As TextBox = p.GetF("_TextBox1")
-        box.Text = text
-        p.Run("TextBox1_KeyDown", box, New KeyEventArgs(Keys.Enter))
-    End Sub
-
-    Friend Shared Function S(ByVal p As Play, ByVal i As Integer) As Integer
-        Return CInt(p.GetF("stuff")(i))
-    End Function
-
     <Fact>
     Public Sub Weigh2GoHeaviestColumnWins()
-        Using p = Start(G.WEIGH2GO)
-            ClickOn(p, R(p, 201 + p.GetF("correctAns")))
+        Using p = Play.StartGame(G.WEIGH2GO)
+            p.ClickOn(p.Pos(201 + p.GetF("correctAns")))
             p.Tick(20)
-            Won(p)
+            p.Won(60)
         End Using
     End Sub
 
@@ -67,28 +21,28 @@ Public Class Games00To10Tests
     <Theory>
     <InlineData(G.WEIGH2GO)> <InlineData(G.MEMORYZONE)> <InlineData(G.RITECOLOR)>
     Public Sub WrongPickLoses(ByVal g As G)
-        Using p = Start(g)
+        Using p = Play.StartGame(g)
             Dim c As Integer = p.GetF("correctAns")
             Select Case g
-                Case G.WEIGH2GO : ClickOn(p, R(p, 201 + (c + 1) Mod 4))
+                Case G.WEIGH2GO : p.ClickOn(p.Pos(201 + (c + 1) Mod 4))
                 Case G.MEMORYZONE
-                    While S(p, 4) = 0 : p.Tick() : End While
-                    ClickOn(p, R(p, (c + 1) Mod p.GetF("numCorrect")))
-                Case G.RITECOLOR : ClickOn(p, R(p, 6 + (c + 1) Mod 3))
+                    While p.Stuff(4) = 0 : p.Tick() : End While
+                    p.ClickOn(p.Pos((c + 1) Mod p.GetF("numCorrect")))
+                Case G.RITECOLOR : p.ClickOn(p.Pos(6 + (c + 1) Mod 3))
             End Select
-            Lost(p, 25)
+            p.Lost(25)
         End Using
     End Sub
 
     <Fact>
     Public Sub MO3TrailToTheEdgeOnAMultipleWins()
-        Using p = Start(G.MO3)
+        Using p = Play.StartGame(G.MO3)
             'up the column from the first card to the last one inside the top edge
-            Dim x As Integer = R(p, 0).X, y As Integer = R(p, 0).Y
-            ClickOn(p, R(p, 0))
+            Dim x As Integer = p.Pos(0).X, y As Integer = p.Pos(0).Y
+            p.ClickOn(p.Pos(0))
             While y > 73
                 y -= 73
-                ClickOn(p, R(p, Card(p, Function(r) r.X = x AndAlso r.Y = y)))
+                p.ClickOn(p.Pos(Card(p, Function(r) r.X = x AndAlso r.Y = y)))
             End While
             'the card it spawned over the edge wins on an even sum; an odd card clicked first evens it
             Dim sum As Integer = p.GetF("numCorrect")
@@ -97,40 +51,40 @@ Public Class Games00To10Tests
             If (sum + ids(edge)) Mod 2 <> 0 Then
                 Dim fix = -1
                 For i = 0 To 30
-                    If p.GetF("posExists")(i) AndAlso R(p, i).Y > 0 AndAlso ids(i) Mod 2 = 1 AndAlso (fix < 0 OrElse ids(i) < ids(fix)) Then fix = i
+                    If p.GetF("posExists")(i) AndAlso p.Pos(i).Y > 0 AndAlso ids(i) Mod 2 = 1 AndAlso (fix < 0 OrElse ids(i) < ids(fix)) Then fix = i
                 Next
-                ClickOn(p, R(p, fix))
+                p.ClickOn(p.Pos(fix))
             End If
-            ClickOn(p, R(p, edge))
-            Won(p)
+            p.ClickOn(p.Pos(edge))
+            p.Won(60)
         End Using
     End Sub
 
     'the index of a live card whose rectangle fits
     Private Shared Function Card(ByVal p As Play, ByVal fits As Func(Of Rectangle, Boolean)) As Integer
         For i = 0 To 30
-            If p.GetF("posExists")(i) AndAlso fits(R(p, i)) Then Return i
+            If p.GetF("posExists")(i) AndAlso fits(p.Pos(i)) Then Return i
         Next
         Return -1
     End Function
 
     <Fact>
     Public Sub MO3OverTheMaximumLoses()
-        Using p = Start(G.MO3)
+        Using p = Play.StartGame(G.MO3)
             While p.Mode = Form1.mode.INGAME
-                ClickOn(p, R(p, Card(p, Function(r) r.Y > 0 AndAlso r.X > 0 AndAlso r.Right < 800 AndAlso r.Bottom < 600)))
+                p.ClickOn(p.Pos(Card(p, Function(r) r.Y > 0 AndAlso r.X > 0 AndAlso r.Right < 800 AndAlso r.Bottom < 600)))
             End While
-            Assert.True(p.GetF("numCorrect") > S(p, 0))
-            Lost(p)
+            Assert.True(p.GetF("numCorrect") > p.Stuff(0))
+            p.Lost(400)
         End Using
     End Sub
     <Fact>
     Public Sub FinalFortuneGuessedWordWins()
-        Using p = Start(G.FINALFORTUNE)
+        Using p = Play.StartGame(G.FINALFORTUNE)
             PickLetters(p)
-            Answer(p, p.GetF("correctString"))
+            p.Answer(p.GetF("correctString"))
             p.Tick(20)
-            Won(p)
+            p.Won(60)
         End Using
     End Sub
 
@@ -147,33 +101,33 @@ Public Class Games00To10Tests
 
     <Fact>
     Public Sub Mash2EggsBothBrokenWins()
-        Using p = Start(G.MASH2EGGS)
+        Using p = Play.StartGame(G.MASH2EGGS)
             'a missile fired inside each egg hits it on the next tick
             While p.Mode = Form1.mode.INGAME AndAlso Not p.GetF("wonGame")
                 For i = 0 To 1
-                    If p.GetF("posExists")(i) Then ClickOn(p, R(p, i))
+                    If p.GetF("posExists")(i) Then p.ClickOn(p.Pos(i))
                 Next
                 p.Tick()
             End While
-            Won(p)
+            p.Won(60)
         End Using
     End Sub
 
     <Fact>
     Public Sub RiteColorAllRightWins()
-        Using p = Start(G.RITECOLOR)
+        Using p = Play.StartGame(G.RITECOLOR)
             While Not p.GetF("wonGame")
-                ClickOn(p, R(p, 6 + p.GetF("correctAns")))
+                p.ClickOn(p.Pos(6 + p.GetF("correctAns")))
                 p.Tick(20)
             End While
-            Won(p)
+            p.Won(60)
         End Using
     End Sub
 
     'from echelon 6 the answer is the brightest channel, also when another channel holds 0 to 2
     <Fact>
     Public Sub RiteColorHighEchelonAnswerIsTheBrightest()
-        Using p = Start(G.RITECOLOR)
+        Using p = Play.StartGame(G.RITECOLOR)
             p.SetF("currentEchelon", 9)
             For k = 1 To 1000
                 p.Run("getQuery")
@@ -185,33 +139,33 @@ Public Class Games00To10Tests
 
     <Fact>
     Public Sub TheMinezSafeSquaresWin()
-        Using p = Start(G.THEMINEZ)
+        Using p = Play.StartGame(G.THEMINEZ)
             For i = 0 To 63
-                If p.GetF("posID")(i) = 0 AndAlso Not p.GetF("wonGame") Then ClickOn(p, R(p, i))
+                If p.GetF("posID")(i) = 0 AndAlso Not p.GetF("wonGame") Then p.ClickOn(p.Pos(i))
             Next
-            Won(p)
+            p.Won(60)
         End Using
     End Sub
 
     'one mine past those allowed sets off the explosion, and the game is lost
     <Fact>
     Public Sub TheMinezOneMineTooManyLoses()
-        Using p = Start(G.THEMINEZ)
+        Using p = Play.StartGame(G.THEMINEZ)
             For i = 0 To 63
-                If p.GetF("posID")(i) = 1 AndAlso p.GetF("interm") = 0 Then ClickOn(p, R(p, i))
+                If p.GetF("posID")(i) = 1 AndAlso p.GetF("interm") = 0 Then p.ClickOn(p.Pos(i))
             Next
-            Assert.Equal(-1, S(p, 1))
-            Lost(p, 25)
+            Assert.Equal(-1, p.Stuff(1))
+            p.Lost(25)
         End Using
     End Sub
 
     <Fact>
     Public Sub MemoryZoneRightSquareWins()
-        Using p = Start(G.MEMORYZONE)
-            While S(p, 4) = 0 : p.Tick() : End While
-            ClickOn(p, R(p, p.GetF("correctAns")))
+        Using p = Play.StartGame(G.MEMORYZONE)
+            While p.Stuff(4) = 0 : p.Tick() : End While
+            p.ClickOn(p.Pos(p.GetF("correctAns")))
             p.Tick(21)
-            Won(p)
+            p.Won(60)
         End Using
     End Sub
 
@@ -219,15 +173,15 @@ Public Class Games00To10Tests
     <Theory>
     <InlineData(G.THEELEMENTZ)> <InlineData(G.PHONOREVERSI)> <InlineData(G.AUDIOWORDS)>
     Public Sub TypedAnswersWin(ByVal g As G)
-        Using p = Start(g)
+        Using p = Play.StartGame(g)
             While Not p.GetF("wonGame")
                 If g = G.AUDIOWORDS Then
-                    While S(p, 3) = 0 : p.Tick() : End While
+                    While p.Stuff(3) = 0 : p.Tick() : End While
                 End If
-                Answer(p, p.GetF("correctString"))
+                p.Answer(p.GetF("correctString"))
                 p.Tick(15)
             End While
-            Won(p)
+            p.Won(60)
         End Using
     End Sub
 
@@ -236,27 +190,27 @@ Public Class Games00To10Tests
     <InlineData(G.MASH2EGGS)> <InlineData(G.SCISSORS61)>
     <InlineData(G.THEELEMENTZ)> <InlineData(G.PHONOREVERSI)> <InlineData(G.AUDIOWORDS)> <InlineData(G.FINALFORTUNE)>
     Public Sub TimeOutLoses(ByVal g As G)
-        Using p = Start(g)
+        Using p = Play.StartGame(g)
             If g = G.MASH2EGGS OrElse g = G.SCISSORS61 Then
                 While p.GetF("timeLeft") > 0 : p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty) : End While
             Else
                 If g = G.FINALFORTUNE Then PickLetters(p)
-                Answer(p, "qqq")
+                p.Answer("qqq")
                 Assert.Equal(0, p.GetF("numCorrect"))
             End If
-            Lost(p, 500)
+            p.Lost(500)
         End Using
     End Sub
 
     <Fact>
     Public Sub Scissors61SixtyOneWins()
-        Using p = Start(G.SCISSORS61)
+        Using p = Play.StartGame(G.SCISSORS61)
             While Not p.GetF("wonGame")
                 p.Tick(10)
                 'press on an empty spot, then run the head over the blox one tick at a time
                 Move(p, 400, 550, "dalredor_MouseDown")
                 For i = 1 To 20
-                    Dim b As Rectangle = R(p, i)
+                    Dim b As Rectangle = p.Pos(i)
                     If p.GetF("mDown") AndAlso p.GetF("posExists")(i) AndAlso p.GetF("posID")(i) <> 1000 AndAlso Not Scissor(p, b) Then
                         Move(p, b.X + b.Width \ 2, b.Y + b.Height \ 2, "dalredor_MouseMove")
                         p.Tick()
@@ -264,7 +218,7 @@ Public Class Games00To10Tests
                 Next
                 Move(p, 400, 550, "dalredor_MouseUp")
             End While
-            Won(p)
+            p.Won(60)
         End Using
     End Sub
 
@@ -277,7 +231,7 @@ Public Class Games00To10Tests
     Private Shared Function Scissor(ByVal p As Play, ByVal b As Rectangle) As Boolean
         Dim head As New Rectangle(b.X + b.Width \ 2 - 32, b.Y + b.Height \ 2 - 32, 64, 64)
         For i = 1 To 20
-            If p.GetF("posExists")(i) AndAlso p.GetF("posID")(i) = 1000 AndAlso head.IntersectsWith(R(p, i)) Then Return True
+            If p.GetF("posExists")(i) AndAlso p.GetF("posID")(i) = 1000 AndAlso head.IntersectsWith(p.Pos(i)) Then Return True
         Next
         Return False
     End Function

@@ -4,69 +4,18 @@
 ''' what it set (the answer, the positions) as a player reads the screen.
 ''' </summary>
 Public Class Games11To20Tests
-    'title menu, a new game in slot 0, the game's tile, its instructions and title, then play;
-    'act 7 opens every tile, as a save at the last act would
-    Private Shared Function Start(ByVal g As Form1.game) As Play
-        Dim p As New Play
-        p.Tick(60)
-        p.Key(Keys.Enter)
-        p.TickUntil(Form1.mode.LOADGAME)
-        p.Click(600, 10)
-        p.SetF("act", 7)
-        p.Click(112 + (g Mod 9) * 64 + 32, (g \ 9) * 64 + 32)
-        p.TickUntil(Form1.mode.GAMEINST)
-        p.Key(Keys.Space)
-        TickWhile(p, Function() Not p.GetF("pressSpace2Play"), 60)
-        p.Key(Keys.Space)
-        Assert.Equal(Form1.mode.INGAME, p.Mode)
-        Return p
-    End Function
-
-    'the win screen pays and hands back to the select screen
-    Private Shared Sub Wins(ByVal p As Play)
-        Assert.True(p.GetF("wonGame"))
-        Dim money As Integer = p.GetF("money")
-        p.TickUntil(Form1.mode.SELECTSCREEN, 80)
-        Assert.True(p.GetF("money") > money)
-    End Sub
-
-    Private Shared Sub Lost(ByVal p As Play)
-        Assert.Equal(Form1.mode.SELECTSCREEN, p.Mode)
-        Assert.False(p.GetF("wonGame"))
-    End Sub
-
     'the next frame shows a piece of the game's own at (x, y), over the picture initTemplate stamped
     Private Shared Sub Shows(ByVal p As Play, ByVal x As Integer, ByVal y As Integer)
         p.Tick()
         Assert.NotEqual(CType(p.GetF("BGBmp"), Bitmap).GetPixel(x, y), CType(p.GetF("Backbuffer"), Bitmap).GetPixel(x, y))
     End Sub
 
-    Private Shared Sub TickWhile(ByVal p As Play, ByVal cond As Func(Of Boolean), Optional ByVal limit As Integer = 400)
-        For i As Integer = 1 To limit
-            If Not cond() Then Return
-            p.Tick()
-        Next
-        Assert.False(cond())
-    End Sub
-
     'Space, count times, each once the intermission is over and the game shows what is wanted
     Private Shared Sub SpaceWhen(ByVal p As Play, ByVal count As Integer, ByVal wanted As Func(Of Boolean))
         For i As Integer = 1 To count
-            TickWhile(p, Function() p.GetF("interm") > 0 OrElse Not wanted())
+            p.TickWhile(Function() p.GetF("interm") > 0 OrElse Not wanted())
             p.Key(Keys.Space)
         Next
-    End Sub
-
-    Private Shared Function Stuff(ByVal p As Play, ByVal i As Integer) As Integer
-        Return CInt(CType(p.GetF("stuff"), Object())(i))
-    End Function
-
-    Private Shared Function PosOf(ByVal p As Play, ByVal i As Integer) As Rectangle
-        Return CType(p.GetF("pos"), Rectangle())(i)
-    End Function
-
-    Private Shared Sub ClickOn(ByVal p As Play, ByVal r As Rectangle)
-        p.Click(r.X + r.Width \ 2, r.Y + r.Height \ 2)
     End Sub
 
     'one tick with a key held down
@@ -85,58 +34,58 @@ Public Class Games11To20Tests
 
     <Fact>
     Public Sub Q3ClickTheWayTheQubeWentToWin()
-        Using p = Start(Form1.game.Q3)
-            Shows(p, PosOf(p, 5).X + 4, PosOf(p, 5).Y + 4)
+        Using p = Play.StartGame(Form1.game.Q3)
+            Shows(p, p.Pos(5).X + 4, p.Pos(5).Y + 4)
             For round As Integer = 1 To p.GetF("required")
-                TickWhile(p, Function() Stuff(p, 0) > 0 OrElse p.GetF("interm") > 0)
-                ClickOn(p, PosOf(p, p.GetF("correctAns")))
+                p.TickWhile(Function() p.Stuff(0) > 0 OrElse p.GetF("interm") > 0)
+                p.ClickOn(p.Pos(p.GetF("correctAns")))
                 Assert.Equal(round, p.GetF("numCorrect"))
             Next
-            TickWhile(p, Function() Not p.GetF("wonGame"), 20)
-            Wins(p)
+            p.TickWhile(Function() Not p.GetF("wonGame"), 20)
+            p.Won(80)
         End Using
     End Sub
 
     <Fact>
     Public Sub Q3WrongWayLoses()
-        Using p = Start(Form1.game.Q3)
-            TickWhile(p, Function() Stuff(p, 0) > 0)
-            ClickOn(p, PosOf(p, p.GetF("correctAns") Mod 8 + 1))
-            Lost(p)
+        Using p = Play.StartGame(Form1.game.Q3)
+            p.TickWhile(Function() p.Stuff(0) > 0)
+            p.ClickOn(p.Pos(p.GetF("correctAns") Mod 8 + 1))
+            p.Lost()
         End Using
     End Sub
 
     <Fact>
     Public Sub InkeysTypeEachKeyAtTheTapToWin()
-        Using p = Start(Form1.game.INKEYS)
-            Shows(p, PosOf(p, 20).X + 2, PosOf(p, 20).Y + 2)
+        Using p = Play.StartGame(Form1.game.INKEYS)
+            Shows(p, p.Pos(20).X + 2, p.Pos(20).Y + 2)
             For i As Integer = 0 To p.GetF("required") - 1
-                TickWhile(p, Function() p.GetF("interm") > 0)
-                p.Type(Chr(Stuff(p, i)))
+                p.TickWhile(Function() p.GetF("interm") > 0)
+                p.Type(Chr(p.Stuff(i)))
             Next
             p.Tick()
-            Wins(p)
+            p.Won(80)
         End Using
     End Sub
 
     <Fact>
     Public Sub InkeysWrongKeyIsIgnoredAndTimeRunsOut()
-        Using p = Start(Form1.game.INKEYS)
-            TickWhile(p, Function() p.GetF("interm") > 0)
-            p.Type(Chr(IIf(Stuff(p, 0) = 65, 66, 65)))
+        Using p = Play.StartGame(Form1.game.INKEYS)
+            p.TickWhile(Function() p.GetF("interm") > 0)
+            p.Type(Chr(IIf(p.Stuff(0) = 65, 66, 65)))
             Assert.Equal(0, p.GetF("numCorrect"))
             p.TickUntil(Form1.mode.SELECTSCREEN, 400)
-            Lost(p)
+            p.Lost()
         End Using
     End Sub
 
     'a space, which the key roll (32 to 126) can pick, shows on its cap and is typed with the bar
     <Fact>
     Public Sub InkeysSpaceKeyIsShownAndTyped()
-        Using p = Start(Form1.game.INKEYS)
+        Using p = Play.StartGame(Form1.game.INKEYS)
             CType(p.GetF("stuff"), Object())(0) = 32
-            TickWhile(p, Function() p.GetF("interm") > 0)
-            Dim cap As Rectangle = PosOf(p, 20), frame As Bitmap = p.GetF("Backbuffer")
+            p.TickWhile(Function() p.GetF("interm") > 0)
+            Dim cap As Rectangle = p.Pos(20), frame As Bitmap = p.GetF("Backbuffer")
             Assert.True(Enumerable.Range(cap.X + 3, cap.Width - 6).Any(Function(x) Enumerable.Range(cap.Y + 3, cap.Height - 6).Any(Function(y) frame.GetPixel(x, y).R < 100)))
             p.Type(" "c)
             Assert.Equal(1, p.GetF("numCorrect"))
@@ -145,25 +94,25 @@ Public Class Games11To20Tests
 
     <Fact>
     Public Sub NumberCrazeKeepBigNumbersToWin()
-        Using p = Start(Form1.game.NUMBERCRAZE)
-            Shows(p, PosOf(p, 3).X + 4, PosOf(p, 3).Y + 4)
+        Using p = Play.StartGame(Form1.game.NUMBERCRAZE)
+            Shows(p, p.Pos(3).X + 4, p.Pos(3).Y + 4)
             SpaceWhen(p, 8, Function() p.GetF("yourAns") >= 60)
-            Wins(p)
+            p.Won(80)
         End Using
     End Sub
 
     <Fact>
     Public Sub NumberCrazeSmallNumbersLose()
-        Using p = Start(Form1.game.NUMBERCRAZE)
+        Using p = Play.StartGame(Form1.game.NUMBERCRAZE)
             SpaceWhen(p, 8, Function() p.GetF("yourAns") < 40)
-            Lost(p)
+            p.Lost()
         End Using
     End Sub
 
     <Fact>
     Public Sub OwnedDodgeTheBallsToWin()
-        Using p = Start(Form1.game.OWNED)
-            Shows(p, PosOf(p, 0).X + 38, PosOf(p, 0).Y + 24)
+        Using p = Play.StartGame(Form1.game.OWNED)
+            Shows(p, p.Pos(0).X + 38, p.Pos(0).Y + 24)
             For t As Integer = 1 To 150
                 Dim pos() As Rectangle = p.GetF("pos"), live() As Boolean = p.GetF("posExists")
                 ' the nearest spot, in the player's 25 px steps, that no ball above him is over, on
@@ -178,13 +127,13 @@ Public Class Games11To20Tests
             Next
             Assert.Equal(0, p.GetF("interm"))
             p.Tick()
-            Wins(p)
+            p.Won(80)
         End Using
     End Sub
 
     <Fact>
     Public Sub OwnedHitByABallLoses()
-        Using p = Start(Form1.game.OWNED)
+        Using p = Play.StartGame(Form1.game.OWNED)
             p.Run("dalredor_KeyDown", p.Form, New KeyEventArgs(Keys.Up))
             For t As Integer = 1 To 600
                 If p.GetF("interm") > 0 Then Exit For
@@ -193,7 +142,7 @@ Public Class Games11To20Tests
                 Hold(p, IIf(pos(ball).X < pos(0).X, Keys.Left, Keys.Right))
             Next
             p.TickUntil(Form1.mode.SELECTSCREEN, 25)
-            Lost(p)
+            p.Lost()
         End Using
     End Sub
 
@@ -201,35 +150,35 @@ Public Class Games11To20Tests
     'until one reaches down there, then the tap is made under it
     <Fact>
     Public Sub VectorLandInTheSquareToWin()
-        Using p = Start(Form1.game.VECTOR)
-            Shows(p, PosOf(p, 2).X + 4, PosOf(p, 2).Y + 4)
+        Using p = Play.StartGame(Form1.game.VECTOR)
+            Shows(p, p.Pos(2).X + 4, p.Pos(2).Y + 4)
             For i As Integer = 1 To 40
-                If PosOf(p, 2).Bottom > 391 Then Exit For
+                If p.Pos(2).Bottom > 391 Then Exit For
                 p.Run("GameInit")
             Next
-            Dim tree As Rectangle = PosOf(p, 2)
-            TickWhile(p, Function() p.GetF("progress") < 10 OrElse Math.Abs(PosOf(p, 1).X + 32 - tree.X - tree.Width \ 2) > tree.Width \ 2 - 8)
+            Dim tree As Rectangle = p.Pos(2)
+            p.TickWhile(Function() p.GetF("progress") < 10 OrElse Math.Abs(p.Pos(1).X + 32 - tree.X - tree.Width \ 2) > tree.Width \ 2 - 8)
             p.Click(400, 300)
-            TickWhile(p, Function() Not p.GetF("wonGame"), 60)
-            Wins(p)
+            p.TickWhile(Function() Not p.GetF("wonGame"), 60)
+            p.Won(80)
         End Using
     End Sub
 
     <Fact>
     Public Sub VectorMissEveryTryLoses()
-        Using p = Start(Form1.game.VECTOR)
-            Dim tree As Rectangle = PosOf(p, 2)
+        Using p = Play.StartGame(Form1.game.VECTOR)
+            Dim tree As Rectangle = p.Pos(2)
             For i As Integer = 1 To 10
-                TickWhile(p, Function() p.GetF("progress") < 10 OrElse (PosOf(p, 1).Right > tree.X AndAlso PosOf(p, 1).X < tree.Right))
+                p.TickWhile(Function() p.GetF("progress") < 10 OrElse (p.Pos(1).Right > tree.X AndAlso p.Pos(1).X < tree.Right))
                 p.Click(400, 300)
-                TickWhile(p, Function() p.GetF("interm") > 0 AndAlso p.Mode = Form1.mode.INGAME, 60)
+                p.TickWhile(Function() p.GetF("interm") > 0 AndAlso p.Mode = Form1.mode.INGAME, 60)
             Next
-            Lost(p)
+            p.Lost()
         End Using
     End Sub
 
     Private Shared Sub AnswerVisages(ByVal p As Play, ByVal count As Integer)
-        TickWhile(p, Function() Stuff(p, 3) = 0)
+        p.TickWhile(Function() p.Stuff(3) = 0)
         Dim box As TextBox = p.GetF("_TextBox1")
         box.Text = count.ToString
         p.Run("TextBox1_KeyDown", box, New KeyEventArgs(Keys.Enter))
@@ -237,43 +186,43 @@ Public Class Games11To20Tests
 
     <Fact>
     Public Sub BrokenVisageCountTheBrokenFacesToWin()
-        Using p = Start(Form1.game.BROKENVISAGE)
-            Shows(p, PosOf(p, 0).X + 128, PosOf(p, 0).Y + 40)
+        Using p = Play.StartGame(Form1.game.BROKENVISAGE)
+            Shows(p, p.Pos(0).X + 128, p.Pos(0).Y + 40)
             AnswerVisages(p, p.GetF("correctAns"))
-            TickWhile(p, Function() Not p.GetF("wonGame"), 30)
-            Wins(p)
+            p.TickWhile(Function() Not p.GetF("wonGame"), 30)
+            p.Won(80)
         End Using
     End Sub
 
     <Fact>
     Public Sub BrokenVisageWrongCountLoses()
-        Using p = Start(Form1.game.BROKENVISAGE)
+        Using p = Play.StartGame(Form1.game.BROKENVISAGE)
             AnswerVisages(p, p.GetF("correctAns") + 1)
             p.TickUntil(Form1.mode.SELECTSCREEN, 30)
-            Lost(p)
+            p.Lost()
         End Using
     End Sub
 
     <Fact>
     Public Sub SafeZoneClickJustLeftOfTheBlasterToWin()
-        Using p = Start(Form1.game.SAFEZONE)
+        Using p = Play.StartGame(Form1.game.SAFEZONE)
             Shows(p, 10, 300)
             For t As Integer = 1 To 400
                 If p.GetF("wonGame") Then Exit For
-                If PosOf(p, 0).X > 0 Then p.Click(PosOf(p, 0).X - 1, 300)
+                If p.Pos(0).X > 0 Then p.Click(p.Pos(0).X - 1, 300)
                 p.Tick()
             Next
-            Wins(p)
+            p.Won(80)
         End Using
     End Sub
 
     <Fact>
     Public Sub SafeZoneClickOnTheBlasterLoses()
-        Using p = Start(Form1.game.SAFEZONE)
-            p.Click(PosOf(p, 0).X + 10, 300)
+        Using p = Play.StartGame(Form1.game.SAFEZONE)
+            p.Click(p.Pos(0).X + 10, 300)
             Assert.True(p.GetF("yourAns") < 0)
             p.TickUntil(Form1.mode.SELECTSCREEN, 400)
-            Lost(p)
+            p.Lost()
         End Using
     End Sub
 
@@ -281,32 +230,32 @@ Public Class Games11To20Tests
     'first zine left (the launcher sits 80 px left of the mouse, its shot 27 px left)
     <Fact>
     Public Sub Burn3ZinesBurnAllThreeToWin()
-        Using p = Start(Form1.game.BURN3ZINES)
-            Shows(p, PosOf(p, 0).X + 58, PosOf(p, 0).Y + 100)
+        Using p = Play.StartGame(Form1.game.BURN3ZINES)
+            Shows(p, p.Pos(0).X + 58, p.Pos(0).Y + 100)
             For shot As Integer = 1 To 40
                 If p.GetF("wonGame") Then Exit For
                 p.Run("dalredor_MouseDown", p.Form, New MouseEventArgs(MouseButtons.Left, 1, 400, 500, 0))
-                TickWhile(p, Function() Stuff(p, 2) < Stuff(p, 4) OrElse Stuff(p, 0) < 10)
+                p.TickWhile(Function() p.Stuff(2) < p.Stuff(4) OrElse p.Stuff(0) < 10)
                 Dim live() As Boolean = p.GetF("posExists")
-                Dim zine As Rectangle = PosOf(p, Enumerable.Range(0, 3).First(Function(i) live(i)))
+                Dim zine As Rectangle = p.Pos(Enumerable.Range(0, 3).First(Function(i) live(i)))
                 Dim x As Integer = zine.X + zine.Width \ 2 + 27
                 p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, x, 500, 0))
                 p.Run("dalredor_MouseUp", p.Form, New MouseEventArgs(MouseButtons.Left, 1, x, 500, 0))
                 p.Tick()
                 ' the shot speeds up by its charge each tick: 3 * 20 + 1, then 20 more
                 Assert.Equal(81, CType(p.GetF("posVelY"), Integer())(3))
-                TickWhile(p, Function() p.GetF("interm") > 0 AndAlso Not p.GetF("wonGame"), 20)
+                p.TickWhile(Function() p.GetF("interm") > 0 AndAlso Not p.GetF("wonGame"), 20)
             Next
-            Wins(p)
+            p.Won(80)
         End Using
     End Sub
 
     <Fact>
     Public Sub Burn3ZinesTimeRunsOutLoses()
-        Using p = Start(Form1.game.BURN3ZINES)
+        Using p = Play.StartGame(Form1.game.BURN3ZINES)
             Seconds(p, 45)
             p.Tick()
-            Lost(p)
+            p.Lost()
         End Using
     End Sub
 
@@ -314,7 +263,7 @@ Public Class Games11To20Tests
     'other card; -1 when there is none this tick
     Private Shared Function CardSpot(ByVal p As Play, ByVal called As Boolean) As Point
         Dim pos() As Rectangle = p.GetF("pos"), live() As Boolean = p.GetF("posExists"), id() As Integer = p.GetF("posID")
-        For Each i As Integer In Enumerable.Range(0, 51).Where(Function(k) live(k) AndAlso pos(k).Y >= 0 AndAlso pos(k).Bottom < 600 AndAlso (Stuff(p, id(k)) = 1) = called)
+        For Each i As Integer In Enumerable.Range(0, 51).Where(Function(k) live(k) AndAlso pos(k).Y >= 0 AndAlso pos(k).Bottom < 600 AndAlso (p.Stuff(id(k)) = 1) = called)
             For Each pt As Point In {New Point(4, 4), New Point(26, 36), New Point(48, 68), New Point(48, 4), New Point(4, 68)}
                 Dim spot As New Point(pos(i).X + pt.X, pos(i).Y + pt.Y)
                 If Not Enumerable.Range(0, 51).Any(Function(k) k <> i AndAlso live(k) AndAlso pos(k).Contains(spot)) Then Return spot
@@ -325,56 +274,56 @@ Public Class Games11To20Tests
 
     <Fact>
     Public Sub Mo2ClickCalledCardsToWin()
-        Using p = Start(Form1.game.MO2)
-            Shows(p, PosOf(p, 101).X + 10, PosOf(p, 101).Y - 28)
+        Using p = Play.StartGame(Form1.game.MO2)
+            Shows(p, p.Pos(101).X + 10, p.Pos(101).Y - 28)
             For t As Integer = 1 To 3000
                 If p.GetF("wonGame") Then Exit For
                 Dim spot As Point = CardSpot(p, True)
                 If spot.X >= 0 Then p.Click(spot.X, spot.Y)
                 p.Tick()
             Next
-            Wins(p)
+            p.Won(80)
         End Using
     End Sub
 
     <Fact>
     Public Sub Mo2UncalledCardCostsAndTimeRunsOut()
-        Using p = Start(Form1.game.MO2)
-            TickWhile(p, Function() CardSpot(p, False).X < 0)
+        Using p = Play.StartGame(Form1.game.MO2)
+            p.TickWhile(Function() CardSpot(p, False).X < 0)
             Dim spot As Point = CardSpot(p, False)
             p.Click(spot.X, spot.Y)
             Assert.True(p.GetF("correctAns") < 0)
             Seconds(p, 55)
             p.Tick()
-            Lost(p)
+            p.Lost()
         End Using
     End Sub
 
     'all three dice inside the box, and the three of them either scoring (a pair or better, not
     '1-1-1) or not (all different, not 4-5-6)
     Private Shared Function DiceShow(ByVal p As Play, ByVal scoring As Boolean) As Boolean
-        Dim d() As Integer = {Stuff(p, 0), Stuff(p, 1), Stuff(p, 2)}
-        If Not Enumerable.Range(0, 3).All(Function(i) PosOf(p, 4).Contains(PosOf(p, i))) Then Return False
+        Dim d() As Integer = {p.Stuff(0), p.Stuff(1), p.Stuff(2)}
+        If Not Enumerable.Range(0, 3).All(Function(i) p.Pos(4).Contains(p.Pos(i))) Then Return False
         If scoring Then Return d.Distinct().Count() < 3 AndAlso d.Sum() > 3
         Return d.Distinct().Count() = 3 AndAlso d.Sum() <> 15
     End Function
 
     <Fact>
     Public Sub DiceGameStopOnPairsToWin()
-        Using p = Start(Form1.game.DICEGAME)
-            Shows(p, PosOf(p, 4).X, PosOf(p, 4).Y + 100)
+        Using p = Play.StartGame(Form1.game.DICEGAME)
+            Shows(p, p.Pos(4).X, p.Pos(4).Y + 100)
             SpaceWhen(p, 5, Function() DiceShow(p, True))
-            TickWhile(p, Function() Not p.GetF("wonGame"), 30)
-            Wins(p)
+            p.TickWhile(Function() Not p.GetF("wonGame"), 30)
+            p.Won(80)
         End Using
     End Sub
 
     <Fact>
     Public Sub DiceGameNoScoreLoses()
-        Using p = Start(Form1.game.DICEGAME)
+        Using p = Play.StartGame(Form1.game.DICEGAME)
             SpaceWhen(p, 5, Function() DiceShow(p, False))
             p.TickUntil(Form1.mode.SELECTSCREEN, 30)
-            Lost(p)
+            p.Lost()
         End Using
     End Sub
 End Class

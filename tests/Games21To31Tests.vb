@@ -5,59 +5,6 @@
 ''' </summary>
 Public Class Games21To31Tests
 
-    Private Shared Function Start(ByVal g As Form1.game, Optional ByVal act As Integer = 7) As Play
-        Dim p As New Play
-        p.Tick(55)
-        p.Key(Keys.Enter)
-        p.TickUntil(Form1.mode.LOADGAME)
-        p.Click(600, 10)                               '"Play without saving"
-        p.SetF("act", act)
-        If g = Form1.game.MZ2K5 Then
-            Dim letters = p.GetF("letter")
-            For i As Integer = 0 To 35 : letters(i) = 1 : Next
-        End If
-        p.Click(144 + 64 * (g Mod 9), 32 + 64 * (g \ 9))
-        p.TickUntil(Form1.mode.GAMEINST)
-        p.Key(Keys.Space)
-        Assert.Equal(Form1.mode.GAMETITLE, p.Mode)
-        For i As Integer = 1 To 60
-            If p.GetF("pressSpace2Play") Then Exit For
-            If g = Form1.game.MZ2K5 Then p.Key(Keys.Space) '(Aswan's pages)
-            p.Tick()
-        Next
-        If g = Form1.game.MZ2K5 Then p.Click(288, 480) Else p.Key(Keys.Space)
-        Assert.Equal(Form1.mode.INGAME, p.Mode)
-        Return p
-    End Function
-
-    Private Shared Function S(ByVal p As Play, ByVal i As Integer) As Integer
-        Return p.GetF("stuff")(i)
-    End Function
-
-    Private Shared Function Pos(ByVal p As Play, ByVal i As Integer) As Rectangle
-        Return p.GetF("pos")(i)
-    End Function
-
-    'the win screen pays and returns to the select screen (or, for the last act, the ending)
-    Private Shared Sub AssertWon(ByVal p As Play, ByVal g As Form1.game, Optional ByVal after As Form1.mode = Form1.mode.SELECTSCREEN)
-        Assert.True(p.GetF("wonGame"))
-        p.TickUntil(after, 60)
-        Assert.Equal(1, p.GetF("beat")(g))
-        Assert.True(p.GetF("money") > 0)
-    End Sub
-
-    Private Shared Sub AssertLost(ByVal p As Play, ByVal g As Form1.game, Optional ByVal limit As Integer = 1)
-        p.TickUntil(Form1.mode.SELECTSCREEN, limit)
-        Assert.False(p.GetF("wonGame"))
-        Assert.Equal(0, p.GetF("beat")(g))
-    End Sub
-
-    Private Shared Sub Answer(ByVal p As Play, ByVal text As Object)
-        Dim box As Control = p.Form.Controls("TextBox1")
-        box.Text = text
-        p.Run("TextBox1_KeyDown", box, New KeyEventArgs(Keys.Enter))
-    End Sub
-
     'the cursor stays at screen point (320, 240); the window is moved so that it lies on (x, y) of the game field
     Private Shared Sub MouseAt(ByVal p As Play, ByVal x As Integer, ByVal y As Integer)
         p.Form.Location = New Point(320 - x, 220 - y)
@@ -66,33 +13,33 @@ Public Class Games21To31Tests
 
     <Fact>
     Public Sub ZpointerWonByKeepingClearOfTheZ()
-        Using p = Start(Form1.game.ZPOINTER)
+        Using p = Play.StartGame(Form1.game.ZPOINTER)
             For i As Integer = 1 To 400
                 If p.Mode <> Form1.mode.INGAME OrElse p.GetF("wonGame") Then Exit For
-                Dim z = Pos(p, 0)
+                Dim z = p.Pos(0)
                 MouseAt(p, IIf(z.X > 400, 40, 760), IIf(z.Y > 300, 40, 560))
                 p.Tick()
             Next
-            AssertWon(p, Form1.game.ZPOINTER)
+            p.Won(60)
         End Using
     End Sub
 
     'touching the z on the tick the last motion ends loses, and the same tick does not also win
     <Fact>
     Public Sub ZpointerLostOnTheLastMotion()
-        Using p = Start(Form1.game.ZPOINTER)
+        Using p = Play.StartGame(Form1.game.ZPOINTER)
             Dim required As Integer = p.GetF("required")
             For i As Integer = 1 To 400
                 If p.Mode <> Form1.mode.INGAME Then Exit For
-                Dim z = Pos(p, 0)
-                If p.GetF("numCorrect") = required - 1 AndAlso p.GetF("interm") = S(p, 3) Then
+                Dim z = p.Pos(0)
+                If p.GetF("numCorrect") = required - 1 AndAlso p.GetF("interm") = p.Stuff(3) Then
                     MouseAt(p, z.X + z.Width \ 2, z.Y + z.Height \ 2)
                 Else
                     MouseAt(p, IIf(z.X > 400, 40, 760), IIf(z.Y > 300, 40, 560))
                 End If
                 p.Tick()
             Next
-            AssertLost(p, Form1.game.ZPOINTER)
+            p.Lost(1)
         End Using
     End Sub
 
@@ -100,12 +47,12 @@ Public Class Games21To31Tests
     <Fact>
     Public Sub QuestionGamesWon()
         For Each g In {Form1.game.QUICKQUIZ, Form1.game.UNSCRAMBLE, Form1.game.MI1, Form1.game.ABCMANIA}
-            Using p = Start(g)
+            Using p = Play.StartGame(g)
                 While Not p.GetF("wonGame")
                     Reply(p, g, True)
                     p.Tick(19)
                 End While
-                AssertWon(p, g)
+                p.Won(60)
             End Using
         Next
     End Sub
@@ -114,11 +61,11 @@ Public Class Games21To31Tests
     <Fact>
     Public Sub QuestionGamesWrongReplyThenOutOfTime()
         For Each g In {Form1.game.QUICKQUIZ, Form1.game.UNSCRAMBLE, Form1.game.MI1, Form1.game.ABCMANIA}
-            Using p = Start(g)
+            Using p = Play.StartGame(g)
                 Reply(p, g, False)
-                Assert.Equal(1, IIf(g = Form1.game.UNSCRAMBLE, Math.Sign(S(p, 0)), p.GetF("interm")))
+                Assert.Equal(1, IIf(g = Form1.game.UNSCRAMBLE, Math.Sign(p.Stuff(0)), p.GetF("interm")))
                 Assert.Equal(0, p.GetF("numCorrect"))
-                AssertLost(p, g, 700)
+                p.Lost(700)
             End Using
         Next
     End Sub
@@ -128,9 +75,9 @@ Public Class Games21To31Tests
         Select Case g
             Case Form1.game.QUICKQUIZ
                 p.Tick(15)                                 '(the pieces slide in)
-                Answer(p, IIf(right, p.GetF("correctAns"), IIf(p.GetF("correctAns") = 0, 1, "")))   '(an empty box is a wrong reply)
+                p.Answer(IIf(right, p.GetF("correctAns"), IIf(p.GetF("correctAns") = 0, 1, "")))   '(an empty box is a wrong reply)
             Case Form1.game.UNSCRAMBLE
-                Answer(p, IIf(right, p.GetF("correctString"), "Q"))
+                p.Answer(IIf(right, p.GetF("correctString"), "Q"))
             Case Form1.game.MI1
                 Dim box As ComboBox = p.Form.Controls("ComboBox1")
                 box.SelectedItem = box.Items.Cast(Of String).First(Function(l) (l = p.GetF("correctString")) = right)
@@ -142,11 +89,11 @@ Public Class Games21To31Tests
     <Fact>
     Public Sub In2itWonAndLost()
         For Each miss As Integer In {0, 1}
-            Using p = Start(Form1.game.IN2IT)
+            Using p = Play.StartGame(Form1.game.IN2IT)
                 p.Tick(p.GetF("timeLeft"))
-                Answer(p, p.GetF("correctAns") + miss * (p.GetF("required") + 1))
+                p.Answer(p.GetF("correctAns") + miss * (p.GetF("required") + 1))
                 p.Tick(61)
-                If miss = 0 Then AssertWon(p, Form1.game.IN2IT) Else AssertLost(p, Form1.game.IN2IT)
+                If miss = 0 Then p.Won(60) Else p.Lost(1)
             End Using
         Next
     End Sub
@@ -157,18 +104,18 @@ Public Class Games21To31Tests
         Dim beats()() As Integer = {Nothing, New Integer() {3, 4, 7}, New Integer() {6, 1, 5}, New Integer() {6, 2, 7}, New Integer() {3, 2, 7}, New Integer() {1, 4, 3}, New Integer() {4, 1, 5}, New Integer() {6, 2, 5}}
         Dim buttons() As Integer = {0, 1, 2, 20, 21, 22, 23}
         For Each lose As Boolean In {False, True}
-            Using p = Start(Form1.game.RPS7)
+            Using p = Play.StartGame(Form1.game.RPS7)
                 For round As Integer = 1 To 10
                     If p.Mode <> Form1.mode.INGAME OrElse p.GetF("wonGame") Then Exit For
-                    p.Tick(S(p, 2))
+                    p.Tick(p.Stuff(2))
                     Dim cpu As Integer = p.GetF("correctAns")
                     Dim move = Enumerable.Range(1, 7).First(Function(m) IIf(lose, beats(cpu).Contains(m), beats(m).Contains(cpu)))
-                    Dim b = Pos(p, buttons(move - 1))
+                    Dim b = p.Pos(buttons(move - 1))
                     p.Click(b.X + 36, b.Y + 36)
                     Assert.Equal(move, p.GetF("yourAns"))
-                    p.Tick(36 - S(p, 2) + 28)                '(to the reset at interm 30)
+                    p.Tick(36 - p.Stuff(2) + 28)                '(to the reset at interm 30)
                 Next
-                If lose Then AssertLost(p, Form1.game.RPS7) Else AssertWon(p, Form1.game.RPS7)
+                If lose Then p.Lost(1) Else p.Won(60)
             End Using
         Next
     End Sub
@@ -176,13 +123,13 @@ Public Class Games21To31Tests
     <Fact>
     Public Sub BrainmasherWonAndLost()
         For Each miss As Integer In {0, 1}
-            Using p = Start(Form1.game.BRAINMASHER)
+            Using p = Play.StartGame(Form1.game.BRAINMASHER)
                 While Not p.GetF("wonGame") AndAlso p.Mode = Form1.mode.INGAME
-                    While S(p, 3) <> -1 : p.Tick() : End While
-                    Answer(p, p.GetF("correctAns") + miss)
+                    While p.Stuff(3) <> -1 : p.Tick() : End While
+                    p.Answer(p.GetF("correctAns") + miss)
                     p.Tick(20)
                 End While
-                If miss = 0 Then AssertWon(p, Form1.game.BRAINMASHER) Else AssertLost(p, Form1.game.BRAINMASHER)
+                If miss = 0 Then p.Won(60) Else p.Lost(1)
             End Using
         Next
     End Sub
@@ -191,17 +138,17 @@ Public Class Games21To31Tests
     <Fact>
     Public Sub PencilgameWonAndLost()
         For Each small As Boolean In {False, True}
-            Using p = Start(Form1.game.PENCILGAME)
+            Using p = Play.StartGame(Form1.game.PENCILGAME)
                 Dim required As Integer = p.GetF("required")
                 For i As Integer = 1 To 500
                     p.Tick()
-                    Dim t = Enumerable.Range(0, 3).Select(Function(k) New Point(Pos(p, k).X + 32, Pos(p, k).Y)).ToArray()
+                    Dim t = Enumerable.Range(0, 3).Select(Function(k) New Point(p.Pos(k).X + 32, p.Pos(k).Y)).ToArray()
                     Dim sides = Math.Sqrt((t(0).X - t(1).X) ^ 2 + (t(0).Y - t(1).Y) ^ 2) + Math.Sqrt((t(0).X - t(2).X) ^ 2 + (t(0).Y - t(2).Y) ^ 2) + Math.Sqrt((t(1).X - t(2).X) ^ 2 + (t(1).Y - t(2).Y) ^ 2)
                     If (sides >= required + 10) <> small AndAlso Math.Abs(sides - required) > 10 Then Exit For
                 Next
                 p.Key(Keys.Space)
                 p.Tick(32)
-                If small Then AssertLost(p, Form1.game.PENCILGAME) Else AssertWon(p, Form1.game.PENCILGAME)
+                If small Then p.Lost(1) Else p.Won(60)
             End Using
         Next
     End Sub
@@ -210,16 +157,16 @@ Public Class Games21To31Tests
     <Fact>
     Public Sub Itsgoing2breakWonAndLost()
         For Each save As Boolean In {True, False}
-            Using p = Start(Form1.game.ITSGOING2BREAK)
+            Using p = Play.StartGame(Form1.game.ITSGOING2BREAK)
                 For i As Integer = 1 To 2000
                     If p.Mode <> Form1.mode.INGAME OrElse p.GetF("wonGame") Then Exit For
                     p.Tick()
                     For k As Integer = 0 To 50
-                        Dim o = Pos(p, k)
+                        Dim o = p.Pos(k)
                         If save AndAlso p.GetF("posExists")(k) AndAlso o.Y + o.Height \ 2 >= 0 AndAlso o.Y + o.Height \ 2 < 600 Then p.Click(o.X + o.Width \ 2, o.Y + o.Height \ 2)
                     Next
                 Next
-                If save Then AssertWon(p, Form1.game.ITSGOING2BREAK) Else AssertLost(p, Form1.game.ITSGOING2BREAK)
+                If save Then p.Won(60) Else p.Lost(1)
             End Using
         Next
     End Sub
@@ -228,13 +175,13 @@ Public Class Games21To31Tests
     'judged (it could be entered again), but MI1's open list
     <Fact>
     Public Sub PauseGivesBackOnlyAnOpenBox()
-        Using p = Start(Form1.game.UNSCRAMBLE)
-            Answer(p, p.GetF("correctString"))
+        Using p = Play.StartGame(Form1.game.UNSCRAMBLE)
+            p.Answer(p.GetF("correctString"))
             p.Key(Keys.Escape) : p.Key(Keys.Escape)
             Assert.Equal(Form1.mode.INGAME, p.Mode)
             Assert.False(p.Form.Controls("TextBox1").Visible)
         End Using
-        Using p = Start(Form1.game.MI1)
+        Using p = Play.StartGame(Form1.game.MI1)
             p.Key(Keys.Escape) : p.Key(Keys.Escape)
             Assert.True(p.Form.Controls("ComboBox1").Visible)
         End Using
@@ -244,26 +191,26 @@ Public Class Games21To31Tests
     'closing talk; the win screen then leads to the ending
     <Fact>
     Public Sub Mz2k5LastActWonLeadsToEnding()
-        Using p = Start(Form1.game.MZ2K5)
+        Using p = Play.StartGame(Form1.game.MZ2K5)
             Dim required As Integer = p.GetF("required")
-            While S(p, 1) < required
+            While p.Stuff(1) < required
                 p.Key(Keys.A + p.GetF("correctAns") - 1)
                 p.Tick(15)
             End While
             Timeout(p)
-            AssertWon(p, Form1.game.MZ2K5, Form1.mode.ENDING)
+            p.Won(60, Form1.mode.ENDING)
             Assert.Equal(1, p.GetF("cleared"))
         End Using
     End Sub
 
     <Fact>
     Public Sub Mz2k5WrongAnswerThenTooFewPointsLoses()
-        Using p = Start(Form1.game.MZ2K5, 1)
+        Using p = Play.StartGame(Form1.game.MZ2K5, , 1)
             p.Key(Keys.A + p.GetF("correctAns") Mod 5)
-            Assert.Equal(15, S(p, 0))
-            Assert.True(S(p, 1) < 0)
+            Assert.Equal(15, p.Stuff(0))
+            Assert.True(p.Stuff(1) < 0)
             Timeout(p)
-            AssertLost(p, Form1.game.MZ2K5)
+            p.Lost(1)
         End Using
     End Sub
 
@@ -271,7 +218,7 @@ Public Class Games21To31Tests
     Private Shared Sub Timeout(ByVal p As Play)
         For i As Integer = 1 To 60 : p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty) : Next
         p.Tick(21)
-        Assert.Equal(1, S(p, 11))
+        Assert.Equal(1, p.Stuff(11))
         For i As Integer = 1 To 10
             If p.GetF("wonGame") OrElse p.Mode <> Form1.mode.INGAME Then Exit For
             p.Key(Keys.Space)

@@ -4,95 +4,36 @@
 ''' </summary>
 Public Class Games32To41Tests
 
-    'new game in slot 0, then the game's tile, its instructions and its title; a save far enough
-    'on (act 7, beaten echelon times) so that the tile is open and the echelon is the one asked for
-    Friend Shared Function Start(ByVal g As Form1.game, Optional ByVal echelon As Integer = 0) As Play
-        Dim p As New Play
-        p.Key(Keys.Space) : p.Tick() : p.Key(Keys.Space)
-        p.TickUntil(Form1.mode.LOADGAME)
-        Dim slot As Rectangle = p.GetF("pos")(100)
-        p.Click(slot.X + 4, slot.Y + 4)
-        Assert.Equal(Form1.mode.SELECTSCREEN, p.Mode)
-        p.SetF("act", 7) : p.GetF("beat")(g) = echelon
-        p.Run("Clock2ary_Tick", Nothing, EventArgs.Empty) 'the blink cycle, left at 4 by the title's fade, back in 0..3
-        p.Click(112 + (g Mod 9) * 64 + 32, (g \ 9) * 64 + 32)
-        p.TickUntil(Form1.mode.GAMEINST)
-        p.Key(Keys.Space)
-        Assert.Equal(Form1.mode.GAMETITLE, p.Mode)
-        For i As Integer = 1 To 100
-            If p.GetF("pressSpace2Play") Then Exit For
-            p.Tick()
-        Next
-        p.Key(Keys.Space)
-        Assert.Equal(Form1.mode.INGAME, p.Mode)
-        Assert.Equal(echelon, p.GetF("currentEchelon"))
-        Return p
-    End Function
-
-    'the win screen pays and leaves for the select screen
-    Private Shared Sub Won(ByVal p As Play)
-        Assert.True(p.GetF("wonGame"))
-        Dim money As Integer = p.GetF("money")
-        p.TickUntil(Form1.mode.SELECTSCREEN, 100)
-        Assert.True(p.GetF("money") > money)
-    End Sub
-
-    Private Shared Sub Lost(ByVal p As Play)
-        Assert.Equal(Form1.mode.SELECTSCREEN, p.Mode)
-        Assert.False(p.GetF("wonGame"))
-    End Sub
-
     'plays game g to a win and then to a loss, a turn at a time, until each game ends
     Private Shared Sub PlayBothWays(ByVal g As Form1.game, ByVal turn As Action(Of Play, Boolean))
-        For Each play As Boolean In {True, False}
-            Using p = Start(g)
+        For Each toWin As Boolean In {True, False}
+            Using p = Play.StartGame(g)
                 Do While p.Mode = Form1.mode.INGAME AndAlso Not p.GetF("wonGame")
-                    turn(p, play)
+                    turn(p, toWin)
                 Loop
-                If play Then Won(p) Else Lost(p)
+                If toWin Then p.Won() Else p.Lost()
             End Using
         Next
     End Sub
 
-    Private Shared Function Stuff(ByVal p As Play, ByVal i As Integer) As Integer
-        Return CInt(p.GetF("stuff")(i))
-    End Function
-
-    Private Shared Function Pos(ByVal p As Play, ByVal i As Integer) As Rectangle
-        Return p.GetF("pos")(i)
-    End Function
-
-    Private Shared Sub ClickIn(ByVal p As Play, ByVal r As Rectangle, Optional ByVal button As MouseButtons = MouseButtons.Left)
-        p.Click(r.X + r.Width \ 2, r.Y + r.Height \ 2, button)
-    End Sub
-
-    'ticks until the check holds, at most limit of them
-    Private Shared Sub TickTill(ByVal p As Play, ByVal check As Func(Of Boolean), Optional ByVal limit As Integer = 400)
-        For i As Integer = 1 To limit
-            If check() Then Return
-            p.Tick()
-        Next
-        Assert.True(check())
-    End Sub
-
     <Fact>
     Public Sub Side2SideWinsOnTheBeat()
-        Using p = Start(Form1.game.SIDE2SIDE)
+        Using p = Play.StartGame(Form1.game.SIDE2SIDE)
             Do Until p.GetF("wonGame")
-                TickTill(p, Function() Stuff(p, 5) <> 1)
-                TickTill(p, Function() Stuff(p, 5) = 1)
-                ClickIn(p, Pos(p, 0))
+                p.TickWhile(Function() Not (p.Stuff(5) <> 1))
+                p.TickWhile(Function() Not (p.Stuff(5) = 1))
+                p.ClickOn(p.Pos(0))
             Loop
-            Won(p)
+            p.Won()
         End Using
     End Sub
 
     <Fact>
     Public Sub Side2SideLosesOffTheBeat()
-        Using p = Start(Form1.game.SIDE2SIDE)
-            TickTill(p, Function() Stuff(p, 5) = 2)
-            ClickIn(p, Pos(p, 0))
-            Lost(p)
+        Using p = Play.StartGame(Form1.game.SIDE2SIDE)
+            p.TickWhile(Function() Not (p.Stuff(5) = 2))
+            p.ClickOn(p.Pos(0))
+            p.Lost()
         End Using
     End Sub
 
@@ -103,28 +44,28 @@ Public Class Games32To41Tests
 
     <Fact>
     Public Sub FallingBloxWinsDodgingTheBlocks()
-        Using p = Start(Form1.game.FALLINGBLOX)
+        Using p = Play.StartGame(Form1.game.FALLINGBLOX)
             Do Until p.GetF("wonGame")
                 ' the pointer waits on a spot that no block covers
                 Dim spot As Point
                 Do
                     spot = New Point(Rnd() * 790 + 5, Rnd() * 560 + 5)
-                Loop While Enumerable.Range(0, Stuff(p, 2) + 1).Any(Function(i) Pos(p, i).Contains(spot))
+                Loop While Enumerable.Range(0, p.Stuff(2) + 1).Any(Function(i) p.Pos(i).Contains(spot))
                 Pointer(p, spot.X, spot.Y)
-                TickTill(p, Function() Stuff(p, 3) = 0 OrElse p.GetF("wonGame"), 60)
-                TickTill(p, Function() Stuff(p, 3) <> 0 OrElse p.GetF("wonGame"), 60)
+                p.TickWhile(Function() Not (p.Stuff(3) = 0 OrElse p.GetF("wonGame")), 60)
+                p.TickWhile(Function() Not (p.Stuff(3) <> 0 OrElse p.GetF("wonGame")), 60)
             Loop
-            Won(p)
+            p.Won()
         End Using
     End Sub
 
     <Fact>
     Public Sub FallingBloxLosesUnderABlackBlock()
-        Using p = Start(Form1.game.FALLINGBLOX)
-            Pointer(p, Pos(p, 0).X + 8, Pos(p, 0).Y + 8)
-            TickTill(p, Function() p.Mode = Form1.mode.SELECTSCREEN, 60)
-            Assert.Equal(5, Stuff(p, 3))
-            Lost(p)
+        Using p = Play.StartGame(Form1.game.FALLINGBLOX)
+            Pointer(p, p.Pos(0).X + 8, p.Pos(0).Y + 8)
+            p.TickWhile(Function() Not (p.Mode = Form1.mode.SELECTSCREEN), 60)
+            Assert.Equal(5, p.Stuff(3))
+            p.Lost()
         End Using
     End Sub
 
@@ -132,9 +73,9 @@ Public Class Games32To41Tests
     Private Shared Function Mo1Pick(ByVal p As Play) As Integer
         Dim best As Integer = -1, bestD As Integer
         For i As Integer = 0 To 4
-            Dim d As Integer = Math.Abs(Stuff(p, i) - Stuff(p, 11))
+            Dim d As Integer = Math.Abs(p.Stuff(i) - p.Stuff(11))
             d = Math.Min(d, 13 - d) * IIf(p.GetF("numCorrect") = 0, -1, 1)
-            If Stuff(p, i) > 0 AndAlso (best < 0 OrElse d > bestD) Then best = i : bestD = d
+            If p.Stuff(i) > 0 AndAlso (best < 0 OrElse d > bestD) Then best = i : bestD = d
         Next
         Return best
     End Function
@@ -142,7 +83,7 @@ Public Class Games32To41Tests
     <Fact>
     Public Sub Mo1WinsOnHappinessAndLosesWithout()
         PlayBothWays(Form1.game.MO1, Sub(p, play)
-            If play AndAlso Mo1Pick(p) >= 0 Then ClickIn(p, Pos(p, Mo1Pick(p)))
+            If play AndAlso Mo1Pick(p) >= 0 Then p.ClickOn(p.Pos(Mo1Pick(p)))
             p.Tick(4)
             p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty)
         End Sub)
@@ -150,51 +91,51 @@ Public Class Games32To41Tests
 
     <Fact>
     Public Sub Match22WinsPairByPair()
-        Using p = Start(Form1.game.MATCH22)
+        Using p = Play.StartGame(Form1.game.MATCH22)
             For i As Integer = 0 To 21
                 ' with the tiles before it gone, each tile is the top one under its middle
-                ClickIn(p, Pos(p, i))
-                ClickIn(p, Pos(p, i + 22))
+                p.ClickOn(p.Pos(i))
+                p.ClickOn(p.Pos(i + 22))
                 p.Tick()
             Next
-            Won(p)
+            p.Won()
         End Using
     End Sub
 
     <Fact>
     Public Sub Match22WrongTwinCostsTimeThenTimeRunsOut()
-        Using p = Start(Form1.game.MATCH22)
-            ClickIn(p, Pos(p, 0))
-            Dim wrong As Rectangle = Enumerable.Range(23, 21).Select(Function(i) Pos(p, i)).First(Function(r) Not Pos(p, 22).Contains(r.X + r.Width \ 2, r.Y + r.Height \ 2))
+        Using p = Play.StartGame(Form1.game.MATCH22)
+            p.ClickOn(p.Pos(0))
+            Dim wrong As Rectangle = Enumerable.Range(23, 21).Select(Function(i) p.Pos(i)).First(Function(r) Not p.Pos(22).Contains(r.X + r.Width \ 2, r.Y + r.Height \ 2))
             Dim time As Integer = p.GetF("timeLeft")
-            ClickIn(p, wrong)
+            p.ClickOn(wrong)
             Assert.Equal(time - 10, p.GetF("timeLeft"))
             Assert.True(p.GetF("posExists")(0))
             Do While p.Mode = Form1.mode.INGAME
                 p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty)
                 p.Tick()
             Loop
-            Lost(p)
+            p.Lost()
         End Using
     End Sub
 
     <Fact>
     Public Sub WhereItsAtWinsFindingEachObject()
-        Using p = Start(Form1.game.WHEREITSAT)
+        Using p = Play.StartGame(Form1.game.WHEREITSAT)
             Do Until p.GetF("wonGame")
-                ClickIn(p, Pos(p, p.GetF("correctAns")))
-                TickTill(p, Function() p.GetF("interm") = 0 OrElse p.GetF("wonGame"), 20)
+                p.ClickOn(p.Pos(p.GetF("correctAns")))
+                p.TickWhile(Function() Not (p.GetF("interm") = 0 OrElse p.GetF("wonGame")), 20)
             Loop
-            Won(p)
+            p.Won()
         End Using
     End Sub
 
     <Fact>
     Public Sub WhereItsAtLosesOnAWrongObject()
-        Using p = Start(Form1.game.WHEREITSAT)
-            ClickIn(p, Pos(p, (p.GetF("correctAns") + 1) Mod Stuff(p, 0)))
-            TickTill(p, Function() p.Mode = Form1.mode.SELECTSCREEN, 20)
-            Lost(p)
+        Using p = Play.StartGame(Form1.game.WHEREITSAT)
+            p.ClickOn(p.Pos((p.GetF("correctAns") + 1) Mod p.Stuff(0)))
+            p.TickWhile(Function() Not (p.Mode = Form1.mode.SELECTSCREEN), 20)
+            p.Lost()
         End Using
     End Sub
 
@@ -202,7 +143,7 @@ Public Class Games32To41Tests
     Private Shared Function PenSpread(ByVal p As Play) As Integer
         For i As Integer = 0 To 13
             For j As Integer = i + 1 To 14
-                PenSpread += p.Run("dist", Pos(p, i).X + 16, Pos(p, j).X + 16, Pos(p, i).Y, Pos(p, j).Y)
+                PenSpread += p.Run("dist", p.Pos(i).X + 16, p.Pos(j).X + 16, p.Pos(i).Y, p.Pos(j).Y)
             Next
         Next
     End Function
@@ -210,16 +151,16 @@ Public Class Games32To41Tests
     <Fact>
     Public Sub Pen15ClubWinsWideAndLosesNarrow()
         For Each echelon As Integer In {0, 9}
-            Using p = Start(Form1.game.THEPEN15CLUB, echelon)
+            Using p = Play.StartGame(Form1.game.THEPEN15CLUB, echelon)
                 Dim required As Integer = p.GetF("required")
-                TickTill(p, Function() (PenSpread(p) >= required) = (echelon = 0), 200)
+                p.TickWhile(Function() Not ((PenSpread(p) >= required) = (echelon = 0)), 200)
                 p.Key(Keys.Space)
                 If echelon = 0 Then
-                    TickTill(p, Function() p.GetF("wonGame"), 20)
-                    Won(p)
+                    p.TickWhile(Function() Not (p.GetF("wonGame")), 20)
+                    p.Won()
                 Else
-                    TickTill(p, Function() p.Mode = Form1.mode.SELECTSCREEN, 20)
-                    Lost(p)
+                    p.TickWhile(Function() Not (p.Mode = Form1.mode.SELECTSCREEN), 20)
+                    p.Lost()
                 End If
             End Using
         Next
@@ -229,9 +170,9 @@ Public Class Games32To41Tests
     Public Sub SimonSezWinsObeyingAndLosesIdle()
         PlayBothWays(Form1.game.SIMONSEZ, Sub(p, play)
             ' below echelon 2 every command counts: 1 is any click, 2 a left one, 3 a right one
-            If play Then ClickIn(p, New Rectangle(400, 300, 1, 1), IIf(p.GetF("correctAns") = 3, MouseButtons.Right, MouseButtons.Left))
-            TickTill(p, Function() p.GetF("interm") > 0, 200)
-            TickTill(p, Function() p.GetF("interm") = 0, 30)
+            If play Then p.ClickOn(New Rectangle(400, 300, 1, 1), IIf(p.GetF("correctAns") = 3, MouseButtons.Right, MouseButtons.Left))
+            p.TickWhile(Function() Not (p.GetF("interm") > 0), 200)
+            p.TickWhile(Function() Not (p.GetF("interm") = 0), 30)
         End Sub)
     End Sub
 
@@ -240,8 +181,8 @@ Public Class Games32To41Tests
         ' commands 4 ("2-click") and 6 ("2-right-click") come from echelon 2; a game that ends
         ' before one comes up is started again
         Do
-            Using p = Start(Form1.game.SIMONSEZ, 2)
-                TickTill(p, Function() p.Mode <> Form1.mode.INGAME OrElse (p.GetF("interm") = 0 AndAlso p.GetF("correctAns") Mod 2 = 0 AndAlso p.GetF("correctAns") >= 4), 3000)
+            Using p = Play.StartGame(Form1.game.SIMONSEZ, 2)
+                p.TickWhile(Function() Not (p.Mode <> Form1.mode.INGAME OrElse (p.GetF("interm") = 0 AndAlso p.GetF("correctAns") Mod 2 = 0 AndAlso p.GetF("correctAns") >= 4)), 3000)
                 If p.Mode = Form1.mode.INGAME Then
                     p.Click(400, 300, MouseButtons.Right)
                     Assert.Equal(0, p.GetF("interm"))
@@ -257,28 +198,28 @@ Public Class Games32To41Tests
     Public Sub RpsWinsOnTheTellAndLosesAgainstIt()
         PlayBothWays(Form1.game.RPS, Sub(p, play)
             ' the tell shows the CPU's move; (cpu Mod 3) is the button that beats it
-            TickTill(p, Function() Stuff(p, 6) = 1)
-            ClickIn(p, Pos(p, (p.GetF("correctAns") + IIf(play, 0, 1)) Mod 3))
-            TickTill(p, Function() p.GetF("interm") > 0)
-            TickTill(p, Function() p.GetF("interm") = 0)
+            p.TickWhile(Function() Not (p.Stuff(6) = 1))
+            p.ClickOn(p.Pos((p.GetF("correctAns") + IIf(play, 0, 1)) Mod 3))
+            p.TickWhile(Function() Not (p.GetF("interm") > 0))
+            p.TickWhile(Function() Not (p.GetF("interm") = 0))
         End Sub)
     End Sub
 
     <Fact>
     Public Sub EieioWinsOnTheRightBoxAndLosesOnAWrongOne()
         Dim arrows() As Keys = {Keys.Up, Keys.Right, Keys.Down, Keys.Left}
-        For Each play As Boolean In {True, False}
-            Using p = Start(Form1.game.EIEIO)
+        For Each toWin As Boolean In {True, False}
+            Using p = Play.StartGame(Form1.game.EIEIO)
                 ' below echelon 4 the answer is box 1, 3, 5 or 7: north, east, south or west
-                Dim k As Keys = arrows(((p.GetF("correctAns") \ 2) + IIf(play, 0, 1)) Mod 4)
+                Dim k As Keys = arrows(((p.GetF("correctAns") \ 2) + IIf(toWin, 0, 1)) Mod 4)
                 p.Run("dalredor_KeyDown", p.Form, New KeyEventArgs(k))
-                TickTill(p, Function() p.GetF("interm") > 0 OrElse p.Mode <> Form1.mode.INGAME, 30)
+                p.TickWhile(Function() Not (p.GetF("interm") > 0 OrElse p.Mode <> Form1.mode.INGAME), 30)
                 p.Run("dalredor_KeyUp", p.Form, New KeyEventArgs(k))
-                If play Then
-                    TickTill(p, Function() p.GetF("wonGame"), 30)
-                    Won(p)
+                If toWin Then
+                    p.TickWhile(Function() Not (p.GetF("wonGame")), 30)
+                    p.Won()
                 Else
-                    Lost(p)
+                    p.Lost()
                 End If
             End Using
         Next
@@ -294,13 +235,13 @@ Public Class Games32To41Tests
 
     <Fact>
     Public Sub SwatmanWinsOnCombosAndLosesSwattingAir()
-        Using p = Start(Form1.game.SWATMAN)
+        Using p = Play.StartGame(Form1.game.SWATMAN)
             For i As Integer = 1 To 22
                 p.Click(400, 300)
             Next
-            Lost(p)
+            p.Lost()
         End Using
-        Using p = Start(Form1.game.SWATMAN)
+        Using p = Play.StartGame(Form1.game.SWATMAN)
             Do Until p.GetF("wonGame")
                 p.Tick(10)
                 p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty)
@@ -316,7 +257,7 @@ Public Class Games32To41Tests
                     p.Click(best.X + 32, best.Y + 32)
                 Loop
             Loop
-            Won(p)
+            p.Won()
         End Using
     End Sub
 

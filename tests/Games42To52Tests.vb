@@ -7,41 +7,8 @@ Imports System.Reflection
 Public Class Games42To52Tests
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
-    'a new game without a save slot, every act open, the game's echelon set, then into play
-    Private Shared Function Start(ByVal g As Form1.game, Optional ByVal echelon As Integer = 0) As Play
-        Dim p As New Play
-        p.Tick(60)
-        p.Key(Keys.Enter)
-        p.TickUntil(Form1.mode.LOADGAME)
-        p.Click(600, 10)
-        p.TickUntil(Form1.mode.SELECTSCREEN)
-        p.SetF("act", 7)
-        p.GetF("beat")(g) = echelon
-        p.Click(112 + 64 * (g Mod 9) + 32, 64 * (g \ 9) + 32)
-        p.TickUntil(Form1.mode.GAMEINST)
-        For i As Integer = 1 To 100
-            If p.Mode = Form1.mode.INGAME Then Exit For
-            p.Key(Keys.Enter)
-            p.Tick()
-        Next
-        Assert.Equal(Form1.mode.INGAME, p.Mode)
-        Return p
-    End Function
-
-    'back on the select screen: a win pays and counts an echelon, a loss neither
-    Private Shared Sub Ends(ByVal p As Play, ByVal won As Boolean, Optional ByVal echelon As Integer = 0)
-        Dim g As Integer = p.GetF("gameClicked")
-        p.TickUntil(Form1.mode.SELECTSCREEN, 1000)
-        Assert.Equal(echelon + If(won, 1, 0), p.GetF("beat")(g))
-        Assert.Equal(won, p.GetF("money") > 0)
-    End Sub
-
     Private Shared Function Ctl(ByVal p As Play, ByVal name As String) As Object
         Return GetType(Form1).GetProperty(name, Flags).GetValue(p.Form)
-    End Function
-
-    Private Shared Function Pos(ByVal p As Play, ByVal i As Integer) As Rectangle
-        Return p.GetF("pos")(i)
     End Function
 
     Private Shared Function Mid(ByVal r As Rectangle) As Point
@@ -50,13 +17,6 @@ Public Class Games42To52Tests
 
     Private Shared Sub Mouse(ByVal p As Play, ByVal handler As String, ByVal at As Point, Optional ByVal button As MouseButtons = MouseButtons.Left)
         p.Run("dalredor_" & handler, p.Form, New MouseEventArgs(button, 1, at.X, at.Y, 0))
-    End Sub
-
-    'types into the game's text box and presses Enter there
-    Private Shared Sub Answer(ByVal p As Play, ByVal text As String)
-        Dim box As TextBox = Ctl(p, "TextBox1")
-        box.Text = text
-        p.Run("TextBox1_KeyDown", box, New KeyEventArgs(Keys.Enter))
     End Sub
 
     'what the player must hit or watch is painted over the background
@@ -70,9 +30,9 @@ Public Class Games42To52Tests
     <InlineData(Form1.game.NUKELELE, 0)>
     <InlineData(Form1.game.SQUAREZIA, 0)>
     Public Sub PaintsWhatThePlayerHits(ByVal g As Form1.game, ByVal i As Integer)
-        Using p = Start(g)
+        Using p = Play.StartGame(g)
             p.Tick()
-            Dim c As Point = Mid(Pos(p, i))
+            Dim c As Point = Mid(p.Pos(i))
             Assert.NotEqual(CType(p.GetF("BGBmp"), Bitmap).GetPixel(c.X, c.Y), CType(p.GetF("Backbuffer"), Bitmap).GetPixel(c.X, c.Y))
         End Using
     End Sub
@@ -81,16 +41,16 @@ Public Class Games42To52Tests
     <InlineData(True)>
     <InlineData(False)>
     Public Sub XL2ClickTheLargest(ByVal right As Boolean)
-        Using p = Start(Form1.game.XL2)
-            Dim target As Rectangle = Pos(p, p.GetF("correctAns"))
+        Using p = Play.StartGame(Form1.game.XL2)
+            Dim target As Rectangle = p.Pos(p.GetF("correctAns"))
             Dim at As Point = Mid(target)
             If Not right Then
                 For i As Integer = 0 To p.GetF("numCorrect") - 1
-                    If Not target.Contains(Pos(p, i).Location) Then at = Pos(p, i).Location : Exit For
+                    If Not target.Contains(p.Pos(i).Location) Then at = p.Pos(i).Location : Exit For
                 Next
             End If
             p.Click(at.X, at.Y)
-            Ends(p, right)
+            p.Ends(right)
         End Using
     End Sub
 
@@ -98,18 +58,18 @@ Public Class Games42To52Tests
     <InlineData(0)>
     <InlineData(1)>
     Public Sub P4CountTheLetters(ByVal missBy As Integer)
-        Using p = Start(Form1.game.P4)
+        Using p = Play.StartGame(Form1.game.P4)
             While p.GetF("timeLeft") > 0
                 p.Tick()
             End While
-            Answer(p, p.GetF("correctAns") + missBy * (p.GetF("required") + 1))
-            Ends(p, missBy = 0)
+            p.Answer(p.GetF("correctAns") + missBy * (p.GetF("required") + 1))
+            p.Ends(missBy = 0)
         End Using
     End Sub
 
     <Fact>
     Public Sub P4PauseInTheWatchPhaseKeepsTheAnswerBoxShut()
-        Using p = Start(Form1.game.P4)
+        Using p = Play.StartGame(Form1.game.P4)
             p.Key(Keys.Escape)
             p.Key(Keys.Escape)
             Assert.Equal(Form1.mode.INGAME, p.Mode)
@@ -119,31 +79,31 @@ Public Class Games42To52Tests
 
     <Fact>
     Public Sub SlotsPullTheLeverUntilTheSpinsRunOut()
-        Using p = Start(Form1.game.SLOTS)
+        Using p = Play.StartGame(Form1.game.SLOTS)
             While p.Mode = Form1.mode.INGAME AndAlso Not p.GetF("wonGame")
-                p.Click(Mid(Pos(p, 8)).X, Mid(Pos(p, 8)).Y)
+                p.Click(Mid(p.Pos(8)).X, Mid(p.Pos(8)).Y)
                 p.Tick(36)
             End While
             'at echelon 0 all ten spins miss only about once in a million games
-            Ends(p, True)
+            p.Ends(True)
         End Using
     End Sub
 
     <Fact>
     Public Sub DishOutKnockOutTheTarget()
-        Using p = Start(Form1.game.DISHOUT)
+        Using p = Play.StartGame(Form1.game.DISHOUT)
             For i As Integer = 1 To 2000
                 If p.GetF("wonGame") Then Exit For
                 p.Tick()
                 For j As Integer = 1 To 20
                     If p.GetF("posExists")(j) AndAlso p.GetF("interm") = 0 Then
-                        Mouse(p, "MouseDown", Mid(Pos(p, j)))
-                        Mouse(p, "MouseMove", Mid(Pos(p, 0)))
-                        Mouse(p, "MouseUp", Mid(Pos(p, 0)))
+                        Mouse(p, "MouseDown", Mid(p.Pos(j)))
+                        Mouse(p, "MouseMove", Mid(p.Pos(0)))
+                        Mouse(p, "MouseUp", Mid(p.Pos(0)))
                     End If
                 Next
             Next
-            Ends(p, True)
+            p.Ends(True)
         End Using
     End Sub
 
@@ -152,11 +112,11 @@ Public Class Games42To52Tests
     <InlineData(Form1.game.COLD2)>
     <InlineData(Form1.game.SOUPEY)>
     Public Sub OutOfTimeLoses(ByVal g As Form1.game)
-        Using p = Start(g)
+        Using p = Play.StartGame(g)
             While p.GetF("timeLeft") > 0
                 p.Run("oneSecondTimer_Tick", p.Form, EventArgs.Empty)
             End While
-            Ends(p, False)
+            p.Ends(False)
         End Using
     End Sub
 
@@ -164,17 +124,17 @@ Public Class Games42To52Tests
     <Fact>
     Public Sub Cold2BreakTheBlocksWithTheNoses()
         For tries As Integer = 1 To 10
-            Using p = Start(Form1.game.COLD2)
+            Using p = Play.StartGame(Form1.game.COLD2)
                 Dim broken As Integer = 0
                 Do
-                    Dim s As Object() = p.GetF("stuff"), player As Rectangle = Pos(p, 0), move As Point, found As Boolean = False
+                    Dim s As Object() = p.GetF("stuff"), player As Rectangle = p.Pos(0), move As Point, found As Boolean = False
                     For i As Integer = 1 To s(0)
                         For j As Integer = 11 To 10 + s(1)
                             For mx As Integer = -player.X \ 25 To (724 - player.X) \ 25
                                 For my As Integer = -player.Y \ 25 To (480 - player.Y) \ 25
-                                    Dim nose As Rectangle = Pos(p, i)
+                                    Dim nose As Rectangle = p.Pos(i)
                                     nose.Offset(25 * mx, 25 * my)
-                                    If Not found AndAlso p.GetF("posID")(j) > 0 AndAlso nose.IntersectsWith(Pos(p, j)) Then move = New Point(mx, my) : found = True
+                                    If Not found AndAlso p.GetF("posID")(j) > 0 AndAlso nose.IntersectsWith(p.Pos(j)) Then move = New Point(mx, my) : found = True
                                 Next
                             Next
                         Next
@@ -187,7 +147,7 @@ Public Class Games42To52Tests
                     End While
                     broken = p.GetF("numCorrect")
                 Loop Until p.GetF("wonGame")
-                If p.GetF("wonGame") Then Ends(p, True) : Return
+                If p.GetF("wonGame") Then p.Ends(True) : Return
             End Using
         Next
         Assert.True(False, "no layout in ten let two blocks be reached")
@@ -196,14 +156,14 @@ Public Class Games42To52Tests
     'right-button charge to a full sip, then a left click on the can wherever it has jumped
     <Fact>
     Public Sub SoupeyDrinkTheSoup()
-        Using p = Start(Form1.game.SOUPEY)
+        Using p = Play.StartGame(Form1.game.SOUPEY)
             While Not p.GetF("wonGame")
                 Mouse(p, "MouseDown", New Point(0, 0), MouseButtons.Right)
                 p.Tick(20)
                 Mouse(p, "MouseUp", New Point(0, 0), MouseButtons.Right)
-                p.Click(Mid(Pos(p, 0)).X, Mid(Pos(p, 0)).Y)
+                p.Click(Mid(p.Pos(0)).X, Mid(p.Pos(0)).Y)
             End While
-            Ends(p, True)
+            p.Ends(True)
         End Using
     End Sub
 
@@ -211,11 +171,11 @@ Public Class Games42To52Tests
     <InlineData(True)>
     <InlineData(False)>
     Public Sub ZPictureNameThePicture(ByVal right As Boolean)
-        Using p = Start(Form1.game.ZPICTURE)
+        Using p = Play.StartGame(Form1.game.ZPICTURE)
             Dim box As ComboBox = Ctl(p, "ComboBox1")
             Dim answer As String = p.GetF("correctString")
             box.SelectedItem = If(right, answer, box.Items.Cast(Of String).First(Function(n) n <> answer))
-            Ends(p, right)
+            p.Ends(right)
         End Using
     End Sub
 
@@ -224,34 +184,34 @@ Public Class Games42To52Tests
     <InlineData(True)>
     <InlineData(False)>
     Public Sub The316GameStopAt316(ByVal right As Boolean)
-        Using p = Start(Form1.game.THE316GAME)
+        Using p = Play.StartGame(Form1.game.THE316GAME)
             While right AndAlso p.GetF("numCorrect") < 316 - p.GetF("required") \ 2
                 p.Tick()
             End While
             p.Key(Keys.Space)
-            Ends(p, right)
+            p.Ends(right)
         End Using
     End Sub
 
     <Fact>
     Public Sub PictowordsNameThePictures()
-        Using p = Start(Form1.game.PICTOWORDS)
+        Using p = Play.StartGame(Form1.game.PICTOWORDS)
             While Not p.GetF("wonGame")
-                Answer(p, p.GetF("correctPicto")(0))
+                p.Answer(p.GetF("correctPicto")(0))
                 p.Tick(20)
             End While
-            Ends(p, True)
+            p.Ends(True)
         End Using
     End Sub
 
     <Fact>
     Public Sub PictowordsWrongAnswersOnlyBuzzUntilTimeRunsOut()
-        Using p = Start(Form1.game.PICTOWORDS)
-            Answer(p, "not it")
+        Using p = Play.StartGame(Form1.game.PICTOWORDS)
+            p.Answer("not it")
             Assert.Equal(0, p.GetF("numCorrect"))
             Assert.Equal(0, p.GetF("interm"))
             p.TickUntil(Form1.mode.SELECTSCREEN, 1000)
-            Ends(p, False)
+            p.Ends(False)
         End Using
     End Sub
 
@@ -259,14 +219,14 @@ Public Class Games42To52Tests
     <InlineData(True)>
     <InlineData(False)>
     Public Sub NukeleleClickTheCalledString(ByVal right As Boolean)
-        Using p = Start(Form1.game.NUKELELE)
+        Using p = Play.StartGame(Form1.game.NUKELELE)
             While p.Mode = Form1.mode.INGAME AndAlso Not p.GetF("wonGame")
                 Dim s As Object() = p.GetF("stuff"), id As Integer() = p.GetF("posID")
                 Dim hit As Integer = Enumerable.Range(0, 4).First(Function(i) (id(i) = s(0) OrElse id(i) = s(1)) = right)
-                p.Click(Mid(Pos(p, hit)).X, Mid(Pos(p, hit)).Y)
+                p.Click(Mid(p.Pos(hit)).X, Mid(p.Pos(hit)).Y)
                 p.Tick()
             End While
-            Ends(p, right)
+            p.Ends(right)
         End Using
     End Sub
 
@@ -274,19 +234,19 @@ Public Class Games42To52Tests
     <Fact>
     Public Sub SquareziaFillTheFloor()
         For tries As Integer = 1 To 10
-            Using p = Start(Form1.game.SQUAREZIA)
+            Using p = Play.StartGame(Form1.game.SQUAREZIA)
                 While Not p.GetF("wonGame")
-                    Dim side As Integer = Pos(p, 0).Width, spot As Rectangle = Rectangle.Empty
+                    Dim side As Integer = p.Pos(0).Width, spot As Rectangle = Rectangle.Empty
                     For y As Integer = 0 To 600 - side Step 8
                         For x As Integer = 0 To 800 - side Step 8
                             Dim r As New Rectangle(x, y, side + 1, side + 1)
-                            If spot.IsEmpty AndAlso Enumerable.Range(1, p.GetF("numCorrect")).All(Function(i) Not Pos(p, i).IntersectsWith(r)) Then spot = r
+                            If spot.IsEmpty AndAlso Enumerable.Range(1, p.GetF("numCorrect")).All(Function(i) Not p.Pos(i).IntersectsWith(r)) Then spot = r
                         Next
                     Next
                     If spot.IsEmpty Then Exit While
                     p.Click(spot.X + side \ 2 + 1, spot.Y + side \ 2 + 1)
                 End While
-                If p.GetF("wonGame") Then Ends(p, True) : Return
+                If p.GetF("wonGame") Then p.Ends(True) : Return
             End Using
         Next
         Assert.True(False, "no deal in ten could be packed")
@@ -297,11 +257,11 @@ Public Class Games42To52Tests
     <InlineData(0, 1)>
     <InlineData(1, 101)>
     Public Sub SquareziaOverlapLoses(ByVal echelon As Integer, ByVal onto As Integer)
-        Using p = Start(Form1.game.SQUAREZIA, echelon)
+        Using p = Play.StartGame(Form1.game.SQUAREZIA, echelon)
             If echelon = 0 Then p.Click(100, 100)
-            p.Click(Mid(Pos(p, onto)).X, Mid(Pos(p, onto)).Y)
+            p.Click(Mid(p.Pos(onto)).X, Mid(p.Pos(onto)).Y)
             Assert.Equal(1, p.GetF("interm"))
-            Ends(p, False, echelon)
+            p.Ends(False)
         End Using
     End Sub
 

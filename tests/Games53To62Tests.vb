@@ -6,45 +6,21 @@
 ''' </summary>
 Public Class Games53To62Tests
 
-    'a new game in act 5 (all tiles open), a click on the tile of game g (echelon = its beat
-    'count), Space on its instructions, then Space on its title
+    'Rnd seeded, then a new game in act 5 (all tiles open), game g at echelon
     Private Function Start(ByVal g As Form1.game, Optional ByVal echelon As Integer = 0) As Play
         Rnd(-1) : Randomize(53)
-        Dim p As New Play
-        p.Run("LoadGame")
-        p.SetF("act", 5)
-        p.GetF("beat")(g) = echelon
-        p.Click(144 + 64 * (g Mod 9), 32 + 64 * (g \ 9))
-        p.TickUntil(Form1.mode.GAMEINST)
-        p.Key(Keys.Space)
-        For i As Integer = 1 To 100
-            If p.Mode <> Form1.mode.GAMETITLE OrElse p.GetF("pressSpace2Play") Then Exit For
-            p.Tick()
-        Next
-        If p.Mode = Form1.mode.GAMETITLE Then p.Key(Keys.Space)
-        Assert.Equal(Form1.mode.INGAME, p.Mode)
-        Return p
+        Return Play.StartGame(g, echelon, 5)
     End Function
 
-    'ticks on to the select screen; true when the game was won and the win screen paid
-    Private Function Finish(ByVal p As Play, Optional ByVal limit As Integer = 1500) As Boolean
-        p.TickUntil(Form1.mode.SELECTSCREEN, limit)
-        Return p.GetF("money") > 0
-    End Function
-
-    'a move, then a tick, until the game is won or over; true when it was won and paid
-    Private Function PlayOut(ByVal p As Play, ByVal move As Action, Optional ByVal limit As Integer = 3000) As Boolean
+    'a move, then a tick, until the game is won or over; then the end asked for (won or lost)
+    Private Sub PlayOut(ByVal p As Play, ByVal won As Boolean, ByVal move As Action, Optional ByVal limit As Integer = 3000)
         For i As Integer = 1 To limit
             If p.Mode <> Form1.mode.INGAME OrElse p.GetF("wonGame") Then Exit For
             move()
             p.Tick()
         Next
-        Return Finish(p)
-    End Function
-
-    Private Function Pos(ByVal p As Play, ByVal i As Integer) As Rectangle
-        Return p.GetF("pos")(i)
-    End Function
+        p.Ends(won)
+    End Sub
 
     'the first live piece from a to b that fits, or -1
     Private Function Live(ByVal p As Play, ByVal a As Integer, ByVal b As Integer, ByVal fits As Func(Of Integer, Boolean)) As Integer
@@ -54,44 +30,33 @@ Public Class Games53To62Tests
         Return -1
     End Function
 
-    Private Sub ClickOn(ByVal p As Play, ByVal r As Rectangle, Optional ByVal button As MouseButtons = MouseButtons.Left)
-        p.Click(r.X + r.Width \ 2, r.Y + r.Height \ 2, button)
-    End Sub
-
-    'types into the game's text box and presses Enter there
-    Private Sub Answer(ByVal p As Play, ByVal text As String)
-        Dim box As TextBox = GetType(Form1).GetProperty("TextBox1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(p.Form)
-        box.Text = text
-        p.Run("TextBox1_KeyDown", box, New KeyEventArgs(Keys.Enter))
-    End Sub
-
     <Fact>
     Public Sub ChopTreeWins()
         Using p = Start(Form1.game.CHOPTREE)
             'a swipe of 80 px toward the trunk that ends on the branch is one chop
-            Assert.True(PlayOut(p, Sub()
-                                     Dim b As Rectangle = Pos(p, 3), x As Integer = b.X + b.Width \ 2
+            PlayOut(p, True, Sub()
+                                     Dim b As Rectangle = p.Pos(3), x As Integer = b.X + b.Width \ 2
                                      Cursor.Position = New Point(p.Form.Left + x + IIf(b.X < 400, -80, 80), 100) : p.Tick()
                                      Cursor.Position = New Point(p.Form.Left + x, 100) : p.Tick()
                                      p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, x, b.Y + b.Height \ 2, 0))
-                                 End Sub, 100))
+                                 End Sub, 100)
         End Using
     End Sub
 
     <Fact>
     Public Sub ChopTreeLosesOnTime()
         Using p = Start(Form1.game.CHOPTREE)
-            Assert.False(Finish(p))
+            p.Ends(False)
         End Using
     End Sub
 
     <Fact>
     Public Sub NuqularWins()
         Using p = Start(Form1.game.NUQULAR)
-            Assert.True(PlayOut(p, Sub()
+            PlayOut(p, True, Sub()
                                      Dim w As Integer = Live(p, 1, 20, Function(k) p.GetF("posID")(k) = 1)
-                                     If w >= 0 AndAlso p.GetF("interm") = 0 Then ClickOn(p, Pos(p, w))
-                                 End Sub))
+                                     If w >= 0 AndAlso p.GetF("interm") = 0 Then p.ClickOn(p.Pos(w))
+                                 End Sub)
         End Using
     End Sub
 
@@ -102,10 +67,10 @@ Public Class Games53To62Tests
             Dim before As Integer = -1
             For i As Integer = 1 To 3000
                 Dim want As Integer = IIf(p.GetF("numCorrect") > 0, 0, 1)
-                Dim w As Integer = Live(p, 1, 20, Function(k) p.GetF("posID")(k) = want AndAlso Live(p, 1, 20, Function(j) j <> k AndAlso Pos(p, j).IntersectsWith(Rectangle.Inflate(Pos(p, k), 32, 32))) < 0)
+                Dim w As Integer = Live(p, 1, 20, Function(k) p.GetF("posID")(k) = want AndAlso Live(p, 1, 20, Function(j) j <> k AndAlso p.Pos(j).IntersectsWith(Rectangle.Inflate(p.Pos(k), 32, 32))) < 0)
                 If w >= 0 AndAlso p.GetF("interm") = 0 Then
                     before = p.GetF("numCorrect")
-                    ClickOn(p, Pos(p, w))
+                    p.ClickOn(p.Pos(w))
                     If want = 0 Then
                         Assert.Equal(Math.Max(before - p.GetF("posString")(w).Length, 0), p.GetF("numCorrect"))
                         Exit For
@@ -116,7 +81,7 @@ Public Class Games53To62Tests
             Assert.True(before > 0)
             p.Tick(5)
             For i As Integer = 1 To 30 : p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty) : Next
-            Assert.False(Finish(p))
+            p.Ends(False)
         End Using
     End Sub
 
@@ -124,10 +89,10 @@ Public Class Games53To62Tests
     Public Sub ExtendoWins()
         Using p = Start(Form1.game.EXTENDO)
             'the shot leaves 27 px left of the mouse; aim where the block will be when it arrives
-            Assert.True(PlayOut(p, Sub()
-                                     p.Click(Pos(p, 1).X + Pos(p, 1).Width \ 2 + 27 + p.GetF("posVelX")(1) * 12, 300)
+            PlayOut(p, True, Sub()
+                                     p.Click(p.Pos(1).X + p.Pos(1).Width \ 2 + 27 + p.GetF("posVelX")(1) * 12, 300)
                                      p.Tick()
-                                 End Sub, 200))
+                                 End Sub, 200)
         End Using
     End Sub
 
@@ -138,7 +103,7 @@ Public Class Games53To62Tests
             Assert.Equal(0, p.GetF("yourAns"))
             Assert.Equal(Form1.mode.INGAME, p.Mode)
             p.Click(0, 300)
-            Assert.False(Finish(p))
+            p.Ends(False)
         End Using
     End Sub
 
@@ -146,7 +111,7 @@ Public Class Games53To62Tests
     Public Sub SlimeWins()
         Using p = Start(Form1.game.SLIME)
             p.Run("dalredor_KeyDown", p.Form, New KeyEventArgs(Keys.Down))
-            Assert.True(Finish(p))
+            p.Ends(True)
         End Using
     End Sub
 
@@ -155,10 +120,10 @@ Public Class Games53To62Tests
         Using p = Start(Form1.game.SLIME)
             'grow halfway, then stop it and let the objects hit it
             p.Run("dalredor_KeyDown", p.Form, New KeyEventArgs(Keys.Down))
-            While Pos(p, 0).Bottom < 300 : p.Tick() : End While
+            While p.Pos(0).Bottom < 300 : p.Tick() : End While
             p.Run("dalredor_KeyUp", p.Form, New KeyEventArgs(Keys.Down))
             p.Run("dalredor_KeyDown", p.Form, New KeyEventArgs(Keys.Up))
-            Assert.False(Finish(p, 5000))
+            p.Ends(False, 5000)
             Assert.Equal(p.GetF("stuff")(0), p.GetF("numCorrect"))
         End Using
     End Sub
@@ -166,7 +131,7 @@ Public Class Games53To62Tests
     <Fact>
     Public Sub PressZButtonWins()
         Using p = Start(Form1.game.PRESSZBUTTON)
-            Assert.True(PlayOut(p, Sub() ClickOn(p, Pos(p, 0)), 100))
+            PlayOut(p, True, Sub() p.ClickOn(p.Pos(0)), 100)
         End Using
     End Sub
 
@@ -174,12 +139,12 @@ Public Class Games53To62Tests
     Public Sub PressZButtonLosesOnAFake()
         Using p = Start(Form1.game.PRESSZBUTTON, 1)
             'a corner of the fake that the real button does not cover
-            Assert.False(PlayOut(p, Sub()
-                                        Dim f As Rectangle = Pos(p, 1)
+            PlayOut(p, False, Sub()
+                                        Dim f As Rectangle = p.Pos(1)
                                         For Each c As Point In {New Point(f.Left + 1, f.Top + 1), New Point(f.Right - 2, f.Top + 1), New Point(f.Left + 1, f.Bottom - 2), New Point(f.Right - 2, f.Bottom - 2)}
-                                            If Not Pos(p, 0).Contains(c) Then p.Click(c.X, c.Y) : Exit For
+                                            If Not p.Pos(0).Contains(c) Then p.Click(c.X, c.Y) : Exit For
                                         Next
-                                    End Sub, 100))
+                                    End Sub, 100)
         End Using
     End Sub
 
@@ -187,27 +152,27 @@ Public Class Games53To62Tests
     Public Sub Letter1Wins()
         Using p = Start(Form1.game.LETTER1)
             p.Tick(20)
-            Answer(p, p.GetF("correctString"))
-            Assert.True(Finish(p))
+            p.Answer(p.GetF("correctString"))
+            p.Ends(True)
         End Using
     End Sub
 
     <Fact>
     Public Sub Letter1WrongGuessReopensTheBoxThenTimeRunsOut()
         Using p = Start(Form1.game.LETTER1)
-            Answer(p, "zzzz")
+            p.Answer("zzzz")
             p.Tick(9)
             'the verdict panels slid apart in the intermission and are back in place
-            Assert.Equal(New Rectangle(272, 32, 240, 56), Pos(p, 24))
-            Assert.Equal(New Rectangle(256, 368, 280, 104), Pos(p, 25))
+            Assert.Equal(New Rectangle(272, 32, 240, 56), p.Pos(24))
+            Assert.Equal(New Rectangle(256, 368, 280, 104), p.Pos(25))
             Assert.True(GetType(Form1).GetProperty("TextBox1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(p.Form).Visible)
-            Assert.False(Finish(p))
+            p.Ends(False)
         End Using
     End Sub
 
     'drags tile t onto answer slot s, or lets it go when another tile lies on top of it
     Private Sub Drop(ByVal p As Play, ByVal t As Integer, ByVal s As Integer)
-        Dim a As Rectangle = Pos(p, t), b As Rectangle = Pos(p, 101 + s)
+        Dim a As Rectangle = p.Pos(t), b As Rectangle = p.Pos(101 + s)
         p.Run("dalredor_MouseDown", p.Form, New MouseEventArgs(MouseButtons.Left, 1, a.X + 40, a.Y + 56, 0))
         Dim held As Boolean = p.GetF("stuff")(200) = t
         If held Then p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.Left, 0, b.X + 40, b.Y + 56, 0))
@@ -243,7 +208,7 @@ Public Class Games53To62Tests
     Public Sub ZWordsWins()
         Using p = Start(Form1.game.ZWORDS)
             Spell(p, True)
-            Assert.True(Finish(p))
+            p.Ends(True)
         End Using
     End Sub
 
@@ -252,23 +217,23 @@ Public Class Games53To62Tests
         Using p = Start(Form1.game.ZWORDS)
             Spell(p, False)
             Assert.Equal(1, p.GetF("interm"))
-            Assert.False(Finish(p))
+            p.Ends(False)
         End Using
     End Sub
 
     <Fact>
     Public Sub BlobChunkWins()
         Using p = Start(Form1.game.BLOBCHUNK)
-            Answer(p, p.GetF("correctAns").ToString)
-            Assert.True(Finish(p))
+            p.Answer(p.GetF("correctAns").ToString)
+            p.Ends(True)
         End Using
     End Sub
 
     <Fact>
     Public Sub BlobChunkLosesOnAFarGuess()
         Using p = Start(Form1.game.BLOBCHUNK)
-            Answer(p, (p.GetF("correctAns") + p.GetF("required") + 1).ToString)
-            Assert.False(Finish(p))
+            p.Answer((p.GetF("correctAns") + p.GetF("required") + 1).ToString)
+            p.Ends(False)
         End Using
     End Sub
 
@@ -276,7 +241,7 @@ Public Class Games53To62Tests
     Public Sub Space3Wins()
         Using p = Start(Form1.game.SPACE3)
             'the bar under the ball; class 2, the one set at the start, is the commonest
-            Assert.True(PlayOut(p, Sub() p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, Pos(p, 1).X + 16, 560, 0)), 5000))
+            PlayOut(p, True, Sub() p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, p.Pos(1).X + 16, 560, 0)), 5000)
         End Using
     End Sub
 
@@ -288,7 +253,7 @@ Public Class Games53To62Tests
             p.Click(0, 560)
             Assert.Equal(3, p.GetF("yourAns"))
             'the bar kept on the far side from the ball
-            Assert.False(PlayOut(p, Sub() p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, IIf(Pos(p, 1).X < 400, 780, 20), 560, 0)), 500))
+            PlayOut(p, False, Sub() p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, IIf(p.Pos(1).X < 400, 780, 20), 560, 0)), 500)
         End Using
     End Sub
 
@@ -302,21 +267,21 @@ Public Class Games53To62Tests
             Next
             Assert.True(marked)
             For i As Integer = 1 To p.GetF("required")
-                Answer(p, p.GetF("correctString"))
+                p.Answer(p.GetF("correctString"))
                 p.Tick(15)
             Next
-            Assert.True(Finish(p))
+            p.Ends(True)
         End Using
     End Sub
 
     <Fact>
     Public Sub Del33tWrongAnswerMovesOnThenTimeRunsOut()
         Using p = Start(Form1.game.DEL33T)
-            Answer(p, "x")
+            p.Answer("x")
             p.Tick(15)
             Assert.Equal(0, p.GetF("numCorrect"))
             Assert.Equal(0, p.GetF("interm"))
-            Assert.False(Finish(p))
+            p.Ends(False)
         End Using
     End Sub
 End Class

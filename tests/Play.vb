@@ -71,3 +71,89 @@ Public Class Play
         Form.Dispose()
     End Sub
 End Class
+
+''' <summary>The steps every minigame test takes: into a game, its fields, the end of it.</summary>
+Partial Public Class Play
+    Public Echelon As Integer                          'the beat() count StartGame set
+
+    'title menu, a new game without a save, every tile open (act), the game's echelon set through
+    'beat(), its tile, its instructions and its title, then play (MZ2K5: its letters, a click)
+    Public Shared Function StartGame(ByVal g As Form1.game, Optional ByVal echelon As Integer = 0, Optional ByVal act As Integer = 7) As Play
+        Dim p As New Play
+        p.Tick(60) : p.Key(Keys.Enter)
+        p.TickUntil(Form1.mode.LOADGAME)
+        p.Click(600, 10)                               '"Play without saving"
+        p.TickUntil(Form1.mode.SELECTSCREEN)
+        p.SetF("act", act) : p.GetF("beat")(g) = echelon
+        If g = Form1.game.MZ2K5 Then
+            Dim letters = p.GetF("letter")
+            For i As Integer = 0 To 35 : letters(i) = 1 : Next
+        End If
+        p.Click(144 + 64 * (g Mod 9), 32 + 64 * (g \ 9))
+        p.TickUntil(Form1.mode.GAMEINST)
+        p.Key(Keys.Space)
+        Assert.Equal(Form1.mode.GAMETITLE, p.Mode)
+        For i As Integer = 1 To 100
+            If p.GetF("pressSpace2Play") Then Exit For
+            If g = Form1.game.MZ2K5 Then p.Key(Keys.Space) '(Aswan's pages)
+            p.Tick()
+        Next
+        If g = Form1.game.MZ2K5 Then p.Click(288, 480) Else p.Key(Keys.Space)
+        Assert.Equal(Form1.mode.INGAME, p.Mode)
+        Assert.Equal(If(g = Form1.game.MZ2K5, act, echelon), p.GetF("currentEchelon"))
+        p.Echelon = echelon
+        Return p
+    End Function
+
+    'the win screen pays, counts the echelon beaten and returns to the select screen (or after)
+    Public Sub Won(Optional ByVal limit As Integer = 100, Optional ByVal after As Form1.mode = Form1.mode.SELECTSCREEN)
+        Dim money As Integer = GetF("money")
+        Assert.True(GetF("wonGame"))
+        TickUntil(after, limit)
+        Assert.True(GetF("money") > money)
+        Assert.Equal(Echelon + 1, GetF("beat")(GetF("gameClicked")))
+    End Sub
+
+    'a loss (within limit ticks) neither pays nor counts an echelon
+    Public Sub Lost(Optional ByVal limit As Integer = 0)
+        Dim money As Integer = GetF("money")
+        TickUntil(Form1.mode.SELECTSCREEN, limit)
+        Assert.False(GetF("wonGame"))
+        Assert.Equal(money, GetF("money"))
+        Assert.Equal(Echelon, GetF("beat")(GetF("gameClicked")))
+    End Sub
+
+    'ticks on until the game is won or given up, then the win or the loss asked for
+    Public Sub Ends(ByVal win As Boolean, Optional ByVal limit As Integer = 1500)
+        TickWhile(Function() Mode = Form1.mode.INGAME AndAlso Not GetF("wonGame"), limit)
+        If win Then Won(limit) Else Lost(limit)
+    End Sub
+
+    Public Function Stuff(ByVal i As Integer) As Integer
+        Return CInt(GetF("stuff")(i))
+    End Function
+
+    Public Function Pos(ByVal i As Integer) As Rectangle
+        Return GetF("pos")(i)
+    End Function
+
+    Public Sub ClickOn(ByVal r As Rectangle, Optional ByVal button As MouseButtons = MouseButtons.Left)
+        Click(r.X + r.Width \ 2, r.Y + r.Height \ 2, button)
+    End Sub
+
+    'ticks while cond holds, at most limit of them
+    Public Sub TickWhile(ByVal cond As Func(Of Boolean), Optional ByVal limit As Integer = 400)
+        For i As Integer = 1 To limit
+            If Not cond() Then Return
+            Tick()
+        Next
+        Assert.False(cond())
+    End Sub
+
+    'typed into the answer box, then Enter
+    Public Sub Answer(ByVal text As String)
+        Dim box As TextBox = Form.Controls("TextBox1")
+        box.Text = text
+        Run("TextBox1_KeyDown", box, New KeyEventArgs(Keys.Enter))
+    End Sub
+End Class
