@@ -208,23 +208,23 @@ Public Class Games00To10Tests
             While Not p.GetF("wonGame")
                 p.Tick(10)
                 'press on an empty spot, then run the head over the blox one tick at a time
-                Move(p, 400, 550, "dalredor_MouseDown")
+                Move(p, 400, 550, "MouseDown")
                 For i = 1 To 20
                     Dim b As Rectangle = p.Pos(i)
                     If p.GetF("mDown") AndAlso p.GetF("posExists")(i) AndAlso p.GetF("posID")(i) <> 1000 AndAlso Not Scissor(p, b) Then
-                        Move(p, b.X + b.Width \ 2, b.Y + b.Height \ 2, "dalredor_MouseMove")
+                        Move(p, b.X + b.Width \ 2, b.Y + b.Height \ 2, "MouseMove")
                         p.Tick()
                     End If
                 Next
-                Move(p, 400, 550, "dalredor_MouseUp")
+                Move(p, 400, 550, "MouseUp")
             End While
             p.Won(60)
         End Using
     End Sub
 
     Private Shared Sub Move(ByVal p As Play, ByVal x As Integer, ByVal y As Integer, ByVal handler As String)
-        p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, x, y, 0))
-        p.Run(handler, p.Form, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+        p.Mouse("MouseMove", New Point(x, y), MouseButtons.None)
+        p.Mouse(handler, New Point(x, y))
     End Sub
 
     'would the head centred on this block also touch a scissor block

@@ -234,13 +234,13 @@ Public Class Games11To20Tests
             Shows(p, p.Pos(0).X + 58, p.Pos(0).Y + 100)
             For shot As Integer = 1 To 40
                 If p.GetF("wonGame") Then Exit For
-                p.Run("dalredor_MouseDown", p.Form, New MouseEventArgs(MouseButtons.Left, 1, 400, 500, 0))
+                p.Mouse("MouseDown", New Point(400, 500))
                 p.TickWhile(Function() p.Stuff(2) < p.Stuff(4) OrElse p.Stuff(0) < 10)
                 Dim live() As Boolean = p.GetF("posExists")
                 Dim zine As Rectangle = p.Pos(Enumerable.Range(0, 3).First(Function(i) live(i)))
                 Dim x As Integer = zine.X + zine.Width \ 2 + 27
-                p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, x, 500, 0))
-                p.Run("dalredor_MouseUp", p.Form, New MouseEventArgs(MouseButtons.Left, 1, x, 500, 0))
+                p.Mouse("MouseMove", New Point(x, 500), MouseButtons.None)
+                p.Mouse("MouseUp", New Point(x, 500))
                 p.Tick()
                 ' the shot speeds up by its charge each tick: 3 * 20 + 1, then 20 more
                 Assert.Equal(81, CType(p.GetF("posVelY"), Integer())(3))

@@ -20,8 +20,8 @@ Public Class Games32To41Tests
     Public Sub Side2SideWinsOnTheBeat()
         Using p = Play.StartGame(Form1.game.SIDE2SIDE)
             Do Until p.GetF("wonGame")
-                p.TickWhile(Function() Not (p.Stuff(5) <> 1))
-                p.TickWhile(Function() Not (p.Stuff(5) = 1))
+                p.TickWhile(Function() p.Stuff(5) = 1)
+                p.TickWhile(Function() p.Stuff(5) <> 1)
                 p.ClickOn(p.Pos(0))
             Loop
             p.Won()
@@ -31,7 +31,7 @@ Public Class Games32To41Tests
     <Fact>
     Public Sub Side2SideLosesOffTheBeat()
         Using p = Play.StartGame(Form1.game.SIDE2SIDE)
-            p.TickWhile(Function() Not (p.Stuff(5) = 2))
+            p.TickWhile(Function() p.Stuff(5) <> 2)
             p.ClickOn(p.Pos(0))
             p.Lost()
         End Using
@@ -63,7 +63,7 @@ Public Class Games32To41Tests
     Public Sub FallingBloxLosesUnderABlackBlock()
         Using p = Play.StartGame(Form1.game.FALLINGBLOX)
             Pointer(p, p.Pos(0).X + 8, p.Pos(0).Y + 8)
-            p.TickWhile(Function() Not (p.Mode = Form1.mode.SELECTSCREEN), 60)
+            p.TickUntil(Form1.mode.SELECTSCREEN, 60)
             Assert.Equal(5, p.Stuff(3))
             p.Lost()
         End Using
@@ -134,7 +134,7 @@ Public Class Games32To41Tests
     Public Sub WhereItsAtLosesOnAWrongObject()
         Using p = Play.StartGame(Form1.game.WHEREITSAT)
             p.ClickOn(p.Pos((p.GetF("correctAns") + 1) Mod p.Stuff(0)))
-            p.TickWhile(Function() Not (p.Mode = Form1.mode.SELECTSCREEN), 20)
+            p.TickUntil(Form1.mode.SELECTSCREEN, 20)
             p.Lost()
         End Using
     End Sub
@@ -156,10 +156,10 @@ Public Class Games32To41Tests
                 p.TickWhile(Function() Not ((PenSpread(p) >= required) = (echelon = 0)), 200)
                 p.Key(Keys.Space)
                 If echelon = 0 Then
-                    p.TickWhile(Function() Not (p.GetF("wonGame")), 20)
+                    p.TickWhile(Function() Not p.GetF("wonGame"), 20)
                     p.Won()
                 Else
-                    p.TickWhile(Function() Not (p.Mode = Form1.mode.SELECTSCREEN), 20)
+                    p.TickUntil(Form1.mode.SELECTSCREEN, 20)
                     p.Lost()
                 End If
             End Using
@@ -172,7 +172,7 @@ Public Class Games32To41Tests
             ' below echelon 2 every command counts: 1 is any click, 2 a left one, 3 a right one
             If play Then p.ClickOn(New Rectangle(400, 300, 1, 1), IIf(p.GetF("correctAns") = 3, MouseButtons.Right, MouseButtons.Left))
             p.TickWhile(Function() Not (p.GetF("interm") > 0), 200)
-            p.TickWhile(Function() Not (p.GetF("interm") = 0), 30)
+            p.TickWhile(Function() p.GetF("interm") <> 0, 30)
         End Sub)
     End Sub
 
@@ -198,10 +198,10 @@ Public Class Games32To41Tests
     Public Sub RpsWinsOnTheTellAndLosesAgainstIt()
         PlayBothWays(Form1.game.RPS, Sub(p, play)
             ' the tell shows the CPU's move; (cpu Mod 3) is the button that beats it
-            p.TickWhile(Function() Not (p.Stuff(6) = 1))
+            p.TickWhile(Function() p.Stuff(6) <> 1)
             p.ClickOn(p.Pos((p.GetF("correctAns") + IIf(play, 0, 1)) Mod 3))
             p.TickWhile(Function() Not (p.GetF("interm") > 0))
-            p.TickWhile(Function() Not (p.GetF("interm") = 0))
+            p.TickWhile(Function() p.GetF("interm") <> 0)
         End Sub)
     End Sub
 
@@ -216,7 +216,7 @@ Public Class Games32To41Tests
                 p.TickWhile(Function() Not (p.GetF("interm") > 0 OrElse p.Mode <> Form1.mode.INGAME), 30)
                 p.Run("dalredor_KeyUp", p.Form, New KeyEventArgs(k))
                 If toWin Then
-                    p.TickWhile(Function() Not (p.GetF("wonGame")), 30)
+                    p.TickWhile(Function() Not p.GetF("wonGame"), 30)
                     p.Won()
                 Else
                     p.Lost()

@@ -15,10 +15,6 @@ Public Class Games42To52Tests
         Return New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2)
     End Function
 
-    Private Shared Sub Mouse(ByVal p As Play, ByVal handler As String, ByVal at As Point, Optional ByVal button As MouseButtons = MouseButtons.Left)
-        p.Run("dalredor_" & handler, p.Form, New MouseEventArgs(button, 1, at.X, at.Y, 0))
-    End Sub
-
     'what the player must hit or watch is painted over the background
     <Theory>
     <InlineData(Form1.game.SLOTS, 8)>
@@ -81,7 +77,7 @@ Public Class Games42To52Tests
     Public Sub SlotsPullTheLeverUntilTheSpinsRunOut()
         Using p = Play.StartGame(Form1.game.SLOTS)
             While p.Mode = Form1.mode.INGAME AndAlso Not p.GetF("wonGame")
-                p.Click(Mid(p.Pos(8)).X, Mid(p.Pos(8)).Y)
+                p.ClickOn(p.Pos(8))
                 p.Tick(36)
             End While
             'at echelon 0 all ten spins miss only about once in a million games
@@ -97,9 +93,9 @@ Public Class Games42To52Tests
                 p.Tick()
                 For j As Integer = 1 To 20
                     If p.GetF("posExists")(j) AndAlso p.GetF("interm") = 0 Then
-                        Mouse(p, "MouseDown", Mid(p.Pos(j)))
-                        Mouse(p, "MouseMove", Mid(p.Pos(0)))
-                        Mouse(p, "MouseUp", Mid(p.Pos(0)))
+                        p.Mouse("MouseDown", Mid(p.Pos(j)))
+                        p.Mouse("MouseMove", Mid(p.Pos(0)))
+                        p.Mouse("MouseUp", Mid(p.Pos(0)))
                     End If
                 Next
             Next
@@ -158,10 +154,10 @@ Public Class Games42To52Tests
     Public Sub SoupeyDrinkTheSoup()
         Using p = Play.StartGame(Form1.game.SOUPEY)
             While Not p.GetF("wonGame")
-                Mouse(p, "MouseDown", New Point(0, 0), MouseButtons.Right)
+                p.Mouse("MouseDown", New Point(0, 0), MouseButtons.Right)
                 p.Tick(20)
-                Mouse(p, "MouseUp", New Point(0, 0), MouseButtons.Right)
-                p.Click(Mid(p.Pos(0)).X, Mid(p.Pos(0)).Y)
+                p.Mouse("MouseUp", New Point(0, 0), MouseButtons.Right)
+                p.ClickOn(p.Pos(0))
             End While
             p.Ends(True)
         End Using
@@ -223,7 +219,7 @@ Public Class Games42To52Tests
             While p.Mode = Form1.mode.INGAME AndAlso Not p.GetF("wonGame")
                 Dim s As Object() = p.GetF("stuff"), id As Integer() = p.GetF("posID")
                 Dim hit As Integer = Enumerable.Range(0, 4).First(Function(i) (id(i) = s(0) OrElse id(i) = s(1)) = right)
-                p.Click(Mid(p.Pos(hit)).X, Mid(p.Pos(hit)).Y)
+                p.ClickOn(p.Pos(hit))
                 p.Tick()
             End While
             p.Ends(right)
@@ -259,7 +255,7 @@ Public Class Games42To52Tests
     Public Sub SquareziaOverlapLoses(ByVal echelon As Integer, ByVal onto As Integer)
         Using p = Play.StartGame(Form1.game.SQUAREZIA, echelon)
             If echelon = 0 Then p.Click(100, 100)
-            p.Click(Mid(p.Pos(onto)).X, Mid(p.Pos(onto)).Y)
+            p.ClickOn(p.Pos(onto))
             Assert.Equal(1, p.GetF("interm"))
             p.Ends(False)
         End Using

@@ -38,7 +38,7 @@ Public Class Games53To62Tests
                                      Dim b As Rectangle = p.Pos(3), x As Integer = b.X + b.Width \ 2
                                      Cursor.Position = New Point(p.Form.Left + x + IIf(b.X < 400, -80, 80), 100) : p.Tick()
                                      Cursor.Position = New Point(p.Form.Left + x, 100) : p.Tick()
-                                     p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, x, b.Y + b.Height \ 2, 0))
+                                     p.Mouse("MouseMove", New Point(x, b.Y + b.Height \ 2), MouseButtons.None)
                                  End Sub, 100)
         End Using
     End Sub
@@ -173,10 +173,10 @@ Public Class Games53To62Tests
     'drags tile t onto answer slot s, or lets it go when another tile lies on top of it
     Private Sub Drop(ByVal p As Play, ByVal t As Integer, ByVal s As Integer)
         Dim a As Rectangle = p.Pos(t), b As Rectangle = p.Pos(101 + s)
-        p.Run("dalredor_MouseDown", p.Form, New MouseEventArgs(MouseButtons.Left, 1, a.X + 40, a.Y + 56, 0))
+        p.Mouse("MouseDown", New Point(a.X + 40, a.Y + 56))
         Dim held As Boolean = p.GetF("stuff")(200) = t
-        If held Then p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.Left, 0, b.X + 40, b.Y + 56, 0))
-        p.Run("dalredor_MouseUp", p.Form, New MouseEventArgs(MouseButtons.Left, 1, b.X + 40, IIf(held, b.Y + 56, 0), 0))
+        If held Then p.Mouse("MouseMove", New Point(b.X + 40, b.Y + 56))
+        p.Mouse("MouseUp", New Point(b.X + 40, IIf(held, b.Y + 56, 0)))
         'a tile that filled a slot is used up
         If held Then Assert.False(p.GetF("posExists")(t))
     End Sub
@@ -241,7 +241,7 @@ Public Class Games53To62Tests
     Public Sub Space3Wins()
         Using p = Start(Form1.game.SPACE3)
             'the bar under the ball; class 2, the one set at the start, is the commonest
-            PlayOut(p, True, Sub() p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, p.Pos(1).X + 16, 560, 0)), 5000)
+            PlayOut(p, True, Sub() p.Mouse("MouseMove", New Point(p.Pos(1).X + 16, 560), MouseButtons.None), 5000)
         End Using
     End Sub
 
@@ -253,7 +253,7 @@ Public Class Games53To62Tests
             p.Click(0, 560)
             Assert.Equal(3, p.GetF("yourAns"))
             'the bar kept on the far side from the ball
-            PlayOut(p, False, Sub() p.Run("dalredor_MouseMove", p.Form, New MouseEventArgs(MouseButtons.None, 0, IIf(p.Pos(1).X < 400, 780, 20), 560, 0)), 500)
+            PlayOut(p, False, Sub() p.Mouse("MouseMove", New Point(IIf(p.Pos(1).X < 400, 780, 20), 560), MouseButtons.None), 500)
         End Using
     End Sub
 

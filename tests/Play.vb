@@ -141,6 +141,11 @@ Partial Public Class Play
         Click(r.X + r.Width \ 2, r.Y + r.Height \ 2, button)
     End Sub
 
+    'one mouse event, by its handler's name ("MouseDown", "MouseMove", "MouseUp"), at a point
+    Public Sub Mouse(ByVal handler As String, ByVal at As Point, Optional ByVal button As MouseButtons = MouseButtons.Left)
+        Run("dalredor_" & handler, Form, New MouseEventArgs(button, 1, at.X, at.Y, 0))
+    End Sub
+
     'ticks while cond holds, at most limit of them
     Public Sub TickWhile(ByVal cond As Func(Of Boolean), Optional ByVal limit As Integer = 400)
         For i As Integer = 1 To limit
