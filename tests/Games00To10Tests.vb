@@ -192,7 +192,7 @@ Public Class Games00To10Tests
     Public Sub TimeOutLoses(ByVal g As G)
         Using p = Play.StartGame(g)
             If g = G.MASH2EGGS OrElse g = G.SCISSORS61 Then
-                While p.GetF("timeLeft") > 0 : p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty) : End While
+                While p.GetF("timeLeft") > 0 : p.Second() : End While
             Else
                 If g = G.FINALFORTUNE Then PickLetters(p)
                 p.Answer("qqq")

@@ -27,7 +27,7 @@ Public Class Games11To20Tests
 
     Private Shared Sub Seconds(ByVal p As Play, ByVal count As Integer)
         For i As Integer = 1 To count
-            p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty)
+            p.Second()
             p.Tick()
         Next
     End Sub
@@ -122,7 +122,7 @@ Public Class Games11To20Tests
                 Dim spot As Integer = Enumerable.Range(0, 32).SelectMany(Function(d) {pos(0).X - 25 * d, pos(0).X + 25 * d}).Where( _
                     Function(x) x >= 0 AndAlso x <= 724 AndAlso Not under(x, x, 0) AndAlso Not under(Math.Min(x, pos(0).X), Math.Max(x, pos(0).X), pos(0).Top - 60)).DefaultIfEmpty(pos(0).X).First()
                 Hold(p, IIf(spot < pos(0).X, Keys.Left, IIf(spot > pos(0).X, Keys.Right, Keys.None)))
-                If t Mod 10 = 0 Then p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty)
+                If t Mod 10 = 0 Then p.Second()
                 If p.GetF("interm") > 0 Then Console.WriteLine("HIT t=" & t & " me=" & pos(0).ToString & " spot=" & spot & " balls=" & String.Join(";", Enumerable.Range(1, 30).Where(Function(i) live(i)).Select(Function(i) pos(i).ToString))) : Exit For
             Next
             Assert.Equal(0, p.GetF("interm"))

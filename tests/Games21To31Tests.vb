@@ -216,7 +216,7 @@ Public Class Games21To31Tests
 
     'the minute runs out, the time-out box shows for 20 ticks, then each page of the talk is shown whole and passed
     Private Shared Sub Timeout(ByVal p As Play)
-        For i As Integer = 1 To 60 : p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty) : Next
+        For i As Integer = 1 To 60 : p.Second() : Next
         p.Tick(21)
         Assert.Equal(1, p.Stuff(11))
         For i As Integer = 1 To 10

@@ -85,7 +85,7 @@ Public Class Games32To41Tests
         PlayBothWays(Form1.game.MO1, Sub(p, play)
             If play AndAlso Mo1Pick(p) >= 0 Then p.ClickOn(p.Pos(Mo1Pick(p)))
             p.Tick(4)
-            p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty)
+            p.Second()
         End Sub)
     End Sub
 
@@ -112,7 +112,7 @@ Public Class Games32To41Tests
             Assert.Equal(time - 10, p.GetF("timeLeft"))
             Assert.True(p.GetF("posExists")(0))
             Do While p.Mode = Form1.mode.INGAME
-                p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty)
+                p.Second()
                 p.Tick()
             Loop
             p.Lost()
@@ -244,7 +244,7 @@ Public Class Games32To41Tests
         Using p = Play.StartGame(Form1.game.SWATMAN)
             Do Until p.GetF("wonGame")
                 p.Tick(10)
-                p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty)
+                p.Second()
                 ' after half a minute, swat where the most points are until the score is reached
                 Do While p.GetF("timeLeft") <= 300 AndAlso p.GetF("yourAns") < p.GetF("required") AndAlso p.GetF("numCorrect") > 0
                     Dim best As Point, most As Integer = 0

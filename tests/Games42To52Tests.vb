@@ -1,16 +1,8 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Minigames 42 to 52, each started as a player starts it (title, unsaved new game, select tile,
 ''' instructions, title screen) and played through the form's own handlers and ticks.
 ''' </summary>
 Public Class Games42To52Tests
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-
-    Private Shared Function Ctl(ByVal p As Play, ByVal name As String) As Object
-        Return GetType(Form1).GetProperty(name, Flags).GetValue(p.Form)
-    End Function
-
     Private Shared Function Mid(ByVal r As Rectangle) As Point
         Return New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2)
     End Function
@@ -69,7 +61,7 @@ Public Class Games42To52Tests
             p.Key(Keys.Escape)
             p.Key(Keys.Escape)
             Assert.Equal(Form1.mode.INGAME, p.Mode)
-            Assert.False(CType(Ctl(p, "TextBox1"), TextBox).Visible)
+            Assert.False(p.Form.Controls("TextBox1").Visible)
         End Using
     End Sub
 
@@ -110,7 +102,7 @@ Public Class Games42To52Tests
     Public Sub OutOfTimeLoses(ByVal g As Form1.game)
         Using p = Play.StartGame(g)
             While p.GetF("timeLeft") > 0
-                p.Run("oneSecondTimer_Tick", p.Form, EventArgs.Empty)
+                p.Second()
             End While
             p.Ends(False)
         End Using
@@ -168,7 +160,7 @@ Public Class Games42To52Tests
     <InlineData(False)>
     Public Sub ZPictureNameThePicture(ByVal right As Boolean)
         Using p = Play.StartGame(Form1.game.ZPICTURE)
-            Dim box As ComboBox = Ctl(p, "ComboBox1")
+            Dim box As ComboBox = p.Form.Controls("ComboBox1")
             Dim answer As String = p.GetF("correctString")
             box.SelectedItem = If(right, answer, box.Items.Cast(Of String).First(Function(n) n <> answer))
             p.Ends(right)

@@ -80,7 +80,7 @@ Public Class Games53To62Tests
             Next
             Assert.True(before > 0)
             p.Tick(5)
-            For i As Integer = 1 To 30 : p.Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty) : Next
+            For i As Integer = 1 To 30 : p.Second() : Next
             p.Ends(False)
         End Using
     End Sub

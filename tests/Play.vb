@@ -146,6 +146,11 @@ Partial Public Class Play
         Run("dalredor_" & handler, Form, New MouseEventArgs(button, 1, at.X, at.Y, 0))
     End Sub
 
+    'oneSecondTimer's tick: a second off the game's clock
+    Public Sub Second()
+        Run("oneSecondTimer_Tick", Nothing, EventArgs.Empty)
+    End Sub
+
     'ticks while cond holds, at most limit of them
     Public Sub TickWhile(ByVal cond As Func(Of Boolean), Optional ByVal limit As Integer = 400)
         For i As Integer = 1 To limit
