@@ -166,7 +166,7 @@ Public Class cGraphicFont : Implements IDisposable
         Dim newReformedSprite As New Bitmap(bmp.Width, bmp.Height, Imaging.PixelFormat.Format32bppPArgb)
         Dim grfxTarget As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(newReformedSprite)
         ' create a color matrix object 
-        Dim colorMatrix As Single()() = {New Single() {0.0!, 0.0!, 0.0!, 1.0!, 0.0!}, New Single() {0.0!, 0.0!, 0.0!, 1.0!, 0.0!}, New Single() {0.0!, 0.0!, 0.0!, 1.0!, 0.0!}, New Single() {0.0!, 0.0!, 0.0!, 1.0!, 0.0!}, New Single() {recolor.R, recolor.G, recolor.B, 0.0!, 1.0!}}
+        Dim colorMatrix As Single()() = {New Single() {0.0!, 0.0!, 0.0!, 1.0!, 0.0!}, New Single() {0.0!, 0.0!, 0.0!, 1.0!, 0.0!}, New Single() {0.0!, 0.0!, 0.0!, 1.0!, 0.0!}, New Single() {0.0!, 0.0!, 0.0!, 1.0!, 0.0!}, New Single() {recolor.R / 255, recolor.G / 255, recolor.B / 255, 0.0!, 1.0!}}
         ' create a color matrix object 
         cm_recolor = New System.Drawing.Imaging.ColorMatrix(colorMatrix)
         ' set the color matrix attribute 

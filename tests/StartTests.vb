@@ -26,3 +26,16 @@ Public Class DataTests
         End Using
     End Sub
 End Class
+
+Public Class FontTests
+    'the sheet's letters come out in the asked colour, not saturated to white
+    <Fact>
+    Public Sub LettersTakeTheForegroundColour()
+        Dim font As New cGraphicFont(New Bitmap("txtlarge.png"), Color.Black)
+        font.Recolor = True
+        font.Foreground = Color.Brown
+        Dim word As Bitmap = font.getString("W")
+        Dim ink = Enumerable.Range(0, word.Width * word.Height).Select(Function(i) word.GetPixel(i Mod word.Width, i \ word.Width)).First(Function(c) c.A > 128)
+        Assert.True(Math.Abs(ink.R - 165) + Math.Abs(ink.G - 42) + Math.Abs(ink.B - 42) < 12, ink.ToString)
+    End Sub
+End Class
