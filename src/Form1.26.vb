@@ -26,7 +26,7 @@ Partial Public Class Form1
                     If posExists(i) Then
                         RoundRectFill(Brushes.White, pos(i).X, pos(i).Y, pos(i).Width, pos(i).Height, 6)
                         RoundRect(Pens.Maroon, pos(i).X, pos(i).Y, pos(i).Width, pos(i).Height, 6)
-                        GFX.DrawString(IIf(posID(i) = 10, "10", getCardInitial(posID(i))), timeScoreFont, Brushes.Maroon, New RectangleF(pos(i).X, pos(i).Y, pos(i).Width, pos(i).Height), centered)
+                        GFX.DrawString(cardFace(posID(i)), timeScoreFont, Brushes.Maroon, New RectangleF(pos(i).X, pos(i).Y, pos(i).Width, pos(i).Height), centered)
                     End If
                 Next
                 ' "Your value:" turns red with the warning sound, 15 or less under the maximum
@@ -333,21 +333,20 @@ Partial Public Class Form1
             Case game.MO2
                 drawTime(New Rectangle(320, 0, 152, 48))
                 drawScore(correctAns & "/" & required)
-                ' The falling cards. getCardInitial gives 10 a one-character glyph, so it is spelt.
-                ' The value is in the corner too, which stays in sight where cards overlap.
+                ' The falling cards. The value is in the corner too, which stays in sight where cards overlap.
                 For i As Integer = 0 To maxAtOnce
                     If posExists(i) Then
                         RoundRectFill(Brushes.White, pos(i).X, pos(i).Y, pos(i).Width, pos(i).Height, 6)
                         RoundRect(Pens.Black, pos(i).X, pos(i).Y, pos(i).Width, pos(i).Height, 6)
-                        GFX.DrawString(IIf(posID(i) = 10, "10", getCardInitial(posID(i))), New Font("Arial", 24, FontStyle.Bold), Brushes.Black, New RectangleF(pos(i).X, pos(i).Y, pos(i).Width, pos(i).Height), centered)
-                        GFX.DrawString(IIf(posID(i) = 10, "10", getCardInitial(posID(i))), New Font("Arial", 10, FontStyle.Bold), Brushes.Black, pos(i).X, pos(i).Y + 2)
+                        GFX.DrawString(cardFace(posID(i)), New Font("Arial", 24, FontStyle.Bold), Brushes.Black, New RectangleF(pos(i).X, pos(i).Y, pos(i).Width, pos(i).Height), centered)
+                        GFX.DrawString(cardFace(posID(i)), New Font("Arial", 10, FontStyle.Bold), Brushes.Black, pos(i).X, pos(i).Y + 2)
                     End If
                 Next i
                 ' The 13 values, the called (magic) ones lit, in a row just above the player info box
                 ' pos(101), where the penalty texts show.
                 For i As Integer = 1 To 13
                     RoundRectFill(IIf(numberWasCalled(i), Brushes.Gold, Brushes.Gainsboro), pos(101).X + (i - 1) * 52 + 6, pos(101).Y - 32, 40, pos(101).Height, 6)
-                    GFX.DrawString(IIf(i = 10, "10", getCardInitial(i)), instFont, IIf(numberWasCalled(i), Brushes.Black, Brushes.DarkGray), New RectangleF(pos(101).X + (i - 1) * 52 + 6, pos(101).Y - 32, 40, pos(101).Height), centered)
+                    GFX.DrawString(cardFace(i), instFont, IIf(numberWasCalled(i), Brushes.Black, Brushes.DarkGray), New RectangleF(pos(101).X + (i - 1) * 52 + 6, pos(101).Y - 32, 40, pos(101).Height), centered)
                 Next i
 
             Case game.DICEGAME
@@ -582,7 +581,7 @@ Partial Public Class Form1
                     If c > 0 Then
                         RoundRectFill(Brushes.White, card.X, card.Y, card.Width, card.Height, 8)
                         RoundRect(Pens.Black, card.X, card.Y, card.Width, card.Height, 8)
-                        GFX.DrawString(getCardInitial(c), New Font("Arial", 32, FontStyle.Bold), IIf(c Mod 2 = 0, Brushes.Red, Brushes.Black), New RectangleF(card.X, card.Y, card.Width, card.Height), centered)
+                        GFX.DrawString(cardFace(c), New Font("Arial", 32, FontStyle.Bold), IIf(c Mod 2 = 0, Brushes.Red, Brushes.Black), New RectangleF(card.X, card.Y, card.Width, card.Height), centered)
                     End If
                 Next i
                 GFX.DrawString("next: " & correctString.Substring(1), New Font("Courier New", 20, FontStyle.Bold), Brushes.Maroon, pos(13).X, pos(13).Y + 48)
@@ -1064,6 +1063,11 @@ Partial Public Class Form1
     Private Sub drawScore(ByVal value As String)
         GFX.DrawString(value, timeScoreFont, Brushes.Black, New RectangleF(568, 4, 224, 40), alignLeft)
     End Sub
+
+    'a card's value for a system font: getCardInitial's one-character 10 is spelt out
+    Private Function cardFace(ByVal c As Integer) As String
+        Return IIf(c = 10, "10", getCardInitial(c))
+    End Function
 
     'a prepared label or query bitmap, centred on the box
     Private Sub drawCentered(ByVal bmp As Bitmap, ByVal box As Rectangle)
