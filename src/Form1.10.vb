@@ -64,6 +64,7 @@ Partial Public Class Form1
                 TextBox1.Tag = TextBox1.Visible   'whether resumeGame gives the box back
                 TextBox1.Hide()
                 TextBox1.Enabled = False
+                Me.Focus()   'the hidden box would keep the keys
             Case game.SCISSORS61, game.SWATMAN, game.CHOPTREE, game.NUQULAR 'mouse-aiming games
                 ' Mouse-aiming games hide the cursor during play. The menu needs it visible again.
                 Cursor.Show()

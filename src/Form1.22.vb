@@ -58,7 +58,7 @@ Partial Public Class Form1
                     Case mode.TITLEINST
                     Case mode.CREDITS
                     Case mode.INGAMEESC
-                    Case mode.GAMEINST : slider.Hide() : slider.Enabled = False : progress = 0 : enterGame()
+                    Case mode.GAMEINST : slider.Hide() : slider.Enabled = False : Me.Focus() : progress = 0 : enterGame()
                     Case mode.GAMETITLE
                         If pressSpace2Play AndAlso gameClicked <> game.MZ2K5 Then progress = 0 : GameInit() : gameMode = mode.INGAME
                         ' The first press fills stuff(1) up to the text length. A press when it is
@@ -232,7 +232,7 @@ Partial Public Class Form1
                     Case mode.CREDITS
                     Case mode.OPTIONSCREEN
                     Case mode.INGAMEESC
-                    Case mode.GAMEINST : slider.Hide() : slider.Enabled = False : progress = 0 : enterGame()
+                    Case mode.GAMEINST : slider.Hide() : slider.Enabled = False : Me.Focus() : progress = 0 : enterGame()
                     Case mode.ENDING : If progress > 30 Then dispEnding() : initHUD() : progress = 0 : drawSelectScreen() : gameMode = mode.SELECTSCREEN
                     Case mode.SELECTSCREEN
                     Case mode.SELECTSCREEN_XITION

@@ -194,6 +194,7 @@ Partial Public Class Form1
                 ElseIf clickx >= 428 AndAlso clickx <= 428 + 84 AndAlso clicky >= 410 AndAlso clicky <= 410 + 32 Then 'clicked on the 'play game' button
                     slider.Hide()
                     slider.Enabled = False
+                    Me.Focus()
                     progress = 0
                     enterGame()
                 End If
