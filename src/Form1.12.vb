@@ -1303,7 +1303,7 @@ Partial Public Class Form1
                                             numCorrect += (yourAns - 1)
                                         End If
                                         posExists(i) = False
-                                        If numCorrect >= required Then exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 40))  'Game is won!!
+                                        If numCorrect >= required Then exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 40)) : Exit For 'Game is won!!
                                     Else  'Scissor blox key (green with small scissor in it)
                                         ' The penalty is currentEchelon \ 2 + 1, so 3 at echelon
                                         ' 5. numCorrect never goes below 0.
@@ -2155,6 +2155,7 @@ Partial Public Class Form1
                             If pos(i).IntersectsWith(New Rectangle(Cursor.Position.X - Me.Left, Cursor.Position.Y - Me.Top - 20, 1, 1)) Then
                                 playSFX("wrong.mp3", 3)
                                 exitGame(False, 0, 0)
+                                Exit For
                             End If
                         End If
                     Next
@@ -2627,6 +2628,7 @@ Partial Public Class Form1
                             If correctAns <= 0 Then
                                 playSFX("wrong.mp3", 3)
                                 exitGame(False, 0, 0)
+                                Exit For
                             End If
                         End If
                     End If

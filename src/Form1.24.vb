@@ -592,6 +592,7 @@ Partial Public Class Form1
                                         exitGame(False, 0, 0)
                                     End If
                                     posExists(i) = False
+                                    If wonGame OrElse gameMode <> mode.INGAME Then Exit For   'the game has ended
                                 End If
                             Next
                         End If
@@ -790,6 +791,7 @@ Partial Public Class Form1
                                         errText("That's not a magic number. -" & Math.Max(1, Int(posID(i) / (10 - currentEchelon))) & " happiness", New Rectangle(clickx - GAMEINTERVAL, clicky + 16, 200, 120))
                                     End If
                                     posExists(i) = False
+                                    If wonGame Then Exit For
                                 End If
                             Next
                         End If
@@ -859,6 +861,7 @@ Partial Public Class Form1
                                     Else
                                         playSFX("wrong.mp3", 3)
                                         exitGame(False, 0, 0)
+                                        Exit For
                                     End If
                                 End If
                             Next

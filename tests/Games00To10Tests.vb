@@ -60,6 +60,21 @@ Public Class Games00To10Tests
         End Using
     End Sub
 
+    'two cards under one click that each end the game: it ends, and is counted, once
+    <Fact>
+    Public Sub MO3OneClickEndsTheGameOnce()
+        Using p = Play.StartGame(G.MO3)
+            Dim pos As Rectangle() = p.GetF("pos"), exists As Boolean() = p.GetF("posExists"), ids As Integer() = p.GetF("posID")
+            For i = 1 To 2
+                pos(i) = New Rectangle(0, 250, 52, 72) : exists(i) = True : ids(i) = p.GetF("required")
+            Next
+            p.SetF("numCorrect", 0)
+            p.ClickOn(pos(1))
+            Assert.Equal(1, CType(p.GetF("attemptCount"), Integer())(G.MO3))
+            p.Won(60)
+        End Using
+    End Sub
+
     'the index of a live card whose rectangle fits
     Private Shared Function Card(ByVal p As Play, ByVal fits As Func(Of Rectangle, Boolean)) As Integer
         For i = 0 To 30
@@ -218,6 +233,23 @@ Public Class Games00To10Tests
                 Next
                 Move(p, 400, 550, "MouseUp")
             End While
+            p.Won(60)
+        End Using
+    End Sub
+
+    'two blocks under the head in one tick that each reach 61: the game ends, and is counted, once
+    <Fact>
+    Public Sub Scissors61TwoHitsInOneTickEndTheGameOnce()
+        Using p = Play.StartGame(G.SCISSORS61)
+            Dim pos As Rectangle() = p.GetF("pos"), exists As Boolean() = p.GetF("posExists"), ids As Integer() = p.GetF("posID")
+            For i = 1 To 20 : exists(i) = False : Next
+            Move(p, 400, 300, "MouseDown")
+            For i = 1 To 2
+                pos(i) = pos(0) : exists(i) = True : ids(i) = 1
+            Next
+            p.SetF("numCorrect", 60)
+            p.Tick()
+            Assert.Equal(1, CType(p.GetF("attemptCount"), Integer())(G.SCISSORS61))
             p.Won(60)
         End Using
     End Sub
