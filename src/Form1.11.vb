@@ -175,7 +175,6 @@ Partial Public Class Form1
                     Case 8 : posVelX(idx) = 3 : pos(idx) = New Rectangle(randGen(0, 800 - 32), randGen(0, 600 - 56), 32, 32)
                     Case 9 : posVelX(idx) = 4 : pos(idx) = New Rectangle(randGen(0, 800 - 16), randGen(0, 600 - 40), 16, 16)
                 End Select
-                pos(idx) = New Rectangle(randGen(0, 800 - 64), randGen(0, 600 - 88), 64, 64)
                 posID(idx) = randGen(0, 199)
 
             Case game.NUQULAR
@@ -254,14 +253,18 @@ Partial Public Class Form1
         If youText2DrawTime > 0 Then
             ' bs is indexed by cycleNum, so cycleNum must stay within 0 to 3.
             Dim bs() As Brush = {Brushes.Black, Brushes.White, Brushes.Green, Brushes.Chartreuse}
-            GFX.DrawString(youText2Draw, New Font("Microsoft Sans Serif", 14, FontStyle.Bold), bs(cycleNum), New RectangleF(CSng(youText2DrawRect.X), CSng(youText2DrawRect.Y), CSng(youText2DrawRect.Width), CSng(youText2DrawRect.Height)), alignTopCenter)
+            Dim youFont As New Font("Microsoft Sans Serif", 14, FontStyle.Bold)
+            GFX.DrawString(youText2Draw, youFont, bs(cycleNum), New RectangleF(CSng(youText2DrawRect.X), CSng(youText2DrawRect.Y), CSng(youText2DrawRect.Width), CSng(youText2DrawRect.Height)), alignTopCenter)
+            youFont.Dispose()
             youText2DrawTime = youText2DrawTime - 1
         End If
     End Sub
     Private Sub drawErrText()
         If eText2DrawTime > 0 Then
             Dim bs() As Brush = {Brushes.Black, Brushes.White, Brushes.Red, Brushes.Pink}
-            GFX.DrawString(eText2Draw, New Font("Microsoft Sans Serif", 18, FontStyle.Bold), bs(cycleNum), New RectangleF(CSng(eText2DrawRect.X), CSng(eText2DrawRect.Y), CSng(eText2DrawRect.Width), CSng(eText2DrawRect.Height)), centered)
+            Dim errFont As New Font("Microsoft Sans Serif", 18, FontStyle.Bold)
+            GFX.DrawString(eText2Draw, errFont, bs(cycleNum), New RectangleF(CSng(eText2DrawRect.X), CSng(eText2DrawRect.Y), CSng(eText2DrawRect.Width), CSng(eText2DrawRect.Height)), centered)
+            errFont.Dispose()
             eText2DrawTime = eText2DrawTime - 1
         End If
     End Sub

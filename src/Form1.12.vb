@@ -1392,7 +1392,7 @@ Partial Public Class Form1
                                 ' Each tick one more position is checked, because the loop stops
                                 ' at d = progress - 18; at progress 20, positions 0..2 are
                                 ' checked.
-                                If correctString.Substring(d, 1) = "R" OrElse correctString.Substring(d, 1) = "S" OrElse correctString.Substring(d, 1) = "T" OrElse correctString.Substring(d, 1) = "L" OrElse correctString.Substring(d, 1) = "N" OrElse correctString.Substring(d, 1) = "E" AndAlso posExists(d) = False Then
+                                If (correctString.Substring(d, 1) = "R" OrElse correctString.Substring(d, 1) = "S" OrElse correctString.Substring(d, 1) = "T" OrElse correctString.Substring(d, 1) = "L" OrElse correctString.Substring(d, 1) = "N" OrElse correctString.Substring(d, 1) = "E") AndAlso posExists(d) = False Then
                                     posExists(d) = True
                                     playSFX("skill.wav")
                                 End If
@@ -1414,7 +1414,7 @@ Partial Public Class Form1
                             ' 5.
                             If interm <= correctString.Length - 1 + 5 Then   'Finished playing phase 2
                                 For d = 0 To required - 1
-                                    If correctString.Substring(d, 1) = Chr(posID(30)) OrElse correctString.Substring(d, 1) = Chr(posID(31)) OrElse correctString.Substring(d, 1) = Chr(posID(32)) OrElse correctString.Substring(d, 1) = Chr(posID(33)) AndAlso posExists(d) = False Then
+                                    If (correctString.Substring(d, 1) = Chr(posID(30)) OrElse correctString.Substring(d, 1) = Chr(posID(31)) OrElse correctString.Substring(d, 1) = Chr(posID(32)) OrElse correctString.Substring(d, 1) = Chr(posID(33))) AndAlso posExists(d) = False Then
                                         posExists(d) = True
                                         playSFX("skill.wav")
                                     End If

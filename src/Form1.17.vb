@@ -360,7 +360,9 @@ Partial Public Class Form1
         End If
 
         GFX.DrawString(inst1(gameClicked), instFont2, Brushes.Blue, New RectangleF(262, 100, 276, 180), centered)
-        GFX.DrawString("Tip:  " & inst2(gameClicked), New Font("Verdana", 10, FontStyle.Regular), Brushes.Black, New RectangleF(262, 290, 276, 70), centered)
+        Dim tipFont As New Font("Verdana", 10, FontStyle.Regular)
+        GFX.DrawString("Tip:  " & inst2(gameClicked), tipFont, Brushes.Black, New RectangleF(262, 290, 276, 70), centered)
+        tipFont.Dispose()
 
         GFX.DrawImage(miscBmp, New Rectangle(36 * 8, 410, 84, 32), 600, 0, 83, 32, GraphicsUnit.Pixel)
         GFX.DrawImage(miscBmp, New Rectangle(54 * 8 - 4, 410, 84, 32), 684, 0, 83, 32, GraphicsUnit.Pixel)
@@ -440,8 +442,10 @@ Partial Public Class Form1
             ' come before the coloured one so the coloured text sits on top.
             draw3DRect(Pens.Transparent, Color.FromArgb(170, 0, 255, 200), Color.FromArgb(170, 0, 255, 0), New Rectangle(pos(1).X + 3, pos(1).Y + 3, pos(1).Width, pos(1).Height), 8)
 
-            GFX.DrawString("Act " & act, New Font("Verdana", 72, FontStyle.Regular), Brushes.Gray, New RectangleF(pos(1).X + 3, pos(1).Y + 3, pos(1).Width, pos(1).Height), centered)
-            GFX.DrawString("Act " & act, New Font("Verdana", 72, FontStyle.Regular), brushCycle(cycleNum), New RectangleF(pos(1).X, pos(1).Y, pos(1).Width, pos(1).Height), centered)
+            Dim actFont As New Font("Verdana", 72, FontStyle.Regular)
+            GFX.DrawString("Act " & act, actFont, Brushes.Gray, New RectangleF(pos(1).X + 3, pos(1).Y + 3, pos(1).Width, pos(1).Height), centered)
+            GFX.DrawString("Act " & act, actFont, brushCycle(cycleNum), New RectangleF(pos(1).X, pos(1).Y, pos(1).Width, pos(1).Height), centered)
+            actFont.Dispose()
 
         End If
 

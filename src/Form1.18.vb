@@ -69,39 +69,43 @@ Partial Public Class Form1
 
     Private Sub drawStatusScreen()
         Dim maskBrush As New SolidBrush(Color.FromArgb(35, 40, 40, 40))
+        Dim headFont As New Font("Microsoft Sans Serif", 12, FontStyle.Underline)
+        Dim rowFont As New Font("Microsoft Sans Serif", 9, FontStyle.Bold)
+        Dim footFont As New Font("Arial", 14, FontStyle.Bold)
         ' Alpha 35 only darkens what is already on GFX, and rows below 464 stay unmasked.
         GFX.FillRectangle(maskBrush, New Rectangle(0, 0, 800, 464))
 
-        GFX.DrawString("Game", New Font("Microsoft Sans Serif", 12, FontStyle.Underline), Brushes.YellowGreen, 48, 0)
-        GFX.DrawString("Game", New Font("Microsoft Sans Serif", 12, FontStyle.Underline), Brushes.YellowGreen, 448, 0)
-        GFX.DrawString("Echelon", New Font("Microsoft Sans Serif", 12, FontStyle.Underline), Brushes.YellowGreen, 144, 0)
-        GFX.DrawString("Echelon", New Font("Microsoft Sans Serif", 12, FontStyle.Underline), Brushes.YellowGreen, 544, 0)
-        GFX.DrawString("Attempts", New Font("Microsoft Sans Serif", 12, FontStyle.Underline), Brushes.YellowGreen, 224, 0)
-        GFX.DrawString("Attempts", New Font("Microsoft Sans Serif", 12, FontStyle.Underline), Brushes.YellowGreen, 624, 0)
-        GFX.DrawString("play time", New Font("Microsoft Sans Serif", 12, FontStyle.Underline), Brushes.YellowGreen, 304, 0)
-        GFX.DrawString("play time", New Font("Microsoft Sans Serif", 12, FontStyle.Underline), Brushes.YellowGreen, 704, 0)
+        GFX.DrawString("Game", headFont, Brushes.YellowGreen, 48, 0)
+        GFX.DrawString("Game", headFont, Brushes.YellowGreen, 448, 0)
+        GFX.DrawString("Echelon", headFont, Brushes.YellowGreen, 144, 0)
+        GFX.DrawString("Echelon", headFont, Brushes.YellowGreen, 544, 0)
+        GFX.DrawString("Attempts", headFont, Brushes.YellowGreen, 224, 0)
+        GFX.DrawString("Attempts", headFont, Brushes.YellowGreen, 624, 0)
+        GFX.DrawString("play time", headFont, Brushes.YellowGreen, 304, 0)
+        GFX.DrawString("play time", headFont, Brushes.YellowGreen, 704, 0)
         GFX.DrawLine(Pens.Gray, 400, 0, 400, 464)
 
         For gCount As Integer = 0 To 62
             ' gCount \ 32 picks the column, so games 0 to 31 go left and 32 to 62 go right at 12
             ' px per row; locked names show as "?" of the same length.
-            GFX.DrawString(IIf(act >= phase(gCount), gameName(gCount), "".PadLeft(gameName(gCount).Length, "?")), New Font("Microsoft Sans Serif", 9, FontStyle.Bold), IIf(gCount Mod 2 = 0, Brushes.PaleTurquoise, Brushes.MistyRose), 8 + 400 * (gCount \ 32), 24 + 12 * (gCount Mod 32))
-            GFX.DrawString(IIf(beat(gCount) < 10, beat(gCount), "DONE"), New Font("Microsoft Sans Serif", 9, FontStyle.Bold), IIf(gCount Mod 2 = 0, Brushes.PaleTurquoise, Brushes.MistyRose), 176 + 400 * (gCount \ 32), 24 + 12 * (gCount Mod 32))
-            GFX.DrawString(attemptCount(gCount).ToString.PadLeft(3, " "c), New Font("Microsoft Sans Serif", 9, FontStyle.Bold), IIf(gCount Mod 2 = 0, Brushes.PaleTurquoise, Brushes.MistyRose), 256 + 400 * (gCount \ 32), 24 + 12 * (gCount Mod 32))
+            GFX.DrawString(IIf(act >= phase(gCount), gameName(gCount), "".PadLeft(gameName(gCount).Length, "?")), rowFont, IIf(gCount Mod 2 = 0, Brushes.PaleTurquoise, Brushes.MistyRose), 8 + 400 * (gCount \ 32), 24 + 12 * (gCount Mod 32))
+            GFX.DrawString(IIf(beat(gCount) < 10, beat(gCount), "DONE"), rowFont, IIf(gCount Mod 2 = 0, Brushes.PaleTurquoise, Brushes.MistyRose), 176 + 400 * (gCount \ 32), 24 + 12 * (gCount Mod 32))
+            GFX.DrawString(attemptCount(gCount).ToString.PadLeft(3, " "c), rowFont, IIf(gCount Mod 2 = 0, Brushes.PaleTurquoise, Brushes.MistyRose), 256 + 400 * (gCount \ 32), 24 + 12 * (gCount Mod 32))
             ' playTime is in seconds, shown as mm:ss; 125 gives 02:05.
-            GFX.DrawString((playTime(gCount) \ 60).ToString.PadLeft(2, "0"c) & ":" & (playTime(gCount) Mod 60).ToString.PadLeft(2, "0"c), New Font("Microsoft Sans Serif", 9, FontStyle.Bold), IIf(gCount Mod 2 = 0, Brushes.PaleTurquoise, Brushes.MistyRose), 320 + 400 * (gCount \ 32), 24 + 12 * (gCount Mod 32))
+            GFX.DrawString((playTime(gCount) \ 60).ToString.PadLeft(2, "0"c) & ":" & (playTime(gCount) Mod 60).ToString.PadLeft(2, "0"c), rowFont, IIf(gCount Mod 2 = 0, Brushes.PaleTurquoise, Brushes.MistyRose), 320 + 400 * (gCount \ 32), 24 + 12 * (gCount Mod 32))
         Next gCount
 
         ' Seconds as hh:mm:ss; 3725 gives 01:02:05.
-        GFX.DrawString("Total play time: " & (totalPlayTime \ 3600).ToString.PadLeft(2, "0"c) & ":" & ((totalPlayTime \ 60) Mod 60).ToString.PadLeft(2, "0"c) & ":" & (totalPlayTime Mod 60).ToString.PadLeft(2, "0"c), New Font("Arial", 14, FontStyle.Bold), Brushes.LimeGreen, 410, 420)
+        GFX.DrawString("Total play time: " & (totalPlayTime \ 3600).ToString.PadLeft(2, "0"c) & ":" & ((totalPlayTime \ 60) Mod 60).ToString.PadLeft(2, "0"c) & ":" & (totalPlayTime Mod 60).ToString.PadLeft(2, "0"c), footFont, Brushes.LimeGreen, 410, 420)
 
         GFX.FillRectangle(Brushes.Beige, New Rectangle(80, 440, 72, 24))
         GFX.DrawRectangle(Pens.Yellow, New Rectangle(80, 440, 72, 24))
-        GFX.DrawString("back", New Font("Arial", 14, FontStyle.Bold), Brushes.Black, New RectangleF(80, 440, 72, 24), centered)
+        GFX.DrawString("back", footFont, Brushes.Black, New RectangleF(80, 440, 72, 24), centered)
         ' cycleNum must be a valid index into penCycle.
         If mOverEsc(0) = True Then GFX.DrawRectangle(penCycle(cycleNum), New Rectangle(80, 440, 72, 24))
 
         maskBrush.Dispose()
+        headFont.Dispose() : rowFont.Dispose() : footFont.Dispose()
         drawHUD()
     End Sub
 

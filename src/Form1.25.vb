@@ -588,8 +588,8 @@ Partial Public Class Form1
                     End If
 
                     If e.KeyCode = Keys.Enter Then
-                        ' Val reads empty text or a lone minus as 0.
-                        yourAns = Val(TextBox1.Text)
+                        ' Empty text, a lone minus or a number too long for an Integer reads as 0.
+                        Integer.TryParse(TextBox1.Text, yourAns)
                         TextBox1.Hide()
                         TextBox1.Enabled = False
 
@@ -611,7 +611,7 @@ Partial Public Class Form1
                         End If
                     End If
                     If e.KeyCode = Keys.Enter Then
-                        yourAns = Val(TextBox1.Text)
+                        Integer.TryParse(TextBox1.Text, yourAns)
                         TextBox1.Hide()
                         TextBox1.Enabled = False
                         ' These two games only record the typed number here and do not score it.
@@ -654,7 +654,7 @@ Partial Public Class Form1
                         End If
                     End If
                     If e.KeyCode = Keys.Enter Then
-                        yourAns = Val(TextBox1.Text)
+                        Integer.TryParse(TextBox1.Text, yourAns)
                         If yourAns = correctAns Then
                             playSFX("correct.mp3")
                         Else
@@ -674,7 +674,7 @@ Partial Public Class Form1
                         End If
                     End If
                     If e.KeyCode = Keys.Enter Then
-                        yourAns = Val(TextBox1.Text)
+                        Integer.TryParse(TextBox1.Text, yourAns)
                         If yourAns = correctAns Then
                             playSFX("correct.mp3")
                             numCorrect += 1
@@ -697,7 +697,7 @@ Partial Public Class Form1
                         End If
                     End If
                     If e.KeyCode = Keys.Enter Then
-                        yourAns = Val(TextBox1.Text)
+                        Integer.TryParse(TextBox1.Text, yourAns)
                         ' For example, an answer of 3 with an object weight of 4 stores 3 * 4 * 10
                         ' = 120.
                         stuff(1) = yourAns * objWeight(posID(101)) * 10

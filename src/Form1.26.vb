@@ -1016,9 +1016,8 @@ Partial Public Class Form1
                 End If
                 drawTime(New Rectangle(320, 0, 152, 48))
             Case game.SPACE3
-                ' The objects with their class (spawnObject gives them all 64x64, so the size does
-                ' not tell it) as a badge in colorCycle(class), the ball, and the bar in the colour of
-                ' the class being collected.
+                ' The objects with their class as a badge in colorCycle(class), the ball, and the bar
+                ' in the colour of the class being collected.
                 For i As Integer = 2 To maxAtOnce
                     If posExists(i) Then
                         drawObj(posID(i), pos(i))

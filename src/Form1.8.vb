@@ -142,7 +142,9 @@ Partial Public Class Form1
                 .DrawImageUnscaled(fntFromBmp.getString("letter inventory:"), 4, 52)
                 ' A monospaced font keeps each inventory character in the same column whatever
                 ' else is held.
-                .DrawString(str, New Font("Courier New", 18, FontStyle.Bold), Brushes.White, New RectangleF(198, 60, 562, 23), alignLeft)
+                Dim letterFont As New Font("Courier New", 18, FontStyle.Bold)
+                .DrawString(str, letterFont, Brushes.White, New RectangleF(198, 60, 562, 23), alignLeft)
+                letterFont.Dispose()
             End If
             'active skill bar fill
             If activeSkill > 0 Then

@@ -134,11 +134,11 @@ Partial Public Class Form1
                 ' Longer text gets a smaller font in stuff(2); up to 9 characters uses 72.
                 If hello(stuff(1)).Length <= 9 Then 'horrible way to do it but meh
                     stuff(2) = 72
-                ElseIf hello(stuff(1)).Length <= 10 AndAlso hello(stuff(1)).Length <= 12 Then
+                ElseIf hello(stuff(1)).Length >= 10 AndAlso hello(stuff(1)).Length <= 12 Then
                     stuff(2) = 64
-                ElseIf hello(stuff(1)).Length <= 13 AndAlso hello(stuff(1)).Length <= 16 Then
+                ElseIf hello(stuff(1)).Length >= 13 AndAlso hello(stuff(1)).Length <= 16 Then
                     stuff(2) = 48
-                ElseIf hello(stuff(1)).Length <= 17 AndAlso hello(stuff(1)).Length <= 20 Then
+                ElseIf hello(stuff(1)).Length >= 17 AndAlso hello(stuff(1)).Length <= 20 Then
                     stuff(2) = 36
                 Else
                     stuff(2) = 24
@@ -900,7 +900,7 @@ Partial Public Class Form1
                                     If randGen(1, GAMEINTERVAL) <= 24 - currentEchelon * 2 Then
                                         choiceString(i) = "The number of " + measF(randGen(0, MAXFAKEMETRIX))
                                     End If
-                                Loop While Abs(CType(diffMet(rN2), Double) - currentEchelon) > 1 OrElse choiceString(i) = correctIdeal(1) OrElse choiceString(i) = correctIdeal(2) OrElse choiceString(i) = correctIdeal(3) OrElse String.Compare(choiceString(i), meas(rN1), True) = 0
+                                Loop While Abs(CType(diffMet(rN2), Double) - currentEchelon) > 1 OrElse choiceString(i) = correctIdeal(1) OrElse choiceString(i) = correctIdeal(2) OrElse choiceString(i) = correctIdeal(3) OrElse String.Compare(choiceString(i), "The number of " + meas(rN1), True) = 0
                                 correctIdeal(w) = choiceString(i)
                                 w += 1
                             Else

@@ -106,9 +106,9 @@ Public Class cGraphicFont : Implements IDisposable
         For j = 0 To srcRect.Width - 1 Step 1
             If trimBlock(j) Then trimString &= "." Else trimString &= "x"
         Next
-        ' InStr and InStrRev are 1-based. For "..xxx.." X = 3 and Y = 5, so the rectangle starts 3
-        ' columns in and is 2 wide.
-        trimSize.X = InStr(trimString, "x")   'Find out how many pixels to chop off from the left
+        ' InStr and InStrRev are 1-based. For "..xxx.." X = 2 and Y = 5, so the rectangle starts 2
+        ' columns in and is 3 wide.
+        trimSize.X = InStr(trimString, "x") - 1   'Find out how many pixels to chop off from the left
         trimSize.Y = InStrRev(trimString, "x") 'Find out how many pixels to chop off from the right
         ' Y is 0 only when no column reads as ink. The cell is then given SpaceSize width so
         ' blanks such as a space still take up room.
@@ -146,7 +146,7 @@ Public Class cGraphicFont : Implements IDisposable
         Dim cellX = cellNumber - (cellY * grfCell.Width)
         Dim cellMask As New RectangleF(cellX * cellSize.Width, cellY * cellSize.Height, cellSize.Width, cellSize.Height)
         If debug Then Console.WriteLine("Cell at X: " & cellX & " Y: " & cellY & "(" & cellMask.X & "," & cellMask.Y & ")")
-        getCell = copyRect(grfFont, cellMask).Clone()   'Toss that baby out
+        getCell = copyRect(grfFont, cellMask)   'Toss that baby out
     End Function
 
     'Override the first letter offset so we can call this by the letter rather than the position
@@ -177,6 +177,9 @@ Public Class cGraphicFont : Implements IDisposable
         grfxTarget.DrawImage(bmp, rect, 0, 0, bmp.Width, bmp.Height, GraphicsUnit.Pixel, ia)
 
         colorImage = newReformedSprite.Clone
+        newReformedSprite.Dispose()
+        grfxTarget.Dispose()
+        ia.Dispose()
 
     End Function
 
@@ -193,7 +196,7 @@ Public Class cGraphicFont : Implements IDisposable
             fntBuffer(this_char) = getChar(CChar(Mid(fntText, this_char, 1)))    'Actually get the letter from the bitmap
             ' Spacing goes only between letters, never after the last. Every cell is the same
             ' height, so the last letter's height serves for all. An empty string leaves both at
-            ' 0, and Bitmap rejects that size.
+            ' 0, so the buffer below is kept at 1 by 1 or more, since Bitmap rejects that size.
             If this_char <> Len(fntText) Then
                 fntLength = fntLength + fntBuffer(this_char).Width + LetterSpacing
             Else
@@ -201,12 +204,14 @@ Public Class cGraphicFont : Implements IDisposable
                 fntHeight = fntBuffer(this_char).Height
             End If
         Next
-        Dim TextBuffer As New Bitmap(fntLength, fntHeight, Imaging.PixelFormat.Format32bppPArgb)  'Create a temp bitmap buffer for the string
+        Dim TextBuffer As New Bitmap(Math.Max(fntLength, 1), Math.Max(fntHeight, 1), Imaging.PixelFormat.Format32bppPArgb)  'Create a temp bitmap buffer for the string
         Dim grfBuffer As Graphics = Graphics.FromImage(TextBuffer)              'Create a graphics of said bitmap buffer
         Dim posX = 0
         For this_char = 1 To Len(fntText)
             If Recolor Then                                                     'Add colours (if wanted)
-                grfBuffer.DrawImage(colorImage(fntBuffer(this_char), Foreground), New Point(posX, 0))
+                Dim tinted As Bitmap = colorImage(fntBuffer(this_char), Foreground)
+                grfBuffer.DrawImage(tinted, New Point(posX, 0))
+                tinted.Dispose()
             Else
                 grfBuffer.DrawImage(fntBuffer(this_char), New Point(posX, 0))
             End If
@@ -219,12 +224,13 @@ Public Class cGraphicFont : Implements IDisposable
         Dim ShadowBuffer As Bitmap, ShadowGRF As Graphics
         grfBuffer.Dispose()
         If Shadow Then
-            shadowBMP = New Bitmap(colorImage(TextBuffer.Clone, Color.Black))       'Create a black copy of this string
-            ShadowBuffer = New Bitmap(TextBuffer.Width + ShadowOffset, TextBuffer.Height, Imaging.PixelFormat.Format32bppPArgb)  'Create a temp bitmap buffer for the string
+            shadowBMP = colorImage(TextBuffer, Color.Black)       'Create a black copy of this string
+            ShadowBuffer = New Bitmap(TextBuffer.Width + ShadowOffset, TextBuffer.Height + ShadowOffset, Imaging.PixelFormat.Format32bppPArgb)  'Create a temp bitmap buffer for the string
             ShadowGRF = System.Drawing.Graphics.FromImage(ShadowBuffer)     'Create a temp graphics for the temp bitmap
             ' The shadow is drawn first so the text lands on top of it.
             ShadowGRF.DrawImage(shadowBMP, New Point(ShadowOffset, ShadowOffset))
             ShadowGRF.DrawImage(TextBuffer, New Point(0, 0))
+            TextBuffer.Dispose()
             TextBuffer = ShadowBuffer.Clone     'Buffer has been made into the text to be shown
             shadowBMP.dispose()                 'Get rid of that messy string
             ShadowBuffer.Dispose()              'Get rid of that messy string
@@ -236,8 +242,11 @@ Public Class cGraphicFont : Implements IDisposable
         Dim grfStrBuf As Graphics = System.Drawing.Graphics.FromImage(getString)   'Create a temp graphics for the temp bitmap
         ' The background must be filled first, because DrawImage blends the text over whatever is
         ' already there.
-        grfStrBuf.FillRectangle(New SolidBrush(Background), 0, 0, (TextBuffer.Width + LeftPadding + RightPadding) * RenderSize, TextBuffer.Height * RenderSize)
+        Dim groundBrush As New SolidBrush(Background)
+        grfStrBuf.FillRectangle(groundBrush, 0, 0, (TextBuffer.Width + LeftPadding + RightPadding) * RenderSize, TextBuffer.Height * RenderSize)
         grfStrBuf.DrawImage(TextBuffer, New RectangleF(LeftPadding * RenderSize, 0, TextBuffer.Width * RenderSize, TextBuffer.Height * RenderSize))
-        getString = getString.Clone
+        groundBrush.Dispose()
+        grfStrBuf.Dispose()
+        TextBuffer.Dispose()
     End Function
 End Class

@@ -126,7 +126,7 @@ Public Class Games21To31Tests
             Using p = Play.StartGame(Form1.game.BRAINMASHER)
                 While Not p.GetF("wonGame") AndAlso p.Mode = Form1.mode.INGAME
                     While p.Stuff(3) <> -1 : p.Tick() : End While
-                    p.Answer(p.GetF("correctAns") + miss)
+                    p.Answer(IIf(miss = 0, p.GetF("correctAns"), IIf(p.GetF("correctAns") = 0, 1, "99999999999")))   '(a miss too long for an Integer)
                     p.Tick(20)
                 End While
                 If miss = 0 Then p.Won(60) Else p.Lost(1)

@@ -240,8 +240,14 @@ Public Class Games53To62Tests
     <Fact>
     Public Sub Space3Wins()
         Using p = Start(Form1.game.SPACE3)
-            'the bar under the ball; class 2, the one set at the start, is the commonest
-            PlayOut(p, True, Sub() p.Mouse("MouseMove", New Point(p.Pos(1).X + 16, 560), MouseButtons.None), 5000)
+            'the bar under the ball; class 2, the one set at the start, is the commonest. Each object
+            'is sized by its class: 96, 80, 64, 32 or 16 px for classes 0 to 4
+            PlayOut(p, True, Sub()
+                                 p.Mouse("MouseMove", New Point(p.Pos(1).X + 16, 560), MouseButtons.None)
+                                 For i As Integer = 2 To 20
+                                     If p.GetF("posExists")(i) Then Assert.Equal(CInt(Choose(p.GetF("posVelX")(i) + 1, 96, 80, 64, 32, 16)), p.Pos(i).Width)
+                                 Next
+                             End Sub, 5000)
         End Using
     End Sub
 

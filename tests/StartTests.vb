@@ -38,4 +38,18 @@ Public Class FontTests
         Dim ink = Enumerable.Range(0, word.Width * word.Height).Select(Function(i) word.GetPixel(i Mod word.Width, i \ word.Width)).First(Function(c) c.A > 128)
         Assert.True(Math.Abs(ink.R - 165) + Math.Abs(ink.G - 42) + Math.Abs(ink.B - 42) < 12, ink.ToString)
     End Sub
+
+    'a letter keeps its first ink column, and empty text still gives a bitmap
+    <Fact>
+    Public Sub LettersKeepTheirInkAndEmptyTextDraws()
+        Dim sheet As New Bitmap(160, 96)                       '16 by 6 cells of 10 by 16 px
+        Using g = Graphics.FromImage(sheet)
+            g.FillRectangle(Brushes.Red, 12, 32, 6, 16)        '"A", cell 33: ink in its columns 2 to 7
+        End Using
+        Dim font As New cGraphicFont(sheet, Color.Black)
+        Dim a As Bitmap = font.getString("A")
+        Assert.Equal(6, a.Width)
+        Assert.True(a.GetPixel(0, 8).R > 200, a.GetPixel(0, 8).ToString)
+        Assert.Equal(1, font.getString("").Width)
+    End Sub
 End Class
