@@ -244,7 +244,7 @@ Public Class Games53To62Tests
             'is sized by its class: 96, 80, 64, 32 or 16 px for classes 0 to 4
             PlayOut(p, True, Sub()
                                  p.Mouse("MouseMove", New Point(p.Pos(1).X + 16, 560), MouseButtons.None)
-                                 For i As Integer = 2 To 20
+                                 For i As Integer = 2 To p.GetF("maxAtOnce")
                                      If p.GetF("posExists")(i) Then Assert.Equal(CInt(Choose(p.GetF("posVelX")(i) + 1, 96, 80, 64, 32, 16)), p.Pos(i).Width)
                                  Next
                              End Sub, 5000)
