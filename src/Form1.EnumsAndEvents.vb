@@ -310,7 +310,7 @@ Partial Public Class Form1
                 timeLeft -= 10
             End If
             If timeLeft < 0 Then timeLeft = 0
-            If timeLeft <= GAMEINTERVAL Then
+            If timeLeft <= 100 Then
                 If timeLeft Mod 20 = 0 Then
                     If wonGame = False Then
                         playSFX("time.wav", 2)
@@ -322,7 +322,7 @@ Partial Public Class Form1
                 timeLeft -= 10
             End If
             If timeLeft < 0 Then timeLeft = 0
-            If timeLeft <= GAMEINTERVAL Then
+            If timeLeft <= 100 Then
                 If timeLeft Mod 10 = 0 Then
                     If interm = 0 And (wonGame = False) Then
                         playSFX("time.wav", 2)
@@ -334,7 +334,7 @@ Partial Public Class Form1
                 timeLeft -= 10
             End If
             If timeLeft < 0 Then timeLeft = 0
-            If timeLeft <= GAMEINTERVAL Then
+            If timeLeft <= 100 Then
                 If timeLeft Mod 10 = 0 Then
                     If interm = 0 And (wonGame = False) Then
                         playSFX("time.wav", 2)
@@ -346,9 +346,8 @@ Partial Public Class Form1
             If stuff(2) < 3 Then
                 stuff(2) += 1
             End If
-            ' Each slot from GAMEINTERVAL through 104 is cleared when randGen(0, 4) returns 1. If
-            ' GAMEINTERVAL is above 104, the loop does nothing.
-            For i = GAMEINTERVAL To 104
+            ' Each slot from 100 through 104 is cleared when randGen(0, 4) returns 1.
+            For i = 100 To 104
                 If randGen(0, 4) = 1 Then posExists(i) = False
             Next
 
@@ -363,7 +362,7 @@ Partial Public Class Form1
                 timeLeft -= 10
             End If
             If timeLeft < 0 Then timeLeft = 0
-            If timeLeft <= GAMEINTERVAL Then
+            If timeLeft <= 100 Then
                 If timeLeft Mod 20 = 0 Then
                     If interm = 0 And (wonGame = False) Then
                         playSFX("time.wav", 2)
@@ -375,8 +374,7 @@ Partial Public Class Form1
                 timeLeft -= 10
             End If
             If timeLeft < 0 Then timeLeft = 0
-            ' This game warns only in its final 30 units, every tick, rather than from
-            ' GAMEINTERVAL.
+            ' This game warns only in its final 30 units, every tick, rather than from 100.
             If timeLeft <= 30 Then
                 If timeLeft Mod 10 = 0 Then
                     If interm = 0 And (wonGame = False) Then
@@ -828,7 +826,7 @@ Partial Public Class Form1
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         Select Case m.Msg
             Case MM_MCINOTIFY
-                If m.WParam.ToInt32 = 1 Then
+                If m.WParam.ToInt32 = MCI_NOTIFY_SUCCESSFUL Then
                     ' MM_MCINOTIFY arrives with WParam 1 (MCI_NOTIFY_SUCCESSFUL) when the BGM
                     ' alias finishes playing normally, so the track restarts from 0. NOTIFY must
                     ' be repeated on every restart, because each MCI notification request fires

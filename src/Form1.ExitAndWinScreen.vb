@@ -152,23 +152,23 @@ Partial Public Class Form1
             wonGame = True
             ' The base cash is (echelon+1)*100, or (echelon+1)*500 for MZ2K5. Echelon 2 gives 300,
             ' or 1500 for MZ2K5.
-            award(0) = CInt(IIf(gameClicked <> game.MZ2K5, (currentEchelon + 1) * GAMEINTERVAL, (currentEchelon + 1) * 500))
+            award(MONEY_AWARD) = CInt(IIf(gameClicked <> game.MZ2K5, (currentEchelon + 1) * 100, (currentEchelon + 1) * 500))
 
-            award(1) = extra
-            award(2) = coolPt
+            award(BONUS_AWARD) = extra
+            award(COOL_AWARD) = coolPt
 
             If play4fun Then
-                award(0) = 0
+                award(MONEY_AWARD) = 0
                 If gameClicked <> game.MZ2K5 Then
                     ' CInt rounds halves to even, so a bonus of 45 becomes 4 and 55 becomes 6.
-                    award(1) = CInt(award(1) / 10)
+                    award(BONUS_AWARD) = CInt(award(BONUS_AWARD) / 10)
                 Else
-                    award(1) = CInt(award(1) / 100)
+                    award(BONUS_AWARD) = CInt(award(BONUS_AWARD) / 100)
                 End If
             End If
 
             ' Once MZ2K5 has been cleared, replays pay a tenth of the base cash.
-            If cleared > 0 AndAlso gameClicked = game.MZ2K5 Then award(0) = CInt(award(0) / 10)
+            If cleared > 0 AndAlso gameClicked = game.MZ2K5 Then award(MONEY_AWARD) = CInt(award(MONEY_AWARD) / 10)
 
             If Not play4fun Then
                 If gameClicked <> game.MZ2K5 OrElse act <> 7 Then beat(gameClicked) += 1
@@ -224,7 +224,7 @@ Partial Public Class Form1
         ' After 10 frames the 165x56 rectangle is 205x76.
         winRect.Inflate(2, 1)
 
-        draw3DRect(Pens.Transparent, Color.FromArgb(175, 75, 75, 75), Color.FromArgb(175, 0, 0, 0), New Rectangle(200, 130, 400, MAXTOTALHELLO), 10)
+        draw3DRect(Pens.Transparent, Color.FromArgb(175, 75, 75, 75), Color.FromArgb(175, 0, 0, 0), New Rectangle(200, 130, 400, 300), 10)
 
         ' The sprite alternates between two rows 56 px apart on odd and even frames.
         GFX.DrawImage(miscBmp, winRect, New Rectangle(256, 169 + ((progress Mod 2) * 56), 164, 55), GraphicsUnit.Pixel)
@@ -235,23 +235,23 @@ Partial Public Class Form1
         ' everything.
         If progress > 5 Then GFX.DrawImageUnscaled(HUDBmp(10), 272, 232)
         If Not play4fun Then
-            If progress > 10 Then GFX.DrawString("$" + award(0).ToString.PadLeft(4, " "c), New Font("Verdana", 24), Brushes.Chartreuse, New RectangleF(416, 232, 132, 32), centered)
+            If progress > 10 Then GFX.DrawString("$" + award(MONEY_AWARD).ToString.PadLeft(4, " "c), New Font("Verdana", 24), Brushes.Chartreuse, New RectangleF(416, 232, 132, 32), centered)
         Else
             If progress > 10 Then GFX.DrawString("4-fun", New Font("Verdana", 24), Brushes.Yellow, New RectangleF(416, 232, 112, 32), centered)
         End If
 
-        If progress > 15 AndAlso award(1) > 0 Then
+        If progress > 15 AndAlso award(BONUS_AWARD) > 0 Then
             ' Testing for one exact frame plays the sound once, not on every redraw.
             If progress = 16 Then playSFX("applause.mp3")
             GFX.DrawImageUnscaled(HUDBmp(11), 272, 280)
-        ElseIf progress = 11 AndAlso award(1) = 0 Then
+        ElseIf progress = 11 AndAlso award(BONUS_AWARD) = 0 Then
             ' With no bonus, the bonus frames are skipped.
             progress = 25
         End If
 
-        If progress > 20 AndAlso award(1) > 0 Then GFX.DrawString("$" + award(1).ToString.PadLeft(4, " "c), New Font("Verdana", 24), Brushes.Orange, New RectangleF(416, 280, 132, 32), centered)
+        If progress > 20 AndAlso award(BONUS_AWARD) > 0 Then GFX.DrawString("$" + award(BONUS_AWARD).ToString.PadLeft(4, " "c), New Font("Verdana", 24), Brushes.Orange, New RectangleF(416, 280, 132, 32), centered)
 
-        If progress > 25 AndAlso award(2) > 0 Then
+        If progress > 25 AndAlso award(COOL_AWARD) > 0 Then
             Select Case randGen(0, 6)
                 Case 0
                     mp3 = "cool.mp3"
@@ -269,7 +269,7 @@ Partial Public Class Form1
                     mp3 = "roxy.mp3"
             End Select
             If progress = 26 Then playSFX(mp3, 2)
-            GFX.DrawString(award(2).ToString.PadLeft(2, " "c), New Font("Verdana", 48, FontStyle.Bold), Brushes.Orchid, New RectangleF(280, 326, 120, 72), alignRight)
+            GFX.DrawString(award(COOL_AWARD).ToString.PadLeft(2, " "c), New Font("Verdana", 48, FontStyle.Bold), Brushes.Orchid, New RectangleF(280, 326, 120, 72), alignRight)
             GFX.DrawString("Cool!", New Font("Verdana", 24, FontStyle.Bold), IIf(progress Mod 2 = 0, Brushes.LightSeaGreen, Brushes.Cyan), New RectangleF(400, 352, 96, 32), centered)
         End If
 
@@ -278,12 +278,12 @@ Partial Public Class Form1
             Me.Text = "Quixotic Mayhem"
             progress = 0
             If Not play4fun Then succ += 1
-            money += award(0)
-            totalMoney += award(0)
-            money += award(1)
-            totalMoney += award(1)
-            cool += award(2)
-            totalCool += award(2)
+            money += award(MONEY_AWARD)
+            totalMoney += award(MONEY_AWARD)
+            money += award(BONUS_AWARD)
+            totalMoney += award(BONUS_AWARD)
+            cool += award(COOL_AWARD)
+            totalCool += award(COOL_AWARD)
 
             If gameClicked = game.MZ2K5 AndAlso act = 7 AndAlso Not play4fun Then
                 If getComp() >= TOTALCOMP Then

@@ -10,7 +10,6 @@ Partial Public Class Form1
     Private Sub GameDraw()
         GFX.DrawImageUnscaled(BGBmp, 0, 0)
         Select Case gameClicked
-            ' games 0 to 10
             Case game.WEIGH2GO
                 ' the objects were painted once into HUDBmp(0); the columns meet at 200, 400 and 600
                 GFX.DrawImageUnscaled(HUDBmp(0), 0, 0)
@@ -60,7 +59,7 @@ Partial Public Class Form1
                 For i As Integer = 2 To maxAtOnce
                     If posExists(i) Then GFX.FillEllipse(Brushes.OrangeRed, pos(i))
                 Next
-                For i As Integer = GAMEINTERVAL To 104
+                For i As Integer = 100 To 104
                     If posExists(i) Then GFX.FillRectangle(Brushes.Purple, pos(i))
                 Next
                 drawTime(New Rectangle(320, 0, 152, 48))
@@ -84,7 +83,7 @@ Partial Public Class Form1
             Case game.THEMINEZ
                 ' closed tiles in their colours; opened ones show a mine, or the count of mines beside them
                 Dim b As New SolidBrush(Color.White)
-                For i As Integer = 0 To MAXGAMES
+                For i As Integer = 0 To 63
                     If posID(i) = 1 AndAlso (posVelY(i) = 1 OrElse interm > 0) Then
                         drawObj(77, pos(i))
                     ElseIf posVelY(i) = 1 Then
@@ -172,13 +171,12 @@ Partial Public Class Form1
                 drawTime(New Rectangle(320, 0, 152, 48))
                 drawScore(CStr(numCorrect))
 
-            ' games 11 to 20
             Case game.Q3
                 ' The arena the qube flies out of, and the eight answer boxes round it, numbered as
                 ' getQuery and the click test number them: 1 = North, clockwise to 8 = Northwest.
                 GFX.FillRectangle(Brushes.WhiteSmoke, pos(9))
                 GFX.DrawRectangle(Pens.Black, pos(9))
-                For i As Integer = 1 To 8
+                For i As Integer = DIR_N To DIR_NW
                     Dim boxBrush As New SolidBrush(someColorArray(i))
                     GFX.FillRectangle(boxBrush, pos(i))
                     boxBrush.Dispose()
@@ -260,8 +258,8 @@ Partial Public Class Form1
                 ' The tree square to land in.
                 GFX.FillRectangle(Brushes.ForestGreen, pos(2))
                 GFX.DrawRectangle(Pens.DarkGreen, pos(2))
-                ' Power, yourAns of 1000, fills the bar pos(4) from the bottom under the "Pow" label.
-                GFX.FillRectangle(Brushes.Orange, pos(4).X, pos(4).Bottom - CInt(pos(4).Height * yourAns / 1000), pos(4).Width, CInt(pos(4).Height * yourAns / 1000))
+                ' Power, yourAns of MAXPOW, fills the bar pos(4) from the bottom under the "Pow" label.
+                GFX.FillRectangle(Brushes.Orange, pos(4).X, pos(4).Bottom - CInt(pos(4).Height * yourAns / MAXPOW), pos(4).Width, CInt(pos(4).Height * yourAns / MAXPOW))
                 GFX.DrawRectangle(Pens.Black, pos(4))
                 draw3DRect(Pens.Black, Color.LightSteelBlue, Color.SteelBlue, pos(0), 10)
                 ' The object spins by posID(0) degrees about its centre in flight.
@@ -375,7 +373,6 @@ Partial Public Class Form1
                 drawScore(yourAns.ToString)
                 GFX.DrawString(Math.Min(numCorrect, 5) & "/5", timeScoreFont, Brushes.Black, New RectangleF(568, 36, 224, 40), alignLeft)
 
-            ' games 21 to 31
             Case game.ZPOINTER
                 ' While waiting (interm = 0) the z fades in with the alpha GameUpdate keeps in
                 ' cm.Matrix33; DrawString cannot take ia, so the alpha goes into the brush. It is
@@ -546,7 +543,6 @@ Partial Public Class Form1
                     talkBoxPen.Dispose()
                 End If
 
-            ' games 32 to 41
             Case game.SIDE2SIDE
                 ' The avatar flashes red for the 2 ticks after a hit; pos(1) shows the last cue
                 ' heard, since a click scores only after "2" and before "face".
@@ -647,7 +643,7 @@ Partial Public Class Form1
                 ' The points this round gained or lost.
                 If interm > 0 Then GFX.DrawString(IIf(stuff(5) > 0, "+", "") & CInt(stuff(5)), timeScoreFont, IIf(stuff(5) > 0, Brushes.Green, Brushes.Red), pos(1).X, pos(1).Bottom)
                 drawTime(New Rectangle(320, 0, 152, 48))
-                drawScore(CInt(stuff(4)) & "/" & GAMEINTERVAL)
+                drawScore(CInt(stuff(4)) & "/" & 100)
 
             Case game.RPS
                 ' Rock, paper and scissors in miscBmp, as yourAns and correctAns number them.
@@ -678,7 +674,7 @@ Partial Public Class Form1
 
             Case game.EIEIO
                 ' Below echelon 4 only the odd boxes (N, E, S, W) take part.
-                For i As Integer = 1 To 8
+                For i As Integer = DIR_N To DIR_NW
                     If i Mod 2 <> 0 OrElse currentEchelon >= 4 Then
                         Dim box As New SolidBrush(someColorArray(i))
                         GFX.FillRectangle(box, pos(i))
@@ -712,7 +708,6 @@ Partial Public Class Form1
                 drawScore(yourAns & "/" & required)
                 GFX.DrawString(numCorrect, timeScoreFont18, Brushes.Black, 512, 36)
 
-            ' games 42 to 52
             Case game.XL2
                 GFX.DrawImageUnscaled(HUDBmp(0), 0, 0)
                 GFX.DrawImageUnscaled(HUDBmp(6), 400 - HUDBmp(6).Width \ 2, 592 - HUDBmp(6).Height)
@@ -750,8 +745,8 @@ Partial Public Class Form1
                 Dim reelIcon() As Rectangle = {New Rectangle(590, 72, 22, 21), New Rectangle(590, 94, 31, 25), New Rectangle(366, 80, 31, 18), New Rectangle(542, 48, 23, 15), New Rectangle(448, 128, 26, 28)}
                 For i As Integer = 1 To 3
                     GFX.FillRectangle(Brushes.White, pos(i))
-                    If posID(i) < 5 Then GFX.DrawImage(miscBmp, Rectangle.Inflate(pos(i), -16, -16), reelIcon(posID(i)), GraphicsUnit.Pixel)
-                    If posID(i) = 5 Then drawObj(17, Rectangle.Inflate(pos(i), -16, -16))
+                    If posID(i) < SYM_WILD Then GFX.DrawImage(miscBmp, Rectangle.Inflate(pos(i), -16, -16), reelIcon(posID(i)), GraphicsUnit.Pixel)
+                    If posID(i) = SYM_WILD Then drawObj(17, Rectangle.Inflate(pos(i), -16, -16))
                     GFX.DrawRectangle(Pens.Black, pos(i))
                 Next
                 ' The lever is the click target; it blinks while it waits for a pull.
@@ -894,7 +889,6 @@ Partial Public Class Form1
                 drawTime(New Rectangle(320, 0, 152, 48))
                 drawScore(numCorrect & "/" & required)
 
-            ' games 53 to 62
             Case game.CHOPTREE
                 ' The trunk, its crown and the branch to chop, then the axe at pos(0) in place of the
                 ' hidden cursor. There is no Score label, so the chops are written under the echelon.
@@ -927,7 +921,7 @@ Partial Public Class Form1
                 ' shots: blue ones (left click) make it taller, red ones wider.
                 draw3DRect(Pens.Black, Color.LightSteelBlue, Color.SteelBlue, pos(0), 10)
                 GFX.FillRectangle(Brushes.DimGray, pos(0).X + 45, pos(0).Y - 12, 16, 24)
-                GFX.DrawImage(objBmp, pos(1), (posID(1) Mod 10) * 64, (posID(1) \ 10) * 64, 63, 63, GraphicsUnit.Pixel, ia)
+                GFX.DrawImage(objBmp, pos(1), (posID(1) Mod OBJECTS_PER_ROW) * 64, (posID(1) \ OBJECTS_PER_ROW) * 64, 63, 63, GraphicsUnit.Pixel, ia)
                 GFX.DrawRectangle(Pens.DarkGreen, pos(1))
                 For i As Integer = 2 To maxAtOnce
                     If posExists(i) Then GFX.FillRectangle(IIf(posID(i) = 0, Brushes.Blue, Brushes.Red), pos(i))
@@ -968,7 +962,7 @@ Partial Public Class Form1
                     If stuff(i) = 1 Then GFX.DrawString(correctString.Substring(i, 1).ToUpper, New Font("Arial", 32, FontStyle.Bold), Brushes.DarkGreen, pos(i), centered)
                 Next
                 GFX.DrawRectangle(Pens.Black, pos(24).X, pos(24).Y + 24, pos(24).Width, 16)
-                GFX.FillRectangle(Brushes.Red, pos(24).X, pos(24).Y + 24, CInt(pos(24).Width * timeLeft / GAMEINTERVAL), 16)
+                GFX.FillRectangle(Brushes.Red, pos(24).X, pos(24).Y + 24, CInt(pos(24).Width * timeLeft / 100), 16)
                 drawTime(New Rectangle(320, 0, 152, 48))
                 draw3DRect(Pens.Black, Color.PaleGreen, Color.SeaGreen, pos(25), 10)
                 If interm = 0 Then

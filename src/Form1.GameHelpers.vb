@@ -13,12 +13,12 @@ Partial Public Class Form1
         ' Both variants number rock 1, paper 2 and scissors 3. A gameClicked other than RPS or
         ' RPS7 falls off the end and returns False.
         If gameClicked = game.RPS Then
-            If yourAns = 1 Then  'rock
-                If correctAns = 3 Then Return True
-            ElseIf yourAns = 3 Then  'scissors
-                If correctAns = 2 Then Return True
-            ElseIf yourAns = 2 Then  'paper
-                If correctAns = 1 Then Return True
+            If yourAns = RPS_ROCK Then  'rock
+                If correctAns = RPS_SCIS Then Return True
+            ElseIf yourAns = RPS_SCIS Then  'scissors
+                If correctAns = RPS_PAPER Then Return True
+            ElseIf yourAns = RPS_PAPER Then  'paper
+                If correctAns = RPS_ROCK Then Return True
             End If
             Return False
 
@@ -27,38 +27,38 @@ Partial Public Class Form1
             ' three. No choice lists itself, so a draw returns False, and a yourAns outside 1 to 7
             ' also returns False.
             Select Case yourAns
-                Case 1  'rock
-                    If correctAns = 3 OrElse correctAns = 4 OrElse correctAns = 7 Then
+                Case RPS_ROCK  'rock
+                    If correctAns = RPS_SCIS OrElse correctAns = RPS_FIRE OrElse correctAns = RPS_SPO Then
                         Return True
                     End If
                     Return False
-                Case 4  'spock
-                    If correctAns = 3 OrElse correctAns = 2 OrElse correctAns = 7 Then
+                Case RPS_FIRE  'fire
+                    If correctAns = RPS_SCIS OrElse correctAns = RPS_PAPER OrElse correctAns = RPS_SPO Then
                         Return True
                     End If
                     Return False
-                Case 3  'scissors
-                    If correctAns = 6 OrElse correctAns = 2 OrElse correctAns = 7 Then
+                Case RPS_SCIS  'scissors
+                    If correctAns = RPS_AIR OrElse correctAns = RPS_PAPER OrElse correctAns = RPS_SPO Then
                         Return True
                     End If
                     Return False
-                Case 7  'lizard
-                    If correctAns = 6 OrElse correctAns = 2 OrElse correctAns = 5 Then
+                Case RPS_SPO  'sponge
+                    If correctAns = RPS_AIR OrElse correctAns = RPS_PAPER OrElse correctAns = RPS_H2O Then
                         Return True
                     End If
                     Return False
-                Case 2  'paper
-                    If correctAns = 6 OrElse correctAns = 1 OrElse correctAns = 5 Then
+                Case RPS_PAPER  'paper
+                    If correctAns = RPS_AIR OrElse correctAns = RPS_ROCK OrElse correctAns = RPS_H2O Then
                         Return True
                     End If
                     Return False
-                Case 6  'fire
-                    If correctAns = 4 OrElse correctAns = 1 OrElse correctAns = 5 Then
+                Case RPS_AIR  'air
+                    If correctAns = RPS_FIRE OrElse correctAns = RPS_ROCK OrElse correctAns = RPS_H2O Then
                         Return True
                     End If
                     Return False
-                Case 5  'water
-                    If correctAns = 1 OrElse correctAns = 4 OrElse correctAns = 3 Then
+                Case RPS_H2O  'water
+                    If correctAns = RPS_ROCK OrElse correctAns = RPS_FIRE OrElse correctAns = RPS_SCIS Then
                         Return True
                     End If
                     Return False
@@ -138,9 +138,9 @@ Partial Public Class Form1
         Dim [next] As Integer
         Dim letter As String
         Do
-            ' This is a per-letter chance gate: a larger stuff(11) against the GAMEINTERVAL bound
+            ' This is a per-letter chance gate: a larger stuff(11) against the bound of 100
             ' converts more letters. Letters that fail the gate are copied unchanged.
-            If randGen(0, GAMEINTERVAL) <= stuff(11) Then
+            If randGen(0, 100) <= stuff(11) Then
                 letter = wrd.Substring(i, 1)
                 If letter = "a" Then
                     ' The choice for a uses a fixed range and is unaffected by currentEchelon.
@@ -362,7 +362,7 @@ Partial Public Class Form1
         If randGen(0, 200) <= (currentEchelon + 1) Then
             createItem()
         End If
-        For i = 0 To 5
+        For i = 0 To MAXITEMS
             If itemExists(i) = True Then
                 ' Cursor.Position is in screen coordinates. Subtracting Left and Top moves it into
                 ' form coordinates before the 1x1 hit test, with a further 20-pixel upward shift
@@ -494,25 +494,25 @@ Partial Public Class Form1
         ' Any opNum outside 0 to 9 returns an empty string.
         Dim msg As String = ""
         Select Case opNum
-            Case 0
+            Case OP_PLUS
                 msg = "+"
-            Case 1
+            Case OP_MINUS
                 msg = "-"
-            Case 2
+            Case OP_TIMES
                 msg = "x"
-            Case 3
+            Case OP_DIVIDE
                 msg = "/"
-            Case 4
+            Case OP_SIN
                 msg = "sin"
-            Case 5
+            Case OP_COS
                 msg = "cos"
-            Case 6
+            Case OP_TAN
                 msg = "tan"
-            Case 7
+            Case OP_CSC
                 msg = "csc"
-            Case 8
+            Case OP_SEC
                 msg = "sec"
-            Case 9
+            Case OP_COT
                 msg = "cot"
         End Select
         Return msg
@@ -534,18 +534,18 @@ Partial Public Class Form1
     '===================================================================================================
     Private Sub createItem()
         ' The slot is picked without checking itemExists, so a live item in that slot is replaced.
-        Dim i As Integer = randGen(0, 5)
-        Dim it As Integer = 0
+        Dim i As Integer = randGen(0, MAXITEMS)
+        Dim it As Integer = DZ
         itemExists(i) = True
-        ' it is always 0, so every spawned item gets the DZ ID.
+        ' it is always DZ, so every spawned item is the dizzy item.
         itemID(i) = it
         ' Side length grows by 3 pixels per echelon: 32 at echelon 0 and 38 at echelon 2.
         itemLoc(i) = New Rectangle(randGen(0, 768), randGen(0, 568), 32 + (currentEchelon * 3), 32 + (currentEchelon * 3))
-        itemTime(i) = randGen(50, GAMEINTERVAL)
+        itemTime(i) = randGen(50, 100)
     End Sub
 
     Private Sub drawItem()
-        For i As Integer = 0 To 5
+        For i As Integer = 0 To MAXITEMS
             If itemExists(i) = True Then
                 Select Case itemID(i)
                     Case DZ

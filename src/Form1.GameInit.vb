@@ -53,7 +53,7 @@ Partial Public Class Form1
 
 
         ' Clears the six item flags so nothing from the last round carries over.
-        For i = 0 To 5
+        For i = 0 To MAXITEMS
             itemExists(i) = False
         Next i
 
@@ -82,7 +82,7 @@ Partial Public Class Form1
 
                 ' Worked values: echelon 3 needs 5 answers and sets stuff(11) to 74.
                 required = 2 + currentEchelon
-                timeLeft = MAXTOTALHELLO
+                timeLeft = 300
                 stuff(11) = 50 + 8 * currentEchelon
 
                 LoadMusixData()
@@ -103,7 +103,7 @@ Partial Public Class Form1
 
                 required = 30 + currentEchelon * 8
 
-                timeLeft = MAXTOTALHELLO
+                timeLeft = 300
                 ' The system cursor is hidden for this game.
                 Cursor.Hide()
 
@@ -124,8 +124,8 @@ Partial Public Class Form1
 
                 timeLeft = 220 - 10 * currentEchelon
 
-                ' The random count rises with echelon and is capped at GAMEINTERVAL.
-                stuff(11) = System.Math.Min(randGen(7 * (currentEchelon + 1), 15 * (currentEchelon + 1)), GAMEINTERVAL)
+                ' The random count rises with echelon and is capped at 100.
+                stuff(11) = System.Math.Min(randGen(7 * (currentEchelon + 1), 15 * (currentEchelon + 1)), 100)
                 maxAtOnce = stuff(11)
 
                 ' The whole layout is regenerated until one column is strictly heaviest. The three
@@ -244,7 +244,7 @@ Partial Public Class Form1
                 pos(0) = New Rectangle(0, 0, 64, 64) 'tree
                 stuff(0) = 0
                 required = 10 + 2 * currentEchelon
-                timeLeft = MAXTOTALHELLO - 20 * currentEchelon
+                timeLeft = 300 - 20 * currentEchelon
                 stuff(1) = 72 - currentEchelon * 5
                 stuff(2) = 96 - currentEchelon * 4
                 ' Cursor.Position is in screen coordinates and Me.Left is the form's outer left
@@ -267,7 +267,7 @@ Partial Public Class Form1
                 maxAtOnce = 20
                 timeLeft = 400 - 10 * currentEchelon
 
-                pos(0) = New Rectangle(302, 136, 188, MAXTOTALHELLO) 'player
+                pos(0) = New Rectangle(302, 136, 188, 300) 'player
                 pos(101) = New Rectangle(312, 48, 48, 32)
                 pos(102) = New Rectangle(340, 38, 200, 32) 'HUD
                 pos(104).Width = 112 : pos(104).Height = 24
@@ -278,7 +278,7 @@ Partial Public Class Form1
                 Next i
 
 
-                required = GAMEINTERVAL + currentEchelon * 20
+                required = 100 + currentEchelon * 20
                 ' The counter starts at the full required value instead of 0.
                 numCorrect = required
                 stuff(6) = 0
@@ -322,7 +322,7 @@ Partial Public Class Form1
                 pos(0) = New Rectangle(randGen(500, 800), 0, 48, 600) 'new blaster
                 correctAns = currentEchelon + 2
                 yourAns = 0
-                required = 1000 + currentEchelon * MAXTOTALHELLO
+                required = 1000 + currentEchelon * 300
 
                 posVelX(0) = 8 + currentEchelon * 3
 
@@ -344,7 +344,7 @@ Partial Public Class Form1
                         required = 4
                         stuff(2) = 3
                         stuff(4) = 4
-                        timeLeft = MAXPICTO
+                        timeLeft = 270
                     Case 2
                         required = 4
                         stuff(2) = 4
@@ -354,17 +354,17 @@ Partial Public Class Form1
                         required = 5
                         stuff(2) = 4
                         stuff(4) = 6
-                        timeLeft = MAXTOTALHELLO
+                        timeLeft = 300
                     Case 4
                         required = 6
                         stuff(2) = 5
                         stuff(4) = 6
-                        timeLeft = MAXTOTALHELLO
+                        timeLeft = 300
                     Case 5
                         required = 6
                         stuff(2) = 6
                         stuff(4) = 8
-                        timeLeft = MAXPICTO
+                        timeLeft = 270
                     Case 6
                         required = 7
                         stuff(2) = 7
@@ -456,7 +456,7 @@ Partial Public Class Form1
                 ' 0 starts as existing.
                 For i = 0 To maxAtOnce : pos(i) = New Rectangle(0, 0, 52, 72) : posExists(i) = False : Next i
                 required = 2 + currentEchelon
-                timeLeft = MAXTOTALHELLO
+                timeLeft = 300
                 stuff(0) = 50 + 12 * currentEchelon
                 posExists(0) = True
                 pos(0).X = 370 : pos(0).Y = 250
@@ -487,7 +487,7 @@ Partial Public Class Form1
                 ' echelon.
                 Do
                     posID(1) = randGen(0, 199) 'something good
-                Loop While objWeight(posID(1)) < GAMEINTERVAL + 50 * currentEchelon OrElse objWeight(posID(1)) > 200 + GAMEINTERVAL * currentEchelon
+                Loop While objWeight(posID(1)) < 100 + 50 * currentEchelon OrElse objWeight(posID(1)) > 200 + 100 * currentEchelon
                 For i = 1 To numCorrect
                     tempInt = randGen(32, 84)
                     ' These squares are confined to the lower-right area (x from 432, y from 304).
@@ -506,7 +506,7 @@ Partial Public Class Form1
                 ' 11.25, stored as 11. posID(101) is picked with less than half the weight of
                 ' posID(1), so the exact quotient is always more than 2 * numCorrect.
                 correctAns = objWeight(posID(1)) * numCorrect / objWeight(posID(101)) 'how many blobs does one BMW cost...?
-                timeLeft = MAXTOTALHELLO - 10 * currentEchelon
+                timeLeft = 300 - 10 * currentEchelon
                 initLargeQtyBmp()
 
                 TextBox1.Location = New Point(pos(0).X, pos(0).Y)
@@ -551,7 +551,7 @@ Partial Public Class Form1
                     Case 1
                         stuff(1) = 2 : stuff(3) = 56 : stuff(4) = 164
                         pos(101) = New Rectangle(320, 126, 32, 320)
-                        pos(102) = New Rectangle(188, MAXPICTO, 416, 32)
+                        pos(102) = New Rectangle(188, 270, 416, 32)
                         'real differences:
                     Case 2
                         stuff(1) = 2 : stuff(3) = 56 : stuff(4) = 132
@@ -609,9 +609,9 @@ Partial Public Class Form1
                 ' the number of pos(101...) regions that case sets, because it is the loop count
                 ' here.
                 If stuff(1) > 0 Then 'calculate neefull stuff for combin control regions
-                    ' This subtracts the area of pos(GAMEINTERVAL + 1) through pos(GAMEINTERVAL +
-                    ' stuff(1)), one rectangle at a time.
-                    For i = 1 To stuff(1) : stuff(2) -= pos(GAMEINTERVAL + i).Width * pos(GAMEINTERVAL + i).Height : Next i
+                    ' This subtracts the area of pos(101) through pos(100 + stuff(1)), one
+                    ' rectangle at a time.
+                    For i = 1 To stuff(1) : stuff(2) -= pos(100 + i).Width * pos(100 + i).Height : Next i
                 End If
 
                 getQuery()
@@ -686,7 +686,7 @@ Partial Public Class Form1
                 Next i
 
                 correctAns = posID(11)
-                timeLeft = MAXTOTALHELLO - 10 * currentEchelon
+                timeLeft = 300 - 10 * currentEchelon
 
                 GoLeft = False : GoRight = False : GoFast = False : GoDown = False : GoUp = False
 
@@ -712,7 +712,7 @@ Partial Public Class Form1
                 stuff(1) = 40 ' 4 of a kind
                 stuff(2) = 50 ' 5 of a kind
                 stuff(3) = 75 '6 of a kind
-                stuff(4) = GAMEINTERVAL '7 of a kind
+                stuff(4) = 100 '7 of a kind
                 stuff(5) = 1000 '8 of a kind
                 stuff(6) = 0 'player's money
 
@@ -746,9 +746,9 @@ Partial Public Class Form1
                 For y = 5 To 0 Step -1
                     Select Case y
                         Case 5
-                            tempGraphics.DrawImage(objBmp, New Rectangle(3, 8 + (5 - y) * 40, 32, 32), New Rectangle(448, 64, MAXGAMES, MAXGAMES), GraphicsUnit.Pixel)
-                            tempGraphics.DrawImage(objBmp, New Rectangle(41, 8 + (5 - y) * 40, 32, 32), New Rectangle(448, 64, MAXGAMES, MAXGAMES), GraphicsUnit.Pixel)
-                            tempGraphics.DrawImage(objBmp, New Rectangle(79, 8 + (5 - y) * 40, 32, 32), New Rectangle(448, 64, MAXGAMES, MAXGAMES), GraphicsUnit.Pixel)
+                            tempGraphics.DrawImage(objBmp, New Rectangle(3, 8 + (5 - y) * 40, 32, 32), New Rectangle(448, 64, 63, 63), GraphicsUnit.Pixel)
+                            tempGraphics.DrawImage(objBmp, New Rectangle(41, 8 + (5 - y) * 40, 32, 32), New Rectangle(448, 64, 63, 63), GraphicsUnit.Pixel)
+                            tempGraphics.DrawImage(objBmp, New Rectangle(79, 8 + (5 - y) * 40, 32, 32), New Rectangle(448, 64, 63, 63), GraphicsUnit.Pixel)
                             ' The top row gets its own wider text box (78 from x = 98) and, at
                             ' echelon 9, a smaller font. Its payout, stuff(5) * 10 there, has one
                             ' more digit than the others.
@@ -792,7 +792,7 @@ Partial Public Class Form1
 
                 'draw chreturn text & pic
                 tempGraphics.DrawLine(Pens.Black, 0, 323, tempBmp.Width, 323)
-                tempGraphics.DrawImage(objBmp, New Rectangle(9, 328, 32, 32), New Rectangle(448, 64, MAXGAMES, MAXGAMES), GraphicsUnit.Pixel)
+                tempGraphics.DrawImage(objBmp, New Rectangle(9, 328, 32, 32), New Rectangle(448, 64, 63, 63), GraphicsUnit.Pixel)
                 tempGraphics.DrawString("substitutes for any symbol", New Font("Arial", 14), Brushes.Black, New RectangleF(43, 324, 128, 50), centered)
 
                 tempGraphics.DrawString("and doubles the value of a winning spin containing it.", New Font("Arial", 14), Brushes.Black, New RectangleF(3, 366, 171, 81), centered)
@@ -889,10 +889,10 @@ Partial Public Class Form1
                     ' The bounds 684 = 800 - 116 and 444 = 600 - 156 keep each 116x156 item inside
                     ' the screen.
                     pos(i) = New Rectangle(randGen(0, 684), randGen(0, 444), 116, 156)
-                    posID(i) = GAMEINTERVAL + currentEchelon * 20
+                    posID(i) = 100 + currentEchelon * 20
                     posExists(i) = True
                 Next i
-                required = GAMEINTERVAL + currentEchelon * 20
+                required = 100 + currentEchelon * 20
 
                 stuff(0) = 20 - currentEchelon
                 stuff(1) = stuff(0)
@@ -1159,22 +1159,22 @@ Partial Public Class Form1
                         timeLeft = 350
                         required = 5
                     Case 4
-                        timeLeft = MAXTOTALHELLO
+                        timeLeft = 300
                         required = 5
                     Case 5
-                        timeLeft = MAXTOTALHELLO
+                        timeLeft = 300
                         required = 6
                     Case 6
                         timeLeft = 250
                         required = 7
                     Case 7
-                        timeLeft = MAXTOTALHELLO
+                        timeLeft = 300
                         required = 8
                     Case 8
                         timeLeft = 250
                         required = 8
                     Case 9
-                        timeLeft = MAXTOTALHELLO
+                        timeLeft = 300
                         required = 9
                 End Select
 
@@ -1221,7 +1221,7 @@ Partial Public Class Form1
                     Case 1
                         timeLeft = 400 : required = 4 : stuff(2) = 50
                     Case 2
-                        timeLeft = MAXTOTALHELLO : required = 4 : stuff(2) = 40
+                        timeLeft = 300 : required = 4 : stuff(2) = 40
                     Case 3
                         timeLeft = 250 : required = 5 : stuff(2) = 35
                     Case 4
@@ -1267,7 +1267,7 @@ Partial Public Class Form1
             Case game.VECTOR
 
                 initTemplate(5)
-                pos(0) = New Rectangle(312, 472, GAMEINTERVAL, GAMEINTERVAL)
+                pos(0) = New Rectangle(312, 472, 100, 100)
                 pos(1) = New Rectangle(296, 440, 64, 64)
                 pos(3) = New Rectangle(712, 24, 56, 16)
                 pos(4) = New Rectangle(712, 48, 56, 500)
@@ -1378,7 +1378,7 @@ Partial Public Class Form1
                 ' down and ends at 0, so the echelon's mine count is not kept in it after this
                 ' loop.
                 Do
-                    tempInt = randGen(0, MAXGAMES)
+                    tempInt = randGen(0, 63)
                     If CBool(posID(tempInt) <> 1) Then
                         posID(tempInt) = 1
                         stuff(0) -= 1
@@ -1386,7 +1386,7 @@ Partial Public Class Form1
                     End If
                 Loop
 
-                For i = 0 To MAXGAMES
+                For i = 0 To 63
                     someColorArray(i) = Color.FromArgb(255, randGen(175, 255), randGen(175, 255), randGen(175, 255))
                 Next i
 
@@ -1431,7 +1431,7 @@ Partial Public Class Form1
             Case game.MO2
                 initTemplate(1) : initTemplate(2)
                 maxAtOnce = 50
-                pos(GAMEINTERVAL) = New Rectangle(375, 464, 42, 96) 'first stage
+                pos(100) = New Rectangle(375, 464, 42, 96) 'first stage
                 pos(101) = New Rectangle(56, 496, 680, 28) 'player info text box
                 For i = 0 To maxAtOnce
                     posExists(i) = False
@@ -1452,7 +1452,7 @@ Partial Public Class Form1
 
             Case game.SOUPEY
                 initTemplate(1)
-                timeLeft = MAXTOTALHELLO - 10 * currentEchelon
+                timeLeft = 300 - 10 * currentEchelon
                 stuff(0) = 50 + currentEchelon * 10
                 stuff(1) = 1
                 required = 50 + currentEchelon * 10
@@ -1472,16 +1472,16 @@ Partial Public Class Form1
                     posExists(i) = False
                 Next i
 
-                ' Slots GAMEINTERVAL to 104 hold 25x10 bullets, all inactive at the start.
-                For i = GAMEINTERVAL To 104
+                ' Slots 100 to 104 hold 25x10 bullets, all inactive at the start.
+                For i = 100 To 104
                     posExists(i) = False
                     pos(i) = New Rectangle(0, 0, 25, 10) 'plasma bullet
                 Next i
 
                 posExists(0) = True : posExists(1) = True
-                stuff(0) = GAMEINTERVAL + currentEchelon * 20 'player exp
-                stuff(1) = GAMEINTERVAL + currentEchelon * 20 'enemy exp
-                required = GAMEINTERVAL + currentEchelon * 20 'enemy shoot speed
+                stuff(0) = 100 + currentEchelon * 20 'player exp
+                stuff(1) = 100 + currentEchelon * 20 'enemy exp
+                required = 100 + currentEchelon * 20 'enemy shoot speed
                 stuff(3) = 15 - currentEchelon 'enemy aim
                 ' The bounds 688 = 800 - 112 and 424 = 600 - 176 keep each 112x176 ship on screen.
                 pos(0) = New Rectangle(randGen(0, 688), randGen(0, 424), 112, 176)
@@ -1495,7 +1495,7 @@ Partial Public Class Form1
 
                 ' Shades darken from grey 125 at index 0 to opaque black at index 5.
                 someColorArray(0) = Color.FromArgb(75, 125, 125, 125)
-                someColorArray(1) = Color.FromArgb(GAMEINTERVAL, 75, 75, 75)
+                someColorArray(1) = Color.FromArgb(100, 75, 75, 75)
                 someColorArray(2) = Color.FromArgb(130, 50, 50, 50)
                 someColorArray(3) = Color.FromArgb(160, 35, 35, 35)
                 someColorArray(4) = Color.FromArgb(190, 25, 25, 25)
@@ -1620,11 +1620,11 @@ Partial Public Class Form1
 
                 initTemplate(2) : initTemplate(5)
 
-                pos(0) = New Rectangle(0, 0, 400, MAXTOTALHELLO)
-                pos(1) = New Rectangle(400, 0, 400, MAXTOTALHELLO)
-                pos(2) = New Rectangle(0, MAXTOTALHELLO, 400, MAXTOTALHELLO)
-                pos(3) = New Rectangle(400, MAXTOTALHELLO, 400, MAXTOTALHELLO)
-                pos(4) = New Rectangle(196, 136, 400, MAXTOTALHELLO)
+                pos(0) = New Rectangle(0, 0, 400, 300)
+                pos(1) = New Rectangle(400, 0, 400, 300)
+                pos(2) = New Rectangle(0, 300, 400, 300)
+                pos(3) = New Rectangle(400, 300, 400, 300)
+                pos(4) = New Rectangle(196, 136, 400, 300)
 
                 pos(5) = New Rectangle(200, 88, 392, 24)
 
@@ -1678,10 +1678,10 @@ Partial Public Class Form1
                 initTemplate(4) : initTemplate(5)
                 ' This also zeroes stuff(0) to stuff(7) and gives each of the eight rows a random
                 ' translucent colour with alpha 170.
-                For i = 10 To 17 : pos(i) = New Rectangle(0, 80 + 48 * (i - 10), 72, 48) : stuff(i - 10) = 0 : someColorArray(i - 10) = Color.FromArgb(170, randGen(GAMEINTERVAL, 255), randGen(GAMEINTERVAL, 255), randGen(GAMEINTERVAL, 255)) : Next i
+                For i = 10 To 17 : pos(i) = New Rectangle(0, 80 + 48 * (i - 10), 72, 48) : stuff(i - 10) = 0 : someColorArray(i - 10) = Color.FromArgb(170, randGen(100, 255), randGen(100, 255), randGen(100, 255)) : Next i
                 pos(1) = New Rectangle(320, 48, 160, 40)
                 pos(2) = New Rectangle(320, 96, 160, 24)
-                pos(3) = New Rectangle(200, 130, 400, MAXTOTALHELLO)
+                pos(3) = New Rectangle(200, 130, 400, 300)
                 pos(4) = New Rectangle(264, 440, 320, 24)
 
                 pos(5) = New Rectangle(0, 56, 72, 24)
@@ -1691,7 +1691,7 @@ Partial Public Class Form1
                 numCorrect = 1 : correctAns = 0 : yourAns = randGen(0, 99)
 
                 required = 400 + currentEchelon * 20
-                ClockMain.Interval = 1000 - currentEchelon * GAMEINTERVAL
+                ClockMain.Interval = 1000 - currentEchelon * 100
 
             Case game.UNSCRAMBLE
 
@@ -1745,7 +1745,7 @@ Partial Public Class Form1
                 pos(3) = New Rectangle(176, 32, 392, 48)
                 pos(4) = New Rectangle(124, 80, 396, 40)
                 ClockMain.Interval = 750 - currentEchelon * 50
-                required = 1000 + currentEchelon * GAMEINTERVAL
+                required = 1000 + currentEchelon * 100
                 stuff(0) = 0
 
 
@@ -1806,7 +1806,7 @@ Partial Public Class Form1
                 cm.Matrix11 = 1
                 cm.Matrix22 = 1
                 ia.SetColorMatrix(cm)
-                pos(0) = New Rectangle(302, 136, 188, MAXTOTALHELLO)
+                pos(0) = New Rectangle(302, 136, 188, 300)
                 pos(1) = New Rectangle(584, 266, 200, 40)
                 required = 15 + currentEchelon * 3
                 ' The velocity table below matches the one used for DISHOUT.
@@ -1980,7 +1980,7 @@ Partial Public Class Form1
 
                 pos(9) = New Rectangle(320, 0, 280, 104)
 
-                stuff(10) = GAMEINTERVAL - currentEchelon \ 2
+                stuff(10) = 100 - currentEchelon \ 2
                 timeLeft = stuff(10)
                 stuff(11) = 0
 
@@ -2000,11 +2000,11 @@ Partial Public Class Form1
                 pos(4) = New Rectangle(272, 32, 240, 56)
                 pos(5) = New Rectangle(496, 248, 256, 88)
 
-                timeLeft = MAXTOTALHELLO - currentEchelon * 10
+                timeLeft = 300 - currentEchelon * 10
                 numCorrect = 10 + 10 * currentEchelon
-                ' The formula reaches 100 at echelon 9. The cap of 200 is the number of object
+                ' The formula reaches 100 at echelon 9. The cap is MAXOBJECTS, the number of object
                 ' IDs.
-                If numCorrect > 200 Then numCorrect = 200
+                If numCorrect > MAXOBJECTS Then numCorrect = MAXOBJECTS
 
                 Select Case currentEchelon
                     Case 0
@@ -2114,7 +2114,7 @@ Partial Public Class Form1
                 yourString = ""
 
 
-                timeLeft = GAMEINTERVAL
+                timeLeft = 100
                 If currentEchelon < 5 Then
                     ' Below echelon 5 all but one letter must be found. From echelon 5 all but
                     ' two.
@@ -2217,7 +2217,7 @@ Partial Public Class Form1
                 stuff(2) = 16 + 12 * currentEchelon
                 stuff(0) = 0
                 stuff(5) = 0
-                scoreRect = New Rectangle(0, 0, MAXTOTALHELLO, GAMEINTERVAL)
+                scoreRect = New Rectangle(0, 0, 300, 100)
                 Cursor.Hide()
 
             Case Game.MO1
@@ -2233,7 +2233,7 @@ Partial Public Class Form1
                 pos(12) = New Rectangle(16, 16, 42, 94)
                 pos(13) = New Rectangle(64, 16, 524, 96) 'stage & sum & practice machine stuff or somthing
                 yourAns = 0 : correctAns = 0 'sum
-                required = GAMEINTERVAL + 25 * currentEchelon
+                required = 100 + 25 * currentEchelon
                 timeLeft = 600 - currentEchelon * 30 'enemy bullet cooldown
                 For i = 12 To 20 : stuff(i) = randGen(1, 13) : Next i 'enemies
                 ' "\" is integer division: 5 at echelons 0 to 2, down to 2 at echelon 9.

@@ -117,9 +117,9 @@ Partial Public Class Form1
                 GFX.FillRectangle(Brushes.White, Me.ClientRectangle)
                 GFX.DrawString("Dish", New Font("Arial", 72, FontStyle.Regular), Brushes.Gray, pos(0).X, pos(0).Y)
                 GFX.DrawString("Out", New Font("Arial", 72, FontStyle.Regular), Brushes.Gray, pos(1).X, pos(1).Y)
-                ' Once progress passes 20, this is placed MAXTOTALHELLO pixels right of the left
+                ' Once progress passes 20, this is placed 300 pixels right of the left
                 ' edge of pos(0), on its bottom edge.
-                If progress > 20 Then GFX.DrawString("pwnages", New Font("Verdana", 8, FontStyle.Regular), Brushes.Black, pos(0).X + MAXTOTALHELLO, pos(0).Bottom)
+                If progress > 20 Then GFX.DrawString("pwnages", New Font("Verdana", 8, FontStyle.Regular), Brushes.Black, pos(0).X + 300, pos(0).Bottom)
 
             Case game.SAFEZONE
 
@@ -574,8 +574,8 @@ Partial Public Class Form1
                 GFX.FillRectangle(titleBrush, Me.ClientRectangle)
                 GFX.DrawString("Number", New Font("Arial", 36, FontStyle.Regular), Brushes.Black, 280, 72)
                 GFX.DrawString("Craze", New Font("Arial", 36, FontStyle.Regular), Brushes.Black, 310, 432)
-                GFX.FillRectangle(Brushes.White, New Rectangle(200, 130, 400, MAXTOTALHELLO))
-                GFX.DrawRectangle(Pens.Black, New Rectangle(200, 130, 400, MAXTOTALHELLO))
+                GFX.FillRectangle(Brushes.White, New Rectangle(200, 130, 400, 300))
+                GFX.DrawRectangle(Pens.Black, New Rectangle(200, 130, 400, 300))
                 ' The number in stuff(0) is centred in a 400 by 300 area whose top-left corner is
                 ' at (200, 130).
                 GFX.DrawString(stuff(0).ToString, New Font("Arial", 150, FontStyle.Regular), Brushes.Black, New RectangleF(200, 130, 400, 300), centered)
@@ -754,7 +754,7 @@ Partial Public Class Form1
                 If progress >= 0 AndAlso progress <= 5 Then GFX.DrawString("You Don't Know", New Font("Arial", 32, FontStyle.Regular), Brushes.Black, 144, 96)
                 If progress >= 6 AndAlso progress <= 10 Then GFX.DrawString("You Don't Know", New Font("Arial", 32, FontStyle.Regular), Brushes.Black, 400, 192)
                 If progress >= 11 AndAlso progress <= 15 Then GFX.DrawString("You Don't Know", New Font("Arial", 32, FontStyle.Regular), Brushes.Black, 240, 304)
-                GFX.DrawRectangle(Pens.Black, New Rectangle(200, 130, 400, MAXTOTALHELLO))
+                GFX.DrawRectangle(Pens.Black, New Rectangle(200, 130, 400, 300))
                 If progress > 15 Then
                     GFX.DrawString("You Don't Know", New Font("Arial", 32, FontStyle.Regular), Brushes.Black, 144, 56)
                     GFX.FillRectangle(Brushes.Black, New Rectangle(320, 80, 352, 224))

@@ -51,15 +51,15 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
                 ' Fires only on ticks 4 and 9, together with the two block sounds. Each step moves
                 ' pos(0) down 96 and pos(1) up 96.
                 If (progress Mod 5) = 4 AndAlso progress <= 10 Then
-                    pos(0).Y += 48 * 2 : pos(1).Y -= 48 * 2
+                    pos(0).Y += 96 : pos(1).Y -= 96
                 End If
                 If progress > 7 Then pressSpace2Play = True
             Case game.DISHOUT
-                If progress <= 10 * 2 Then
-                    pos(0).X += 2 * 10 : pos(1).X -= 2 * 10
-                ElseIf progress = 10 * 2 + 1 Then
-                    pos(0) = New System.Drawing.Rectangle(8, 154, 120 * 2, 60 * 2)
-                    pos(1) = New System.Drawing.Rectangle(480, 298, 152 * 2, 60 * 2)
+                If progress <= 20 Then
+                    pos(0).X += 20 : pos(1).X -= 20
+                ElseIf progress = 21 Then
+                    pos(0) = New System.Drawing.Rectangle(8, 154, 240, 120)
+                    pos(1) = New System.Drawing.Rectangle(480, 298, 304, 120)
                 End If
                 If progress > 10 Then pressSpace2Play = True
             Case game.SAFEZONE
@@ -73,7 +73,7 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
                 If progress = 9 Then playSFX("\letters\o.wav")
                 If progress > 7 Then pressSpace2Play = True
             Case game.THEELEMENTZ
-                If progress < 15 Then pos(DZ).X -= 7
+                If progress < 15 Then pos(0).X -= 7
                 If progress > 7 Then pressSpace2Play = True
             Case game.MO3
                 If progress = 1 Then playSFX("mo.mp3", 2)
@@ -127,8 +127,8 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
                 ' All three statements depend on progress < 30. Inflate(7, 3) followed by the
                 ' shift of 3 leaves the top edge fixed. Each tick the left edge moves 4 left, the
                 ' right edge 10 right and the bottom 6 down.
-                If progress < 30 Then pos(0).Inflate(5 * 2 - 3, 2 * 2 - 1) : pos(0).X += 3 : pos(0).Y += 3
-                If progress > 6 * 2 Then pressSpace2Play = True
+                If progress < 30 Then pos(0).Inflate(7, 3) : pos(0).X += 3 : pos(0).Y += 3
+                If progress > 12 Then pressSpace2Play = True
             Case game.BRAINMASHER
                 If progress > 7 Then pressSpace2Play = True
                 If progress = 2 Then playSFX("\letters\a.wav")
@@ -145,7 +145,7 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
             Case game.SCISSORS61
                 If (progress Mod 7) = 0 Then
                     For I = 0 To 4
-                        pos(I) = New System.Drawing.Rectangle(randGen(0, 700), randGen(0, 400), randGen(40, GAMEINTERVAL), randGen(40, 200))
+                        pos(I) = New System.Drawing.Rectangle(randGen(0, 700), randGen(0, 400), randGen(40, 100), randGen(40, 200))
                     Next
                 End If
                 If progress = 7 Then playSFX("6.wav")
@@ -155,8 +155,8 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
             Case game.MEMORYZONE
                 ' Each phase lasts seven ticks. pos(0) travels 350 right and 280 down, then pos(1)
                 ' travels 350 left and 280 down.
-                If progress >= 6 AndAlso progress <= 12 Then pos(0).Offset(5 * 10, 4 * 10)
-                If progress >= 13 AndAlso progress <= 19 Then pos(1).Offset(-5 * 10, 4 * 10)
+                If progress >= 6 AndAlso progress <= 12 Then pos(0).Offset(50, 40)
+                If progress >= 13 AndAlso progress <= 19 Then pos(1).Offset(-50, 40)
                 If progress = 18 Then playSFX("DZ.mp3")
                 If progress >= 10 Then pressSpace2Play = True
             Case game.NUKELELE
@@ -172,7 +172,7 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
             Case game.ZWORDS
                 If progress = 2 Then playSFX("swoosh.mp3")
                 If progress <= 15 Then
-                    pos(0).X += 10 * 2 : pos(1).X -= 10 * 2
+                    pos(0).X += 20 : pos(1).X -= 20
                 End If
                 If progress >= 7 Then pressSpace2Play = True
             Case game.MI1
@@ -194,9 +194,9 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
             Case game.THEMINEZ
                 If progress = 10 Then playSFX("blox1.wav")
                 If progress <= 15 Then
-                    pos(0).Offset(5 * 5, 6 * 5)
-                    pos(1).Offset(0, 7 * 5)
-                    pos(2).Offset(-4 * 5, 6 * 5)
+                    pos(0).Offset(25, 30)
+                    pos(1).Offset(0, 35)
+                    pos(2).Offset(-20, 30)
                 End If
                 If progress >= 10 Then pressSpace2Play = True
             Case game.RPS7
@@ -221,11 +221,11 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
                 ' Alpha steps through 100, 130, 160, 190, then 255, while the grey darkens from 75
                 ' to black. From tick 15, the tick of the tap sound, the overlay is fully opaque
                 ' black.
-                If progress = 3 Then someColorArray(DZ) = Color.FromArgb(4 * 25, 3 * 25, 3 * 25, 3 * 25)
-                If progress = 6 Then someColorArray(DZ) = Color.FromArgb(5 * 26, 2 * 25, 2 * 25, 2 * 25)
-                If progress = 9 Then someColorArray(DZ) = Color.FromArgb(160, 35, 35, 35)
-                If progress = 12 Then someColorArray(DZ) = Color.FromArgb(190, 25, 25, 25)
-                If progress = 15 Then someColorArray(DZ) = Color.FromArgb(256 - 1, 0, 0, 0)
+                If progress = 3 Then someColorArray(0) = Color.FromArgb(100, 75, 75, 75)
+                If progress = 6 Then someColorArray(0) = Color.FromArgb(130, 50, 50, 50)
+                If progress = 9 Then someColorArray(0) = Color.FromArgb(160, 35, 35, 35)
+                If progress = 12 Then someColorArray(0) = Color.FromArgb(190, 25, 25, 25)
+                If progress = 15 Then someColorArray(0) = Color.FromArgb(255, 0, 0, 0)
                 If progress > 10 Then pressSpace2Play = True
                 If progress = 15 Then playSFX("tap.wav")
             Case game.PRESSZBUTTON
@@ -269,8 +269,8 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
             Case game.INKEYS
                 ' Unlike most flashes, these colours are fully opaque (alpha 255).
                 If progress Mod 5 = 0 Then someColor1 = Color.FromArgb(255, r.Next(255), r.Next(255), r.Next(255))
-                ' GAMEINTERVAL \ 10 = 10, so stuff(0) steps 10 per tick and stays within 0 to 359.
-                stuff(0) = (stuff(0) + GAMEINTERVAL \ 10) Mod 360
+                ' stuff(0) steps 10 per tick and stays within 0 to 359.
+                stuff(0) = (stuff(0) + 10) Mod 360
                 If progress >= 7 Then pressSpace2Play = True
             Case game.NUMBERCRAZE
                 If progress Mod 10 = 0 Then someColor1 = Color.FromArgb(255, r.Next(255), r.Next(255), r.Next(255))
@@ -288,32 +288,31 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
                 End If
                 If progress > 15 Then pressSpace2Play = True
             Case game.PENCILGAME
-                If progress < 10 * 2 Then
+                If progress < 20 Then
                     For I = 0 To 3
-                        pos(I).Y += 10 * 2
+                        pos(I).Y += 20
                     Next
                 End If
                 stuff(0) = (stuff(0) + 15) Mod 360
                 stuff(1) = (stuff(1) + 15) Mod 360
-                If progress > 6 * 2 Then pressSpace2Play = True
+                If progress > 12 Then pressSpace2Play = True
             Case game.QUICKQUIZ
                 If stuff(0) < 96 Then stuff(0) += 3
-                ' GAMEINTERVAL \ 5 gives 20 px per tick. pos(1) wraps within 0 to 599
-                ' (MAXTOTALHELLO * 2 = 600). pos(2) rises and restarts at 600 once its bottom
-                ' passes the top.
-                pos(1).Y = (pos(1).Y + GAMEINTERVAL \ 5) Mod (MAXTOTALHELLO * 2)
-                pos(2).Y -= GAMEINTERVAL \ 5
-                If pos(2).Bottom < 0 Then pos(2).Y = MAXTOTALHELLO * 2
+                ' Both move 20 px per tick. pos(1) wraps within 0 to 599. pos(2) rises and
+                ' restarts at 600 once its bottom passes the top.
+                pos(1).Y = (pos(1).Y + 20) Mod 600
+                pos(2).Y -= 20
+                If pos(2).Bottom < 0 Then pos(2).Y = 600
                 ' Same pattern as above. Each tick the left edge moves 1 left, the top 3 up, the
                 ' right 9 right and the bottom 7 down.
                 If progress < 30 Then pos(0).Inflate(5, 5) : pos(0).X += 4 : pos(0).Y += 2
-                If progress > 6 * 2 Then pressSpace2Play = True
+                If progress > 12 Then pressSpace2Play = True
             Case game.IN2IT
                 If progress Mod 10 = 0 Then someColor1 = Color.FromArgb(r.Next(4) * 32, r.Next(255), r.Next(255), r.Next(255))
                 If progress > 7 Then pressSpace2Play = True
             Case game.SIDE2SIDE
                 If progress Mod 10 = 0 Then someColor1 = Color.FromArgb(r.Next(4) * 32, r.Next(255), r.Next(255), r.Next(255))
-                If progress > 6 * 2 Then pressSpace2Play = True
+                If progress > 12 Then pressSpace2Play = True
                 If progress = 3 Then playSFX("but.wav")
                 If progress = 13 Then playSFX("2.wav")
                 If progress = 23 Then playSFX("face.wav")
@@ -324,7 +323,7 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
                 If progress > 15 Then pressSpace2Play = True
             Case game.ITSGOING2BREAK
                 If progress Mod 10 = 0 Then someColor1 = Color.FromArgb(r.Next(4) * 32, r.Next(255), r.Next(255), r.Next(255))
-                If progress > 6 * 2 Then pressSpace2Play = True
+                If progress > 12 Then pressSpace2Play = True
                 If progress = 5 Then playSFX("tap.wav")
                 If progress = 10 Then playSFX("pop.mp3")
                 If progress = 15 Then playSFX("claw.mp3")
@@ -335,10 +334,10 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
                     stuff(1) = randGen(1, 6)
                     stuff(2) = randGen(1, 6)
                 End If
-                If progress <= 10 * 2 Then
+                If progress <= 20 Then
                     pos(0).X += 10 : pos(1).X -= 10
                 End If
-                If progress > 6 * 2 Then pressSpace2Play = True
+                If progress > 12 Then pressSpace2Play = True
             Case game.XL2
                 If progress Mod 10 = 0 Then someColor1 = Color.FromArgb(r.Next(4) * 32, r.Next(255), r.Next(255), r.Next(255))
                 If progress = 2 Then playSFX("2XL.wav")
@@ -353,14 +352,14 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
                 ' 8, 13, 18, 23). Inflate(8, 8) adds 16 to the width per tick, and growth stops
                 ' once the width reaches 128. A rectangle starting below 128 can therefore end as
                 ' wide as 143.
-                If progress > 2 AndAlso pos(DZ + 5).Width < 128 Then pos(DZ + 5).Inflate(4 * 2, 4 * 2)
-                If progress > 7 AndAlso pos(DZ + 6).Width < 128 Then pos(DZ + 6).Inflate(4 * 2, 4 * 2)
-                If progress > 12 AndAlso pos(DZ + 7).Width < 128 Then pos(DZ + 7).Inflate(4 * 2, 4 * 2)
-                If progress > 17 AndAlso pos(DZ + 8).Width < 128 Then pos(DZ + 8).Inflate(4 * 2, 4 * 2)
-                If progress > 22 AndAlso pos(DZ + 9).Width < 128 Then pos(DZ + 9).Inflate(4 * 2, 4 * 2)
+                If progress > 2 AndAlso pos(5).Width < 128 Then pos(5).Inflate(8, 8)
+                If progress > 7 AndAlso pos(6).Width < 128 Then pos(6).Inflate(8, 8)
+                If progress > 12 AndAlso pos(7).Width < 128 Then pos(7).Inflate(8, 8)
+                If progress > 17 AndAlso pos(8).Width < 128 Then pos(8).Inflate(8, 8)
+                If progress > 22 AndAlso pos(9).Width < 128 Then pos(9).Inflate(8, 8)
                 If progress > 15 Then pressSpace2Play = True
             Case game.LETTER1
-                If progress Mod 3 = 0 AndAlso progress <= 8 * 3 Then
+                If progress Mod 3 = 0 AndAlso progress <= 24 Then
                     ' Retries random indexes until it hits a slot that is still 0. So stuff needs
                     ' at least yourString.Length entries, and one of them must still be 0 on every
                     ' reveal tick (each multiple of 3 up to 24), or this loop never ends.
@@ -370,7 +369,7 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
                 End If
                 If progress > 15 Then pressSpace2Play = True
             Case game.SIMONSEZ
-                If progress < 15 Then pos(0).Inflate(10 + 3, 10 + 3)
+                If progress < 15 Then pos(0).Inflate(13, 13)
                 If progress = 10 Then playSFX("pop.mp3")
                 If progress > 10 Then pressSpace2Play = True
             Case game.RPS
@@ -381,17 +380,17 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
             Case game.OWNED
                 If progress Mod 10 = 0 Then someColor1 = Color.FromArgb(r.Next(4) * 32, r.Next(255), r.Next(255), r.Next(255))
                 If progress >= 6 AndAlso progress <= 15 Then
-                    pos(DZ + 1).Y += 10 + 7
+                    pos(1).Y += 17
                 End If
                 If progress > 15 Then
-                    pos(DZ + 2).X += 10 + 5 + 10 : pos(DZ + 2).Y += 10 + 5
+                    pos(2).X += 25 : pos(2).Y += 15
                 End If
                 If progress = 15 Then playSFX("pop.mp3")
                 If progress > 10 Then pressSpace2Play = True
             Case game.SWATMAN
                 If progress = 1 Then playSFX("death1.wav")
                 If progress <= 10 Then
-                    pos(0).Y += 10 * 4
+                    pos(0).Y += 40
                 End If
                 If progress > 7 Then pressSpace2Play = True
             Case game.MO1
@@ -405,7 +404,7 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
                 ' changes on every even tick.
                 If progress Mod 2 = 0 Then someColor1 = Color.FromArgb(255, randGen(170, 255), randGen(170, 255), randGen(170, 255))
                 If progress <= 10 Then
-                    pos(DZ).Y += 10 + 5
+                    pos(0).Y += 15
                 End If
                 ' Counts stuff(1) up by one per tick after tick 10, never past
                 ' correctString.Length.
@@ -417,12 +416,12 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
             pressRect.Inflate(-2, -1)
             ' Inflate(-2, -1) takes 4 off the width and 2 off the height each tick. From 192x64
             ' the height reaches 48 after eight ticks and is then reset, so the prompt pulses on
-            ' an eight-tick cycle. MAXTOTALHELLO supplies X = 300 here.
-            If pressRect.Height <= 48 Then pressRect.Height = 64 : pressRect.Width = 192 : pressRect.X = MAXTOTALHELLO : pressRect.Y = 488
+            ' an eight-tick cycle.
+            If pressRect.Height <= 48 Then pressRect.Height = 64 : pressRect.Width = 192 : pressRect.X = 300 : pressRect.Y = 488
             ' The trailing If is nested inside the first, so both assignments after it run only
             ' when pos(5) has shrunk below 96. Each tick takes 4 off each side length, so 128
             ' falls to 96 after eight ticks and the ninth (92) snaps both back to 128x128.
-            If gameClicked = game.MZ2K5 Then pos(DZ + 5).Inflate(-2, -2) : pos(DZ + 6).Inflate(-2, -2) : If pos(DZ + 5).Height < 96 Then pos(DZ + 5) = New System.Drawing.Rectangle(224, 416, 128, 128) : pos(DZ + 6) = New System.Drawing.Rectangle(440, 416, 128, 128)
+            If gameClicked = game.MZ2K5 Then pos(5).Inflate(-2, -2) : pos(6).Inflate(-2, -2) : If pos(5).Height < 96 Then pos(5) = New System.Drawing.Rectangle(224, 416, 128, 128) : pos(6) = New System.Drawing.Rectangle(440, 416, 128, 128)
         End If
     End Sub
 

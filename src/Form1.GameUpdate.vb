@@ -37,9 +37,9 @@ Partial Public Class Form1
                             playSFX("wrong.mp3", 3)
                             exitGame(False, 0, 0)
                         End If
-                        ' A warning sound plays once every 20 ticks within the last GAMEINTERVAL
+                        ' A warning sound plays once every 20 ticks within the last 100
                         ' ticks.
-                        If timeLeft <= GAMEINTERVAL AndAlso timeLeft Mod 20 = 0 Then playSFX("time.wav", 2)
+                        If timeLeft <= 100 AndAlso timeLeft Mod 20 = 0 Then playSFX("time.wav", 2)
 
                     ElseIf interm > 0 Then
                         ' While interm counts up to 15, the query box rises 5 px and the edit box
@@ -76,7 +76,7 @@ Partial Public Class Form1
                                     playSFX("wrong.mp3", 3)
                                     exitGame(False, 0, 0)
                                 End If
-                                If timeLeft <= GAMEINTERVAL AndAlso timeLeft Mod 20 = 0 Then playSFX("time.wav", 2)
+                                If timeLeft <= 100 AndAlso timeLeft Mod 20 = 0 Then playSFX("time.wav", 2)
                             End If
                         End If
 
@@ -192,9 +192,9 @@ Partial Public Class Form1
                     Next
 
                     If numCorrect >= required Then
-                        ' Points come from the overshoot: (numCorrect - required) \ GAMEINTERVAL *
-                        ' (currentEchelon + 1). The bonus is the overshoot \ MAXTOTALHELLO.
-                        exitGame(True, CInt(((numCorrect - required) \ GAMEINTERVAL) * (currentEchelon + 1)), CInt((numCorrect - required) \ MAXTOTALHELLO))  'Game is won!!
+                        ' Points come from the overshoot: (numCorrect - required) \ 100 *
+                        ' (currentEchelon + 1). The bonus is the overshoot \ 300.
+                        exitGame(True, CInt(((numCorrect - required) \ 100) * (currentEchelon + 1)), CInt((numCorrect - required) \ 300))  'Game is won!!
                     End If
 
 
@@ -362,7 +362,7 @@ Partial Public Class Form1
                         playSFX("wrong.mp3", 3)
                         exitGame(False, 0, 0)
                     End If
-                    If timeLeft <= GAMEINTERVAL AndAlso timeLeft Mod 15 = 0 Then playSFX("time.wav", 2)
+                    If timeLeft <= 100 AndAlso timeLeft Mod 15 = 0 Then playSFX("time.wav", 2)
 
                     ' stuff(4) must take the old value before stuff(3) is overwritten. The pair
                     ' then holds the mouse X of this tick and of the last one.
@@ -456,9 +456,9 @@ Partial Public Class Form1
                         numCorrect += 1
                         If numCorrect >= correctAns Then
                             If yourAns >= required Then
-                                ' Points = (yourAns - required) \ GAMEINTERVAL * (currentEchelon +
+                                ' Points = (yourAns - required) \ 100 * (currentEchelon +
                                 ' 1), with a bonus of the overshoot \ 1000.
-                                exitGame(True, CInt(((yourAns - required) \ GAMEINTERVAL) * (currentEchelon + 1)), CInt((yourAns - required) \ 1000)) 'Game is won!!
+                                exitGame(True, CInt(((yourAns - required) \ 100) * (currentEchelon + 1)), CInt((yourAns - required) \ 1000)) 'Game is won!!
                             Else
                                 playSFX("wrong.mp3", 3)
                                 exitGame(False, 0, 0)
@@ -506,7 +506,7 @@ Partial Public Class Form1
                                 playSFX("wrong.mp3", 3)
                                 exitGame(False, 0, 0)
                             End If
-                            If timeLeft <= GAMEINTERVAL AndAlso timeLeft Mod 20 = 0 Then playSFX("time.wav", 2)
+                            If timeLeft <= 100 AndAlso timeLeft Mod 20 = 0 Then playSFX("time.wav", 2)
                         End If
                     ElseIf interm > 0 Then
                         pos(102).Y -= 5      'Move query box up
@@ -531,7 +531,7 @@ Partial Public Class Form1
                                     playSFX("wrong.mp3", 3)
                                     exitGame(False, 0, 0)  'You're out of time for this question
                                 End If
-                                If timeLeft <= GAMEINTERVAL AndAlso timeLeft Mod 20 = 0 Then playSFX("time.wav", 2)
+                                If timeLeft <= 100 AndAlso timeLeft Mod 20 = 0 Then playSFX("time.wav", 2)
                             End If
                         End If
                     End If
@@ -549,7 +549,7 @@ Partial Public Class Form1
                             playSFX("wrong.mp3", 3)
                             exitGame(False, 0, 0)
                         End If
-                        If timeLeft <= GAMEINTERVAL AndAlso timeLeft Mod 20 = 0 Then playSFX("time.wav", 2)
+                        If timeLeft <= 100 AndAlso timeLeft Mod 20 = 0 Then playSFX("time.wav", 2)
                     ElseIf interm > 0 Then
                         pos(102).Y -= 5      'Move query box up
                         pos(101).Y += 15     'Move edit box down in sync with "enter" button
@@ -575,7 +575,7 @@ Partial Public Class Form1
                                     playSFX("wrong.mp3", 3)
                                     exitGame(False, 0, 0)
                                 End If
-                                If timeLeft <= GAMEINTERVAL AndAlso timeLeft Mod 20 = 0 Then playSFX("time.wav", 2)
+                                If timeLeft <= 100 AndAlso timeLeft Mod 20 = 0 Then playSFX("time.wav", 2)
                             End If
                         End If
                     End If
@@ -846,16 +846,16 @@ Partial Public Class Form1
                         interm += 1
                         If interm = 23 Then ' Game has ended
 
-                            ' posID 5 is wild. sX counts wilds for the free-roll multiplier.
+                            ' sX counts wilds for the free-roll multiplier.
                             sX = 0  'The number of wilds in a row
                             For j = 1 To 3
-                                If posID(j) = 5 Then sX += 1      'Add number of wilds to the pay
+                                If posID(j) = SYM_WILD Then sX += 1      'Add number of wilds to the pay
                             Next
 
                             ' Order matters here. The checks run from the best line down and the
                             ' first match pays, so a wild always counts toward the best line it
                             ' fits.
-                            If posID(1) = 5 AndAlso posID(2) = 5 AndAlso posID(3) = 5 Then 'JACKPOT!
+                            If posID(1) = SYM_WILD AndAlso posID(2) = SYM_WILD AndAlso posID(3) = SYM_WILD Then 'JACKPOT!
                                 playSFX("wow.mp3", 2)
                                 playSFX("party.mp3")
                                 ' The jackpot pays stuff(5) * (currentEchelon + 1), with no wild
@@ -863,7 +863,7 @@ Partial Public Class Form1
                                 stuff(12) = stuff(5) * (currentEchelon + 1)
                                 correctString = "OH YEAH!! WE HAVE A JACKPOT WINNER!!!"
                                 stuff(11) = 35
-                            ElseIf (posID(1) = 5 OrElse posID(1) = 4) AndAlso (posID(2) = 5 OrElse posID(2) = 4) AndAlso (posID(3) = 5 OrElse posID(3) = 4) Then  ' 7777
+                            ElseIf (posID(1) = SYM_WILD OrElse posID(1) = SYM_SVN) AndAlso (posID(2) = SYM_WILD OrElse posID(2) = SYM_SVN) AndAlso (posID(3) = SYM_WILD OrElse posID(3) = SYM_SVN) Then  ' 7777
                                 playSFX("wow.mp3", 2)
                                 playSFX("applause.mp3")
                                 correctString = "7 7 7 !!!!!  Excellent!!!!"
@@ -877,7 +877,7 @@ Partial Public Class Form1
                                     ' echelon 1 with two wilds gives 100 * 2 * 2 * 2 = 800.
                                     stuff(12) = stuff(4) * (currentEchelon + 1) * 2 * sX
                                 End If
-                            ElseIf (posID(1) = 5 OrElse posID(1) = 3) AndAlso (posID(2) = 5 OrElse posID(2) = 3) AndAlso (posID(3) = 5 OrElse posID(3) = 3) Then ' BBBBBBBBBBBB
+                            ElseIf (posID(1) = SYM_WILD OrElse posID(1) = SYM_BAR) AndAlso (posID(2) = SYM_WILD OrElse posID(2) = SYM_BAR) AndAlso (posID(3) = SYM_WILD OrElse posID(3) = SYM_BAR) Then ' BBBBBBBBBBBB
                                 playSFX("wow.mp3", 2)
                                 correctString = "Bar x3!!!!  Superb!!!!"
                                 stuff(11) = 16 + 8 * sX
@@ -886,7 +886,7 @@ Partial Public Class Form1
                                 Else    'FREE ROLLS!! (really good)
                                     stuff(12) = stuff(3) * (currentEchelon + 1) * 2 * sX
                                 End If
-                            ElseIf (posID(1) = 5 OrElse posID(1) = 2) AndAlso (posID(2) = 5 OrElse posID(2) = 2) AndAlso (posID(3) = 5 OrElse posID(3) = 2) Then 'plums
+                            ElseIf (posID(1) = SYM_WILD OrElse posID(1) = SYM_PLM) AndAlso (posID(2) = SYM_WILD OrElse posID(2) = SYM_PLM) AndAlso (posID(3) = SYM_WILD OrElse posID(3) = SYM_PLM) Then 'plums
                                 playSFX("cool.mp3")
                                 correctString = "3 Plums!!!  Wonderful!!!"
                                 stuff(11) = 15 + 5 * sX
@@ -895,7 +895,7 @@ Partial Public Class Form1
                                 Else 'FREE ROLLS!! (really good)
                                     stuff(12) = stuff(2) * (currentEchelon + 1) * 2 * sX
                                 End If
-                            ElseIf (posID(1) = 5 OrElse posID(1) = 1) AndAlso (posID(2) = 5 OrElse posID(2) = 1) AndAlso (posID(3) = 5 OrElse posID(3) = 1) Then 'oranges
+                            ElseIf (posID(1) = SYM_WILD OrElse posID(1) = SYM_ORNG) AndAlso (posID(2) = SYM_WILD OrElse posID(2) = SYM_ORNG) AndAlso (posID(3) = SYM_WILD OrElse posID(3) = SYM_ORNG) Then 'oranges
                                 playSFX("wingame.wav")
                                 correctString = "3 Oranges!!  Great!!!"
                                 stuff(11) = 10 + 3 * sX
@@ -904,7 +904,7 @@ Partial Public Class Form1
                                 Else 'FREE ROLLS!! (really good)
                                     stuff(12) = stuff(1) * (currentEchelon + 1) * 2 * sX
                                 End If
-                            ElseIf (posID(1) = 5 OrElse posID(1) = 0) AndAlso (posID(2) = 5 OrElse posID(2) = 0) AndAlso (posID(3) = 5 OrElse posID(3) = 0) Then 'CHERRIES!
+                            ElseIf (posID(1) = SYM_WILD OrElse posID(1) = SYM_CHRY) AndAlso (posID(2) = SYM_WILD OrElse posID(2) = SYM_CHRY) AndAlso (posID(3) = SYM_WILD OrElse posID(3) = SYM_CHRY) Then 'CHERRIES!
                                 playSFX("wingame.wav")
                                 correctString = "3 Cherries!  Nice!!"
                                 stuff(11) = 5 + 2 * sX
@@ -913,7 +913,7 @@ Partial Public Class Form1
                                 Else 'FREE ROLLS!! (really good)
                                     stuff(12) = stuff(0) * (currentEchelon + 1) * 2 * sX
                                 End If
-                            ElseIf ((posID(1) = 5 OrElse posID(1) = 0) AndAlso (posID(2) = 5 OrElse posID(2) = 0)) OrElse ((posID(1) = 5 OrElse posID(1) = 0) AndAlso (posID(3) = 5 OrElse posID(3) = 0)) OrElse ((posID(2) = 5 OrElse posID(2) = 0) AndAlso (posID(3) = 5 OrElse posID(3) = 0)) Then  'CHERRIES!
+                            ElseIf ((posID(1) = SYM_WILD OrElse posID(1) = SYM_CHRY) AndAlso (posID(2) = SYM_WILD OrElse posID(2) = SYM_CHRY)) OrElse ((posID(1) = SYM_WILD OrElse posID(1) = SYM_CHRY) AndAlso (posID(3) = SYM_WILD OrElse posID(3) = SYM_CHRY)) OrElse ((posID(2) = SYM_WILD OrElse posID(2) = SYM_CHRY) AndAlso (posID(3) = SYM_WILD OrElse posID(3) = SYM_CHRY)) Then  'CHERRIES!
                                 playSFX("correct.mp3")
                                 correctString = "2 Cherries:  Good!"
                                 stuff(11) = 2 + sX
@@ -924,7 +924,7 @@ Partial Public Class Form1
                                 Else 'FREE ROLLS!! (really good)
                                     stuff(12) = (stuff(0) / 3) * (currentEchelon + 1) * 2 * sX
                                 End If
-                            ElseIf (posID(1) = 5 OrElse posID(1) = 0) OrElse (posID(2) = 5 OrElse posID(2) = 0) OrElse (posID(3) = 5 OrElse posID(3) = 0) Then 'CHERRIES!
+                            ElseIf (posID(1) = SYM_WILD OrElse posID(1) = SYM_CHRY) OrElse (posID(2) = SYM_WILD OrElse posID(2) = SYM_CHRY) OrElse (posID(3) = SYM_WILD OrElse posID(3) = SYM_CHRY) Then 'CHERRIES!
                                 playSFX("saved.wav")
                                 correctString = "1 Cherry: OK"
                                 stuff(11) = 1 + sX
@@ -954,8 +954,8 @@ Partial Public Class Form1
                                     playSFX("wrong.mp3", 3)
                                 End If
                                 ' The session is won only if some roll paid. The bonus is
-                                ' numCorrect \ ((currentEchelon + 1) * GAMEINTERVAL).
-                                exitGame(IIf(numCorrect > 0, True, False), numCorrect, CInt(numCorrect \ ((currentEchelon + 1) * GAMEINTERVAL)))
+                                ' numCorrect \ ((currentEchelon + 1) * 100).
+                                exitGame(IIf(numCorrect > 0, True, False), numCorrect, CInt(numCorrect \ ((currentEchelon + 1) * 100)))
                             Else
                                 interm = 0
                                 spinReels()
@@ -1227,7 +1227,7 @@ Partial Public Class Form1
                     If roomformore() AndAlso randGen(0, 99) <= 15 AndAlso wonGame = False Then spawnObject() 'Spawn new blox
                     ' Holding drains stuff(1) once per tick; at 0 the hold is released.
                     If mDown Then          'Put his head in the right spot to collide with "proper" blox
-                        '   posID(0) = number of missiles
+                        '   posID(0) = angle of the head
                         stuff(1) -= 1   'Scissor power - not dependant on blox like missiles (time-based)
                         If stuff(1) = 0 Then
                             errText("Out of power! Release mouse.", Me.ClientRectangle)
@@ -1257,7 +1257,7 @@ Partial Public Class Form1
                                 pos(101) = New Rectangle(pos(0).X + pos(0).Width / 2, pos(0).Y - 150, 200, 150)
                             ElseIf j >= 226 AndAlso j <= 269 Then 'Down-right
                                 pos(101) = New Rectangle(pos(0).Right, pos(0).Y + pos(0).Height / 2 - 150, 200, 150)
-                            ElseIf j = MAXPICTO Then 'Down
+                            ElseIf j = 270 Then 'Down
                                 pos(101) = New Rectangle(pos(0).Right, pos(0).Y - 43, 200, 150)
                             ElseIf j >= 271 AndAlso j <= 315 Then 'Down-left
                                 pos(101) = New Rectangle(pos(0).Right, pos(0).Y + pos(0).Height / 2, 200, 150)
@@ -1659,7 +1659,7 @@ Partial Public Class Form1
                         playSFX("warning.mp3", 3)
                         interm += 1
                     End If
-                    If interm = 0 AndAlso timeLeft <= GAMEINTERVAL AndAlso timeLeft Mod 20 = 0 Then playSFX("time.wav", 2)
+                    If interm = 0 AndAlso timeLeft <= 100 AndAlso timeLeft Mod 20 = 0 Then playSFX("time.wav", 2)
 
                     ' Every 10 ticks items 4..7 drift by stuff(8) on both axes, clamped to
                     ' pos(12)'s right and bottom.
@@ -1765,7 +1765,7 @@ Partial Public Class Form1
                     ' mouse is down. Both paths cap it at 1000.
                     If piss Then
                         yourAns += randGen(10, 16)
-                        If yourAns > 1000 Then yourAns = 1000
+                        If yourAns > MAXPOW Then yourAns = MAXPOW
                     End If
                     If mDown Then               'Increase timer to tree if they're charging it (Ai never really bends over - just spins around mostly)
                         If randGen(0, 50) = 0 Then
@@ -1779,7 +1779,7 @@ Partial Public Class Form1
                             End Select
                         End If
                         yourAns += randGen(1, 2)
-                        If yourAns > 1000 Then yourAns = 1000
+                        If yourAns > MAXPOW Then yourAns = MAXPOW
                     End If
                 ElseIf interm > 0 AndAlso wonGame = False Then
                     interm += 1
@@ -1850,7 +1850,7 @@ Partial Public Class Form1
                     If stuff(4) = 1 Then
                         playSFX("1.wav")
                         ' The opponent's choice is drawn at tick 1, from 1..7 here (1..3 in RPS).
-                        correctAns = randgen(1, 7)
+                        correctAns = randgen(RPS_ROCK, RPS_SPO)
                     End If
                     If stuff(4) = 11 Then
                         playSFX("2.wav")
@@ -1863,36 +1863,36 @@ Partial Public Class Form1
                         Select Case yourAns
                             Case 0
                                 playSFX("buzz.wav")
-                                errText("You didn't choose anything!", New Rectangle(pos(6).X, pos(6).Y, MAXTOTALHELLO, GAMEINTERVAL))
-                            Case 1
+                                errText("You didn't choose anything!", New Rectangle(pos(6).X, pos(6).Y, 300, 100))
+                            Case RPS_ROCK
                                 playSFX("death1.wav")
-                            Case 3
+                            Case RPS_SCIS
                                 playSFX("swoosh.mp3")
-                            Case 2
+                            Case RPS_PAPER
                                 playSFX("blox5.wav")
-                            Case 4
+                            Case RPS_FIRE
                                 playSFX("fire.mp3")
-                            Case 5
+                            Case RPS_H2O
                                 playSFX("drink.mp3")
-                            Case 6
+                            Case RPS_AIR
                                 playSFX("wind.wav")
-                            Case 7
+                            Case RPS_SPO
                                 playSFX("goo.wav")
                         End Select
                         Select Case correctAns
-                            Case 1
+                            Case RPS_ROCK
                                 playSFX("death1.wav", 2)
-                            Case 3
+                            Case RPS_SCIS
                                 playSFX("swoosh.mp3", 2)
-                            Case 2
+                            Case RPS_PAPER
                                 playSFX("blox5.wav", 2)
-                            Case 4
+                            Case RPS_FIRE
                                 playSFX("fire.mp3", 2)
-                            Case 5
+                            Case RPS_H2O
                                 playSFX("drink.mp3", 2)
-                            Case 6
+                            Case RPS_AIR
                                 playSFX("wind.wav", 2)
-                            Case 7
+                            Case RPS_SPO
                                 playSFX("goo.wav", 2)
                         End Select
                         ' stuff(0) counts wins and stuff(1) losses; draws count for neither.
@@ -2070,19 +2070,19 @@ Partial Public Class Form1
                                 posExists(i) = False
                                 ' Damage equals the missile's age, so a later hit does more. Ages
                                 ' of 25+, 10..24 and below 10 bring progressively fewer
-                                ' counterattack items into GAMEINTERVAL..104.
+                                ' counterattack items into 100..104.
                                 stuff(j) -= posID(i)
                                 Select Case posID(i)
                                     Case Is >= 25
                                         playSFX("death1.wav")  'Ow, ugh!
-                                        For k = GAMEINTERVAL To 104  'Give axes to the enemy
+                                        For k = 100 To 104  'Give axes to the enemy
                                             posExists(k) = True
                                             pos(k).X = pos(j).Left + randgen(-40, 152)
                                             pos(k).Y = pos(j).Bottom + randgen(-10, 20)
                                         Next
                                     Case 10 To 24
                                         playSFX("claw.mp3")  'attacks!
-                                        For k = GAMEINTERVAL To 104  'Give claws to the enemy (some)
+                                        For k = 100 To 104  'Give claws to the enemy (some)
                                             If randgen(0, 10) <= 3 Then
                                                 posExists(k) = True
                                                 pos(k).X = pos(j).Left + randgen(-40, 152)
@@ -2091,7 +2091,7 @@ Partial Public Class Form1
                                         Next
                                     Case Else '1 - 9
                                         playSFX("blox1.wav")  'weak attacks!
-                                        For k = GAMEINTERVAL To 104  'Give claws to the enemy (few)
+                                        For k = 100 To 104  'Give claws to the enemy (few)
                                             If randgen(0, 10) <= 0 Then
                                                 posExists(k) = True
                                                 pos(k).X = pos(j).Left + randgen(-40, 152)
@@ -2348,7 +2348,7 @@ Partial Public Class Form1
                     TextBox1.Enabled = False
                     exitGame(False, 0, 0)
                 End If
-                If timeLeft <= GAMEINTERVAL AndAlso timeLeft Mod 20 = 0 AndAlso interm = 0 AndAlso wonGame = False Then playSFX("time.wav", 2)
+                If timeLeft <= 100 AndAlso timeLeft Mod 20 = 0 AndAlso interm = 0 AndAlso wonGame = False Then playSFX("time.wav", 2)
 
                 If interm > 0 AndAlso wonGame = False Then
                     interm += 1
@@ -2383,7 +2383,7 @@ Partial Public Class Form1
                     exitGame(False, 0, 0)  'You took too long
                 End If
 
-                If timeLeft <= GAMEINTERVAL AndAlso timeLeft Mod 20 = 0 AndAlso interm = 0 AndAlso wonGame = False Then playSFX("time.wav", 2)
+                If timeLeft <= 100 AndAlso timeLeft Mod 20 = 0 AndAlso interm = 0 AndAlso wonGame = False Then playSFX("time.wav", 2)
 
                 If interm > 0 AndAlso wonGame = False Then
                     interm += 1
@@ -2407,7 +2407,7 @@ Partial Public Class Form1
                             playSFX("wrong.mp3", 3)
                             exitGame(False, 0, 0)
                         End If
-                        If timeLeft <= GAMEINTERVAL AndAlso timeLeft Mod 20 = 0 Then playSFX("time.wav", 2)
+                        If timeLeft <= 100 AndAlso timeLeft Mod 20 = 0 Then playSFX("time.wav", 2)
                     End If
                 End If
 
@@ -2435,8 +2435,8 @@ Partial Public Class Form1
                     ElseIf interm >= 3 AndAlso wonGame = False Then
                         If numCorrect >= required Then
                             ' Points = (numCorrect - required) \ (50 * (currentEchelon + 1)), with
-                            ' a bonus of the overshoot \ GAMEINTERVAL.
-                            exitGame(True, CInt((numCorrect - required) \ (50 * (currentEchelon + 1))), CInt((numCorrect - required) \ GAMEINTERVAL))   'Game is won!!
+                            ' a bonus of the overshoot \ 100.
+                            exitGame(True, CInt((numCorrect - required) \ (50 * (currentEchelon + 1))), CInt((numCorrect - required) \ 100))   'Game is won!!
                         Else
                             exitGame(False, 0, 0)   'Game is lost
                             playSFX("wrong.mp3", 3)
@@ -2459,7 +2459,7 @@ Partial Public Class Form1
                     exitGame(False, 0, 0)  'You took too long
                 End If
 
-                If timeLeft <= GAMEINTERVAL AndAlso timeLeft Mod 20 = 0 AndAlso interm = 0 AndAlso wonGame = False Then playSFX("time.wav", 2)
+                If timeLeft <= 100 AndAlso timeLeft Mod 20 = 0 AndAlso interm = 0 AndAlso wonGame = False Then playSFX("time.wav", 2)
 
                 ' For stuff(3) ticks the pieces slide 20 px each. The answer box opens when the
                 ' slide ends.
@@ -2496,7 +2496,7 @@ Partial Public Class Form1
                             playSFX("wrong.mp3", 3)
                             exitGame(False, 0, 0)
                         End If
-                        If timeLeft <= GAMEINTERVAL AndAlso timeLeft Mod 20 = 0 Then playSFX("time.wav", 2)
+                        If timeLeft <= 100 AndAlso timeLeft Mod 20 = 0 Then playSFX("time.wav", 2)
                     End If
                 End If
 
@@ -2918,10 +2918,10 @@ Partial Public Class Form1
                     interm += 1
                     If interm = 20 Then
                         interm = 0 ' No intermission
-                        ' At interm 20, reaching GAMEINTERVAL wins; otherwise a new query is
+                        ' At interm 20, reaching 100 wins; otherwise a new query is
                         ' loaded. A total of 0 or below loses.
-                        If stuff(4) >= GAMEINTERVAL Then  'Win!!
-                            exitGame(True, CInt((stuff(4) - GAMEINTERVAL) * (currentEchelon + 1)), CInt(stuff(4) \ 2))
+                        If stuff(4) >= 100 Then  'Win!!
+                            exitGame(True, CInt((stuff(4) - 100) * (currentEchelon + 1)), CInt(stuff(4) \ 2))
                         Else
                             getQuery()
                         End If
@@ -2951,7 +2951,7 @@ Partial Public Class Form1
                     End If
                     If stuff(4) = 1 Then
                         playSFX("1.wav")
-                        correctAns = randgen(1, 3)
+                        correctAns = randgen(RPS_ROCK, RPS_SCIS)
                     End If
                     If stuff(4) = 11 Then
                         playSFX("2.wav")
@@ -2964,20 +2964,20 @@ Partial Public Class Form1
                         Select Case yourAns
                             Case 0
                                 playSFX("buzz.wav")
-                                errText("You didn't choose anything!", New Rectangle(pos(6).X, pos(6).Y, MAXTOTALHELLO, GAMEINTERVAL))
-                            Case 1
+                                errText("You didn't choose anything!", New Rectangle(pos(6).X, pos(6).Y, 300, 100))
+                            Case RPS_ROCK
                                 playSFX("death1.wav")
-                            Case 3
+                            Case RPS_SCIS
                                 playSFX("swoosh.mp3")
-                            Case 2
+                            Case RPS_PAPER
                                 playSFX("blox5.wav")
                         End Select
                         Select Case correctAns
-                            Case 1
+                            Case RPS_ROCK
                                 playSFX("death1.wav", 2)
-                            Case 3
+                            Case RPS_SCIS
                                 playSFX("swoosh.mp3", 2)
-                            Case 2
+                            Case RPS_PAPER
                                 playSFX("blox5.wav", 2)
                         End Select
                         If youWonRPS() Then
@@ -3180,9 +3180,9 @@ Partial Public Class Form1
                     End If
                     If interm = 0 AndAlso stuff(0) = 0 Then    'Game is playing
                         ' stuff(2) falls by up to 5 * max(1, act \ 2) per tick (up to 10 at act
-                        ' 5), but never below GAMEINTERVAL.
+                        ' 5), but never below 100.
                         stuff(2) -= randGen(1, (5 * Math.Max(1, act \ 2)))   'The more acts you've finished, the faster the time goes
-                        If stuff(2) < GAMEINTERVAL Then stuff(2) = GAMEINTERVAL  'Can't go past a speed limit...
+                        If stuff(2) < 100 Then stuff(2) = 100  'Can't go past a speed limit...
                     End If
 
                     If interm > 0 AndAlso wonGame = False Then
@@ -3196,7 +3196,7 @@ Partial Public Class Form1
                     End If
 
                     If stuff(8) > 1 Then  'Add new products
-                        y = randGen(1, GAMEINTERVAL)
+                        y = randGen(1, 100)
                         ' The right value is added when y <= 85 - 7 * act, e.g. 1..64 at act 3.
                         ' Counts are kept in stuff(21 + value).
                         If y >= 1 AndAlso y <= (85 - (7 * act)) Then  'Right value(s)

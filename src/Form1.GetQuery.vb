@@ -307,39 +307,39 @@ Partial Public Class Form1
 
                 ' Directions run clockwise from 1 = up: 3 is right, 5 down, 7 left, and the even
                 ' numbers are diagonals.
-                correctAns = randGen(1, 8)
+                correctAns = randGen(DIR_N, DIR_NW)
                 Select Case correctAns
-                    Case 1
+                    Case DIR_N
                         posVelX(0) = 0
                         ' Speed per axis is 5 plus 5 per echelon, so 5 at echelon 0 and 50 at
                         ' echelon 9; diagonals move on both axes.
                         posVelY(0) = -(5 + 5 * currentEchelon)
                         pos(0) = New Rectangle(380, 128, 32, 32)
-                    Case 5
+                    Case DIR_S
                         posVelX(0) = 0
                         posVelY(0) = (5 + 5 * currentEchelon)
                         pos(0) = New Rectangle(380, 392, 32, 32)
-                    Case 3
+                    Case DIR_E
                         posVelX(0) = (5 + 5 * currentEchelon)
                         posVelY(0) = 0
-                        pos(0) = New Rectangle(592, MAXPICTO, 32, 32)
-                    Case 7
+                        pos(0) = New Rectangle(592, 270, 32, 32)
+                    Case DIR_W
                         posVelX(0) = -(5 + 5 * currentEchelon)
                         posVelY(0) = 0
-                        pos(0) = New Rectangle(176, MAXPICTO, 32, 32)
-                    Case 2
+                        pos(0) = New Rectangle(176, 270, 32, 32)
+                    Case DIR_NE
                         posVelX(0) = (5 + 5 * currentEchelon)
                         posVelY(0) = -(5 + 5 * currentEchelon)
                         pos(0) = New Rectangle(592, 152, 32, 32)
-                    Case 4
+                    Case DIR_SE
                         posVelX(0) = (5 + 5 * currentEchelon)
                         posVelY(0) = (5 + 5 * currentEchelon)
                         pos(0) = New Rectangle(592, 392, 32, 32)
-                    Case 8
+                    Case DIR_NW
                         posVelX(0) = -(5 + 5 * currentEchelon)
                         posVelY(0) = -(5 + 5 * currentEchelon)
                         pos(0) = New Rectangle(152, 152, 32, 32)
-                    Case 6
+                    Case DIR_SW
                         posVelX(0) = -(5 + 5 * currentEchelon)
                         posVelY(0) = (5 + 5 * currentEchelon)
                         pos(0) = New Rectangle(152, 392, 32, 32)
@@ -538,12 +538,12 @@ Partial Public Class Form1
                         stuff(1) = randGen(10, 999)
                         stuff(2) = randGen(0, 9)
                     Case 7
-                        stuff(0) = randGen(GAMEINTERVAL, 999)
-                        stuff(1) = randGen(GAMEINTERVAL, 999)
+                        stuff(0) = randGen(100, 999)
+                        stuff(1) = randGen(100, 999)
                         stuff(2) = randGen(0, 6)
                     Case 8
-                        stuff(0) = randGen(GAMEINTERVAL, 9999)
-                        stuff(1) = randGen(GAMEINTERVAL, 999)
+                        stuff(0) = randGen(100, 9999)
+                        stuff(1) = randGen(100, 999)
                         stuff(2) = randGen(0, 9)
                     Case 9
                         stuff(0) = randGen(1000, 9999)
@@ -556,48 +556,48 @@ Partial Public Class Form1
                 ' and 7 draw only 0 to 6, so the reciprocal functions appear only at echelons 6, 8
                 ' and 9.
                 Select Case stuff(2)
-                    Case 0 'addition
+                    Case OP_PLUS 'addition
                         correctAns = stuff(0) + stuff(1)
-                    Case 1 'subtraction
+                    Case OP_MINUS 'subtraction
                         correctAns = stuff(0) - stuff(1)
-                    Case 2 'multiplication
+                    Case OP_TIMES 'multiplication
                         ' The largest product, 9999 * 9999 = 99,980,001 at echelon 9, still fits
                         ' in an Integer.
                         correctAns = stuff(0) * stuff(1)
-                    Case 3
+                    Case OP_DIVIDE
                         ' Only echelons 0 to 2 can draw a zero divisor.
                         If stuff(1) = 0 Then stuff(1) = 1
                         ' "/" gives a Double, which is rounded to the nearest Integer on
                         ' assignment with halves going to even: 7 / 2 gives 4 and 5 / 2 gives 2.
                         correctAns = stuff(0) / stuff(1) 'division
-                    Case 4
+                    Case OP_SIN
                         correctAns = Convert.ToInt32(stuff(0) * Sin(stuff(1) * (PI / 180)))
-                    Case 5
+                    Case OP_COS
                         correctAns = Convert.ToInt32(stuff(0) * Cos(stuff(1) * (PI / 180)))
-                    Case 6
+                    Case OP_TAN
                         ' Tangent has no finite value at 90, 270 and so on; moving any multiple of
                         ' 90 down one degree avoids that. For example 90 becomes 89, and 20 *
                         ' tan(89°) rounds to 1146.
                         If stuff(1) Mod 90 = 0 Then stuff(1) -= 1
                         correctAns = Convert.ToInt32(stuff(0) * Tan(stuff(1) * (PI / 180)))
-                    Case 7
+                    Case OP_CSC
                         ' Like tan and cot, csc and sec have no finite value at some multiples of
                         ' 90 (csc at 180, sec at 90 and 270), so those are nudged down one degree.
                         If stuff(1) Mod 90 = 0 Then stuff(1) -= 1
                         correctAns = Convert.ToInt32(stuff(0) * 1 / Sin(stuff(1) * (PI / 180)))
-                    Case 8
+                    Case OP_SEC
                         If stuff(1) Mod 90 = 0 Then stuff(1) -= 1
                         correctAns = Convert.ToInt32(stuff(0) * 1 / Cos(stuff(1) * (PI / 180)))
-                    Case 9
+                    Case OP_COT
                         ' Cotangent is infinite at 0, 180 and so on; the same nudge turns 180 into
                         ' 179 and 0 into -1.
                         If stuff(1) Mod 90 = 0 Then stuff(1) -= 1
                         correctAns = Convert.ToInt32(stuff(0) * 1 / Tan(stuff(1) * (PI / 180)))
                 End Select
 
-                pos(11).X -= MAXTOTALHELLO
-                pos(12).X += MAXTOTALHELLO
-                pos(13).Y += MAXTOTALHELLO
+                pos(11).X -= 300
+                pos(12).X += 300
+                pos(13).Y += 300
 
                 stuff(3) = 15
                 getQueryBMP()
@@ -612,8 +612,8 @@ Partial Public Class Form1
                     stuff(0) = 2 * randGen(0, 3) + 1
                     eastDir = 2 * randGen(0, 3) + 1 'a question asked onscreen about moving toward another direction
                 Else
-                    stuff(0) = randGen(1, 8)
-                    eastDir = randGen(1, 8)
+                    stuff(0) = randGen(DIR_N, DIR_NW)
+                    eastDir = randGen(DIR_N, DIR_NW)
                 End If
 
 
@@ -630,21 +630,21 @@ Partial Public Class Form1
                 ' Each case shifts eastDir by stuff(0) - 3 around a ring of eight, with 8 standing
                 ' for -3 and 1 for -2; for example eastDir 7 with stuff(0) 6 gives 10.
                 Select Case stuff(0)
-                    Case 1 'left arrow
+                    Case DIR_N 'left arrow
                         correctAns = eastDir - 2
-                    Case 5 'right arrow
+                    Case DIR_S 'right arrow
                         correctAns = eastDir + 2
-                    Case 3 'up arrow
+                    Case DIR_E 'up arrow
                         correctAns = eastDir
-                    Case 7 'down arrow
+                    Case DIR_W 'down arrow
                         correctAns = eastDir + 4
-                    Case 8
+                    Case DIR_NW
                         correctAns = eastDir - 3
-                    Case 2
+                    Case DIR_NE
                         correctAns = eastDir - 1
-                    Case 4
+                    Case DIR_SE
                         correctAns = eastDir + 1
-                    Case 6
+                    Case DIR_SW
                         correctAns = eastDir + 3
 
                 End Select
@@ -661,7 +661,7 @@ Partial Public Class Form1
 
                 correctString = ""
                 'stuff(0) = click, stuff(1) = simon sez , stuff(2) = decoys, stuff(3) = count on/off
-                timeLeft = GAMEINTERVAL - currentEchelon * 5
+                timeLeft = 100 - currentEchelon * 5
 
                 Select Case currentEchelon
                     Case 0, 1
@@ -809,7 +809,7 @@ Partial Public Class Form1
                                     ' to 6 at echelon 9, so invented names appear less often at
                                     ' higher levels. The difficulty check still uses rN2, the real
                                     ' entry that was drawn.
-                                    If randGen(1, GAMEINTERVAL) <= 24 - currentEchelon * 2 Then
+                                    If randGen(1, 100) <= 24 - currentEchelon * 2 Then
                                         choiceString(i) = artistF(randGen(0, MAXFAKE))
                                     End If
                                 Loop While Abs(diff(rN2) - currentEchelon) > 1 OrElse choiceString(i) = correctIdeal(1) OrElse choiceString(i) = correctIdeal(2) OrElse choiceString(i) = correctIdeal(3) OrElse String.Compare(choiceString(i), artist(rN1), True) = 0
@@ -840,7 +840,7 @@ Partial Public Class Form1
                                     choiceString(i) = song(rN2)
 
 
-                                    If randGen(1, GAMEINTERVAL) <= 24 - currentEchelon * 2 Then
+                                    If randGen(1, 100) <= 24 - currentEchelon * 2 Then
                                         choiceString(i) = songF(randGen(0, MAXFAKE))
                                     End If
                                 Loop While Abs(diff(rN2) - currentEchelon) > 1 OrElse choiceString(i) = correctIdeal(1) OrElse choiceString(i) = correctIdeal(2) OrElse choiceString(i) = correctIdeal(3) OrElse String.Compare(choiceString(i), song(rN1), True) = 0
@@ -869,7 +869,7 @@ Partial Public Class Form1
                                     End While
                                     choiceString(i) = quan(rN2)
 
-                                    If randGen(1, GAMEINTERVAL) <= 24 - currentEchelon * 2 Then
+                                    If randGen(1, 100) <= 24 - currentEchelon * 2 Then
                                         choiceString(i) = quanF(randGen(0, MAXFAKEMETRIX))
                                     End If
                                 Loop While Abs(CType(diffMet(rN2), Double) - currentEchelon) > 1 OrElse choiceString(i) = correctIdeal(1) OrElse choiceString(i) = correctIdeal(2) OrElse choiceString(i) = correctIdeal(3) OrElse String.Compare(choiceString(i), quan(rN1), True) = 0
@@ -897,7 +897,7 @@ Partial Public Class Form1
                                     End While
                                     choiceString(i) = "The number of " + meas(rN2)
 
-                                    If randGen(1, GAMEINTERVAL) <= 24 - currentEchelon * 2 Then
+                                    If randGen(1, 100) <= 24 - currentEchelon * 2 Then
                                         choiceString(i) = "The number of " + measF(randGen(0, MAXFAKEMETRIX))
                                     End If
                                 Loop While Abs(CType(diffMet(rN2), Double) - currentEchelon) > 1 OrElse choiceString(i) = correctIdeal(1) OrElse choiceString(i) = correctIdeal(2) OrElse choiceString(i) = correctIdeal(3) OrElse String.Compare(choiceString(i), "The number of " + meas(rN1), True) = 0

@@ -166,7 +166,7 @@ Partial Public Class Form1
                     Case mode.STATUSSCREEN
                     ' VB Mod keeps the sign, so (0 - 1) Mod 3 gives -1. The next check wraps that
                     ' to page 2.
-                    Case mode.TITLEINST : selectedPg = (selectedPg - 1) Mod 3 : If selectedPg < 0 Then selectedPg = 2
+                    Case mode.TITLEINST : selectedPg = (selectedPg - 1) Mod INSTPAGES : If selectedPg < 0 Then selectedPg = INSTPAGES - 1
                     Case mode.INGAME
                         If gameClicked = game.EIEIO OrElse gameClicked = game.OWNED OrElse gameClicked = game.COLD2 Then
                             ' Movement starts only while interm is 0 and the game is not won.
@@ -180,7 +180,7 @@ Partial Public Class Form1
                     Case mode.LOADGAME
                     Case mode.SHOP, mode.SHOPX, mode.XSHOP
                     Case mode.STATUSSCREEN
-                    Case mode.TITLEINST : selectedPg = (selectedPg + 1) Mod 3
+                    Case mode.TITLEINST : selectedPg = (selectedPg + 1) Mod INSTPAGES
                     Case mode.INGAME
                         If gameClicked = game.EIEIO OrElse gameClicked = game.OWNED OrElse gameClicked = game.COLD2 Then
                             If interm = 0 AndAlso Not wonGame Then GoRight = True
@@ -191,7 +191,7 @@ Partial Public Class Form1
                     Case mode.TITLE2SELECT
                     Case mode.TITLESCREEN
                         selectedOption -= 1
-                        If selectedOption < 0 Then selectedOption = 3
+                        If selectedOption < 0 Then selectedOption = NUMTITLEOPTIONS - 1
                     Case mode.SELECTSCREEN
                     Case mode.SELECTSCREEN_XITION
                     Case mode.GAMEINST
@@ -206,7 +206,7 @@ Partial Public Class Form1
                     Case mode.TITLE2SELECT
                     Case mode.TITLESCREEN
                         ' The title menu has four options, 0 to 3, and wraps in both directions.
-                        selectedOption = (selectedOption + 1) Mod 4
+                        selectedOption = (selectedOption + 1) Mod NUMTITLEOPTIONS
                     Case mode.SELECTSCREEN
                     Case mode.SELECTSCREEN_XITION
                     Case mode.GAMEINST

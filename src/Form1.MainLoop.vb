@@ -99,7 +99,7 @@ Partial Public Class Form1
                 Case 11 To 25
                     ' "62" rises 12 px per tick from y=168 at progress 11 to y=0 at 25, drops back
                     ' to y=72 by 30, rises to y=0 by 35, then settles at y=34.
-                    GFX.DrawString("62", New Font("Microsoft Sans Serif", 64, FontStyle.Bold), colorCycle(cycleNum), 450, MAXTOTALHELLO - progress * 12)
+                    GFX.DrawString("62", New Font("Microsoft Sans Serif", 64, FontStyle.Bold), colorCycle(cycleNum), 450, 300 - progress * 12)
                 Case 26 To 30
                     GFX.DrawString("62", New Font("Microsoft Sans Serif", 64, FontStyle.Bold), colorCycle(cycleNum), 450, 24 + (progress - 26) * 12)
                 Case 31 To 35

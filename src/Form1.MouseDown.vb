@@ -49,9 +49,9 @@ Partial Public Class Form1
                 If pos(0).IntersectsWith(New Rectangle(e.X, e.Y, 1, 1)) Then
                     back2title()
                 End If
-                ' Slot 0 at pos(GAMEINTERVAL) can only be picked for a new game and never asks for
+                ' Slot 0 at pos(100) can only be picked for a new game and never asks for
                 ' confirmation.
-                If pos(GAMEINTERVAL).IntersectsWith(New Rectangle(e.X, e.Y, 1, 1)) AndAlso (selectedOption = 0) Then
+                If pos(100).IntersectsWith(New Rectangle(e.X, e.Y, 1, 1)) AndAlso (selectedOption = 0) Then
                     selectedSlot = 0
                     LoadGame()
                 End If
@@ -255,7 +255,7 @@ Partial Public Class Form1
                 Select Case shopMode
                     Case sm.SM_BUYLETTERS
                         For i As Integer = 0 To 35
-                            If New Rectangle(clickx, clicky, 1, 1).IntersectsWith(pos(GAMEINTERVAL + i)) Then
+                            If New Rectangle(clickx, clicky, 1, 1).IntersectsWith(pos(100 + i)) Then
                                 ' A letter already owned (letter(i) not 0) ignores the click
                                 ' without a message.
                                 If (money >= cost(i)) AndAlso (letter(i) = 0) Then
@@ -357,14 +357,14 @@ Partial Public Class Form1
                         End If
                     Case sm.SM_WISH2BUYSKILL
                         ' Buying goes ahead only while the active skill is below its cap,
-                        ' GAMEINTERVAL. At the cap the press only reports that the skill is maxed.
-                        If New Rectangle(clickx, clicky, 1, 1).IntersectsWith(pos(7)) AndAlso ((activeSkill <> 1) OrElse (numer <> GAMEINTERVAL)) AndAlso ((activeSkill <> 2) OrElse (aspir <> GAMEINTERVAL)) AndAlso ((activeSkill <> 3) OrElse (vox <> GAMEINTERVAL)) Then
+                        ' 100. At the cap the press only reports that the skill is maxed.
+                        If New Rectangle(clickx, clicky, 1, 1).IntersectsWith(pos(7)) AndAlso ((activeSkill <> 1) OrElse (numer <> 100)) AndAlso ((activeSkill <> 2) OrElse (aspir <> 100)) AndAlso ((activeSkill <> 3) OrElse (vox <> 100)) Then
                             Select Case activeSkill
                                 Case 1
                                     Select Case yourAns
                                         ' Gains per size are 1, 4, 7, 15 and 24 here, 1, 3, 8, 15
                                         ' and 28 for aspir, and 1, 3, 6, 11 and 18 for vox. Each
-                                        ' result is clipped to GAMEINTERVAL while the full price
+                                        ' result is clipped to 100 while the full price
                                         ' is still charged.
                                         Case 0 : numer += 1
                                         Case 1 : numer += 4
@@ -372,7 +372,7 @@ Partial Public Class Form1
                                         Case 3 : numer += 15
                                         Case 4 : numer += 24
                                     End Select
-                                    If (numer > GAMEINTERVAL) Then numer = GAMEINTERVAL
+                                    If (numer > 100) Then numer = 100
                                     cool -= cost(yourAns + 41)
                                 Case 2
                                     Select Case yourAns
@@ -382,7 +382,7 @@ Partial Public Class Form1
                                         Case 3 : aspir += 15
                                         Case 4 : aspir += 28
                                     End Select
-                                    If (aspir > GAMEINTERVAL) Then aspir = GAMEINTERVAL
+                                    If (aspir > 100) Then aspir = 100
                                     cool -= cost(yourAns + 51)
                                 Case 3
                                     Select Case yourAns
@@ -392,7 +392,7 @@ Partial Public Class Form1
                                         Case 3 : vox += 11
                                         Case 4 : vox += 18
                                     End Select
-                                    If (vox > GAMEINTERVAL) Then vox = GAMEINTERVAL
+                                    If (vox > 100) Then vox = 100
                                     cool -= cost(yourAns + 61)
                             End Select
                             playSFX("skill.wav")
@@ -401,7 +401,7 @@ Partial Public Class Form1
                             shopMode = sm.SM_BUYSKILLS
                             correctString = "Time to train skills.  Select a skill under the 'Set Active' column above, then select an upgrade size."
                         ElseIf New Rectangle(clickx, clicky, 1, 1).IntersectsWith(pos(7)) Then
-                            If ((activeSkill = 1) AndAlso (numer = GAMEINTERVAL)) OrElse ((activeSkill = 2) AndAlso (aspir = GAMEINTERVAL)) OrElse ((activeSkill = 3) AndAlso (vox = GAMEINTERVAL)) Then
+                            If ((activeSkill = 1) AndAlso (numer = 100)) OrElse ((activeSkill = 2) AndAlso (aspir = 100)) OrElse ((activeSkill = 3) AndAlso (vox = 100)) Then
                                 playSFX("buzz.wav")
                                 errText("That skill is maxed!", pos(4))
                             End If
@@ -530,17 +530,17 @@ Partial Public Class Form1
                         If Not wonGame Then
                             Dim dist As Integer = Math.Abs(clickx - pos(0).X)
                             ' Pressing left of pos(0).X gains and pressing on or right of it
-                            ' loses. The amount is GAMEINTERVAL minus the distance, but at least
-                            ' 1, so any press GAMEINTERVAL or more pixels away moves the score by
+                            ' loses. The amount is 100 minus the distance, but at least
+                            ' 1, so any press 99 or more pixels away moves the score by
                             ' exactly 1.
                             If clickx < pos(0).X Then
                                 playSFX("saved.wav")
-                                yourAns += Math.Max(GAMEINTERVAL - dist, 1)
-                                ytxt("Nice! +" & Math.Max((GAMEINTERVAL - dist), 1) & " pts", New Rectangle(clickx - GAMEINTERVAL, clicky + 16, 200, 120))
+                                yourAns += Math.Max(100 - dist, 1)
+                                ytxt("Nice! +" & Math.Max((100 - dist), 1) & " pts", New Rectangle(clickx - 100, clicky + 16, 200, 120))
                             Else
                                 playSFX("buzz.wav")
-                                yourAns -= Math.Max(GAMEINTERVAL - dist, 1)
-                                errText("Bzzt! -" & Math.Max((GAMEINTERVAL - dist), 1) & " pts", New Rectangle(clickx - GAMEINTERVAL, clicky - 50, 200, 120))
+                                yourAns -= Math.Max(100 - dist, 1)
+                                errText("Bzzt! -" & Math.Max((100 - dist), 1) & " pts", New Rectangle(clickx - 100, clicky - 50, 200, 120))
                             End If
                         End If
 
@@ -600,7 +600,7 @@ Partial Public Class Form1
                         Dim collided As Boolean = False
                         If (interm = 0) AndAlso (Not wonGame) Then
                             ' pos(1) to pos(numCorrect) are placed pieces, and the stuff(1)
-                            ' obstacles start at pos(GAMEINTERVAL + 1).
+                            ' obstacles start at pos(101).
                             For i As Integer = 1 To numCorrect
                                 If pos(i).IntersectsWith(pos(0)) Then
                                     ' Intersect shrinks pos(0) to the overlap with the piece it
@@ -615,8 +615,8 @@ Partial Public Class Form1
                             Next
                             If (stuff(1) > 0) Then
                                 For i As Integer = 1 To stuff(1)
-                                    If pos(i + GAMEINTERVAL).IntersectsWith(pos(0)) Then
-                                        pos(0).Intersect(pos(i + GAMEINTERVAL))
+                                    If pos(i + 100).IntersectsWith(pos(0)) Then
+                                        pos(0).Intersect(pos(i + 100))
                                         playSFX("wrong.mp3", 3)
                                         collided = True
                                         interm += 1
@@ -689,7 +689,7 @@ Partial Public Class Form1
                         If (interm = 0) AndAlso (Not wonGame) Then
                             mDown = True
                             playSFX("electro.mp3")
-                            scoreRect.X = pos(0).Left - GAMEINTERVAL
+                            scoreRect.X = pos(0).Left - 100
                             ' The score text goes below pos(0) for presses above y 450 and 150
                             ' pixels above its top otherwise. IIf evaluates both branches and
                             ' returns Object, which is converted on assignment.
@@ -698,7 +698,7 @@ Partial Public Class Form1
                                 ' A press over an occupied space cancels the mDown just set.
                                 If pos(0).IntersectsWith(pos(i)) AndAlso (posExists(i)) Then
                                     playSFX("buzz.wav")
-                                    errText("That space is occupied!", New Rectangle(pos(0).X - GAMEINTERVAL, pos(0).Y, MAXTOTALHELLO, GAMEINTERVAL))
+                                    errText("That space is occupied!", New Rectangle(pos(0).X - 100, pos(0).Y, 300, 100))
                                     mDown = False
                                     Exit For
                                 End If
@@ -745,10 +745,9 @@ Partial Public Class Form1
                         If (interm = 0) AndAlso (Not wonGame) AndAlso (e.Button = MouseButtons.Right) AndAlso (progress >= 10) Then piss = True
                     Case game.THEMINEZ
                         If (wonGame = False) AndAlso (interm = 0) Then
-                            For i As Integer = 0 To MAXGAMES
+                            For i As Integer = 0 To 63
                                 ' posVelY(i) = 0 marks an unopened tile, and opening sets it to 1
-                                ' so each tile is scored once. MAXGAMES serves as the last tile
-                                ' index here.
+                                ' so each tile is scored once.
                                 If pos(i).IntersectsWith(New Rectangle(clickx, clicky, 1, 1)) AndAlso (posVelY(i) = 0) Then
                                     If (posID(i) = 0) Then 'You clicked on a smiley face
                                         playSFX("saved.wav")
@@ -779,7 +778,7 @@ Partial Public Class Form1
                                     If numberWasCalled(posID(i)) Then
                                         correctAns += posID(i)
                                         playSFX("saved.wav")
-                                        ytxt("Nice! +" & posID(i) & " happiness", New Rectangle(clickx - GAMEINTERVAL, clicky + 16, 200, 120))
+                                        ytxt("Nice! +" & posID(i) & " happiness", New Rectangle(clickx - 100, clicky + 16, 200, 120))
                                         If correctAns >= required Then
                                             exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 50)
                                         End If
@@ -788,7 +787,7 @@ Partial Public Class Form1
                                         ' least 1, e.g. 25 at echelon 3 gives 3.57, so 3.
                                         correctAns -= Math.Max(1, Int(posID(i) / (10 - currentEchelon)))
                                         playSFX("buzz.wav")
-                                        errText("That's not a magic number. -" & Math.Max(1, Int(posID(i) / (10 - currentEchelon))) & " happiness", New Rectangle(clickx - GAMEINTERVAL, clicky + 16, 200, 120))
+                                        errText("That's not a magic number. -" & Math.Max(1, Int(posID(i) / (10 - currentEchelon))) & " happiness", New Rectangle(clickx - 100, clicky + 16, 200, 120))
                                     End If
                                     posExists(i) = False
                                     If wonGame Then Exit For
@@ -847,7 +846,7 @@ Partial Public Class Form1
                                         playSFX("saved.wav")
                                         pos(50).Inflate(e.Clicks * 3, e.Clicks * 3)
                                         stuff(2) = 2
-                                        scoreRect.X = pos(0).Left - GAMEINTERVAL
+                                        scoreRect.X = pos(0).Left - 100
                                         scoreRect.Y = IIf(clicky < 450, pos(0).Bottom, pos(0).Top - 150)
                                         If e.Clicks > 1 Then
                                             ytxt(e.Clicks & " combo!", scoreRect)
@@ -888,7 +887,7 @@ Partial Public Class Form1
                                     If pos(i).IntersectsWith(New Rectangle(clickx, clicky, 1, 1)) AndAlso (posExists(i)) AndAlso (Not wonGame) Then
                                         If (i = correctAns) Then
                                             playSFX("saved.wav")
-                                            ytxt("Nice!", New Rectangle(clickx - GAMEINTERVAL, clicky + 16, 200, 120))
+                                            ytxt("Nice!", New Rectangle(clickx - 100, clicky + 16, 200, 120))
                                             numCorrect += 1
                                             posExists(i) = False
                                             stuff(0) = 0
@@ -899,7 +898,7 @@ Partial Public Class Form1
                                             End If
                                         Else
                                             playSFX("buzz.wav")
-                                            errText("Sorry, that's not a match!", New Rectangle(clickx - GAMEINTERVAL, clicky + 16, 200, 120))
+                                            errText("Sorry, that's not a match!", New Rectangle(clickx - 100, clicky + 16, 200, 120))
                                             timeLeft -= 10
                                             posExists(yourAns) = True
                                             stuff(0) = 0
@@ -910,7 +909,7 @@ Partial Public Class Form1
                             End If
                         End If
                     Case game.Q3
-                        For i As Integer = 1 To 8
+                        For i As Integer = DIR_N To DIR_NW
                             ' Choices are pos(1) to pos(8), answered only while stuff(0) = 0. A
                             ' hit either scores and raises interm or loses at once.
                             If pos(i).IntersectsWith(New Rectangle(clickx, clicky, 1, 1)) AndAlso (Not wonGame) AndAlso (interm = 0) AndAlso (stuff(0) = 0) Then
@@ -992,7 +991,7 @@ Partial Public Class Form1
                     Case game.EIEIO, game.COLD2, game.SLIME
                         If (Not wonGame) Then
                             playSFX("buzz.wav")
-                            errText("Use the arrow keys for this game.", New Rectangle(clickx - GAMEINTERVAL, clicky + 16, 200, 120))
+                            errText("Use the arrow keys for this game.", New Rectangle(clickx - 100, clicky + 16, 200, 120))
                         End If
                     Case game.SIMONSEZ
                         ' Windows Forms raises MouseDown twice for a double click, first with
@@ -1096,30 +1095,30 @@ Partial Public Class Form1
                         ' Input is taken while stuff(3) > 0.
                         If (stuff(3) > 0) AndAlso (interm = 0) AndAlso (Not wonGame) Then
                             If (pos(0).IntersectsWith(New Rectangle(clickx, clicky, 1, 1))) Then
-                                yourAns = 1
+                                yourAns = RPS_ROCK
                             ElseIf (pos(1).IntersectsWith(New Rectangle(clickx, clicky, 1, 1))) Then
-                                yourAns = 2
+                                yourAns = RPS_PAPER
                             ElseIf (pos(2).IntersectsWith(New Rectangle(clickx, clicky, 1, 1))) Then
-                                yourAns = 3
+                                yourAns = RPS_SCIS
                             End If
                         End If
                     Case game.RPS7
                         ' Same as RPS, plus four more choices at pos(20) to pos(23) giving 4 to 7.
                         If (stuff(3) > 0) AndAlso (interm = 0) AndAlso (Not wonGame) Then
                             If (pos(0).IntersectsWith(New Rectangle(clickx, clicky, 1, 1))) Then
-                                yourAns = 1
+                                yourAns = RPS_ROCK
                             ElseIf (pos(1).IntersectsWith(New Rectangle(clickx, clicky, 1, 1))) Then
-                                yourAns = 2
+                                yourAns = RPS_PAPER
                             ElseIf (pos(2).IntersectsWith(New Rectangle(clickx, clicky, 1, 1))) Then
-                                yourAns = 3
+                                yourAns = RPS_SCIS
                             ElseIf (pos(20).IntersectsWith(New Rectangle(clickx, clicky, 1, 1))) Then
-                                yourAns = 4
+                                yourAns = RPS_FIRE
                             ElseIf (pos(21).IntersectsWith(New Rectangle(clickx, clicky, 1, 1))) Then
-                                yourAns = 5
+                                yourAns = RPS_H2O
                             ElseIf (pos(22).IntersectsWith(New Rectangle(clickx, clicky, 1, 1))) Then
-                                yourAns = 6
+                                yourAns = RPS_AIR
                             ElseIf (pos(23).IntersectsWith(New Rectangle(clickx, clicky, 1, 1))) Then
-                                yourAns = 7
+                                yourAns = RPS_SPO
                             End If
                         End If
                     Case game.SWATMAN
@@ -1127,7 +1126,7 @@ Partial Public Class Form1
                             ' stuff(3) counts the items hit by this swat and stuff(4) sums their
                             ' points. correctString becomes the score text.
                             stuff(3) = 0
-                            scoreRect.X = pos(0).Left - GAMEINTERVAL
+                            scoreRect.X = pos(0).Left - 100
                             scoreRect.Y = IIf(clicky < 450, pos(0).Bottom, pos(0).Top - 150)
                             stuff(4) = 0
                             stuff(5) = 10
@@ -1150,7 +1149,7 @@ Partial Public Class Form1
                                 correctString = correctString & "+" & stuff(4) & " points"
                             Else
                                 playSFX("buzz.wav")
-                                errText("You didn't swat anything!", New Rectangle(pos(0).X - GAMEINTERVAL, pos(0).Y, MAXTOTALHELLO, GAMEINTERVAL))
+                                errText("You didn't swat anything!", New Rectangle(pos(0).X - 100, pos(0).Y, 300, 100))
                             End If
                             stuff(0) = 20
                             yourAns += stuff(4)
@@ -1327,14 +1326,14 @@ Partial Public Class Form1
                 ' Pages run 0 to 2, so page 2 wraps to 0.
                 If (New Rectangle(363, 533, 71, 41).IntersectsWith(New Rectangle(clickx, clicky, 1, 1))) Then
                     selectedPg += 1
-                    selectedPg = selectedPg Mod 3
+                    selectedPg = selectedPg Mod INSTPAGES
                 End If
                 ' VB Mod keeps the sign of the dividend, so page 0 minus one gives -1 Mod 3 = -1,
                 ' and the next line turns that into page 2.
                 If (New Rectangle(286, 533, 71, 41).IntersectsWith(New Rectangle(clickx, clicky, 1, 1))) Then
                     selectedPg -= 1
-                    selectedPg = selectedPg Mod 3
-                    If (selectedPg < 0) Then selectedPg = 2
+                    selectedPg = selectedPg Mod INSTPAGES
+                    If (selectedPg < 0) Then selectedPg = INSTPAGES - 1
                 End If
         End Select
     End Sub

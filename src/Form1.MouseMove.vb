@@ -63,11 +63,11 @@ Partial Public Class Form1
                                         ' scores 3. Anything under 50, including negative values,
                                         ' scores nothing and plays no sound.
                                         Select Case stuff(3) - stuff(4)
-                                            Case 50 To GAMEINTERVAL
+                                            Case 50 To 100
                                                 stuff(0) = stuff(0) + 1
                                                 playSFX("blox1.wav")
                                                 getQuery()
-                                            Case 101 To MAXTOTALHELLO
+                                            Case 101 To 300
                                                 stuff(0) = stuff(0) + 2
                                                 playSFX("tap.wav")
                                                 getQuery()
@@ -78,11 +78,11 @@ Partial Public Class Form1
                                         End Select
                                     Else
                                         Select Case stuff(4) - stuff(3)
-                                            Case 50 To GAMEINTERVAL
+                                            Case 50 To 100
                                                 stuff(0) = stuff(0) + 1
                                                 playSFX("blox1.wav")
                                                 getQuery()
-                                            Case 101 To MAXTOTALHELLO
+                                            Case 101 To 300
                                                 stuff(0) = stuff(0) + 2
                                                 playSFX("tap.wav")
                                                 getQuery()
@@ -166,7 +166,7 @@ Partial Public Class Form1
                 Select Case shopMode
                     Case sm.SM_BUYLETTERS
                         ' pos and stuff need at least 136 entries for this range.
-                        For f As Integer = GAMEINTERVAL To 135
+                        For f As Integer = 100 To 135
                             If pos(f).IntersectsWith(mmm2) Then
                                 stuff(f) = 1
                             Else
@@ -206,10 +206,10 @@ Partial Public Class Form1
                     End If
                 Next b
                 ' The button is never highlighted while selectedOption is 1.
-                If pos(GAMEINTERVAL).IntersectsWith(mmm2) AndAlso selectedOption <> 1 Then
-                    stuff(GAMEINTERVAL) = 1
+                If pos(100).IntersectsWith(mmm2) AndAlso selectedOption <> 1 Then
+                    stuff(100) = 1
                 Else
-                    stuff(GAMEINTERVAL) = 0
+                    stuff(100) = 0
                 End If
             Case mode.SELECTSCREEN
                 ' The bound is inclusive, so 64 tiles are tested and selRect needs at least 64
@@ -255,7 +255,7 @@ Partial Public Class Form1
                     stuff(1) = 0
                 End If
             Case mode.TITLESCREEN
-                For i5 As Integer = 0 To 3
+                For i5 As Integer = 0 To NUMTITLEOPTIONS - 1
                     ' Moving off every entry keeps the last selection. If entries overlap, the
                     ' highest index wins.
                     If menuLoc(i5).IntersectsWith(mmm2) Then

@@ -181,8 +181,8 @@ Partial Public Class Form1
     End Sub
     Private Sub drawHUD()
         Dim myPen As New Pen(White, 3)
-        ' The HUD band is GAMEINTERVAL pixels high and starts at y 468.
-        draw3DRect(myPen, DarkBlue, DodgerBlue, New Rectangle(0, 468, 794, GAMEINTERVAL), 10)
+        ' The HUD band is 100 pixels high and starts at y 468.
+        draw3DRect(myPen, DarkBlue, DodgerBlue, New Rectangle(0, 468, 794, 100), 10)
         ' initHUD must have built HUDBmp(2) before this runs.
         GFX.DrawImageUnscaled(HUDBmp(2), 0, 468)
         myPen.Dispose()

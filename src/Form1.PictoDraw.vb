@@ -333,10 +333,7 @@ Partial Public Class Form1
             Case 62
                 'BUSINES
                 GFX.DrawString("BUSINES", New Font("Verdana", 48), Brushes.Black, New RectangleF(pos(0).X, pos(0).Y, pos(0).Width, pos(0).Height), centered)
-            ' MAXGAMES is compared like any literal label. This branch runs only when stuff(0)
-            ' equals MAXGAMES and no earlier Case already matched that value. Changing the
-            ' constant moves this puzzle to another number.
-            Case MAXGAMES
+            Case 63
                 'ROADS
                 GFX.DrawString("ROADS", New Font("Verdana", 48), Brushes.Black, New RectangleF(pos(0).X, pos(0).Y, pos(0).Width, pos(0).Height), centered)
                 GFX.DrawString("ROADS", New Font("Verdana", 48), Brushes.Black, New RectangleF(376, 88, 48, 352), centered)
@@ -1178,10 +1175,7 @@ Partial Public Class Form1
                 'GLANCE'
             Case 245
                 For i As Integer = 0 To 3
-                    ' Column spacing comes from GAMEINTERVAL, so changing that constant moves
-                    ' these four columns too. Column i starts at x = 216 + GAMEINTERVAL * i, and
-                    ' each box is 56 wide and 280 tall.
-                    GFX.DrawString("SBARG", New Font("Times New Roman", 36), Brushes.Blue, New RectangleF(216 + GAMEINTERVAL * i, 144, 56, 280), centered)
+                    GFX.DrawString("SBARG", New Font("Times New Roman", 36), Brushes.Blue, New RectangleF(216 + 100 * i, 144, 56, 280), centered)
                 Next
                 'NO WAY'
             Case 246

@@ -17,8 +17,7 @@ Partial Public Class Form1
 		' Any running track stops here. Only MZ2K5 starts a new one below.
 		stopMusic()
         pressSpace2Play = False
-        ' X is 300, the value of MAXTOTALHELLO.
-        pressRect = New Rectangle(MAXTOTALHELLO, 488, 192, 64)
+        pressRect = New Rectangle(300, 488, 192, 64)
 
 		Select Case gameClicked
 
@@ -28,7 +27,7 @@ Partial Public Class Form1
 				someColor1 = Color.FromArgb(r.Next(4) * 32, r.Next(255), r.Next(255), r.Next(255))
 
 			Case game.SPACE3
-				pos(0) = New Rectangle(4 * 26, 3 * 32, 240, 208)
+				pos(0) = New Rectangle(104, 96, 240, 208)
 				pos(1) = New Rectangle(320, 120, 240, 208)
 				pos(2) = New Rectangle(208, 264, 240, 208)
 				For i As Integer = 0 To 2
@@ -36,7 +35,7 @@ Partial Public Class Form1
 				Next
 
 			Case game.CHOPTREE
-				pos(0) = New Rectangle(8 * 32, 0 * 16, 9 * 32, 88)
+				pos(0) = New Rectangle(8 * 32, 0, 9 * 32, 88)
 				pos(1) = New Rectangle(8 * 32, 15 * 32, 9 * 32, 88)
 
             Case game.DISHOUT
@@ -79,9 +78,9 @@ Partial Public Class Form1
 
             Case game.SLOTS
                 For i As Integer = 0 To 4
-                    ' GAMEINTERVAL is used as the column pitch: x = 176, 276, 376, 476, 576. Each
-                    ' slot is 80 wide, leaving a 20-pixel gap.
-                    pos(i) = New Rectangle(176 + i * GAMEINTERVAL, 234, 80, 104)
+                    ' The columns start at x = 176, 276, 376, 476, 576. Each slot is 80 wide, leaving a
+                    ' 20-pixel gap.
+                    pos(i) = New Rectangle(176 + i * 100, 234, 80, 104)
                 Next
                 correctString = "slots"
                 someColor1 = Color.FromArgb(r.Next(4) * 32, r.Next(255), r.Next(255), r.Next(255))
@@ -104,13 +103,12 @@ Partial Public Class Form1
 
             Case game.BROKENVISAGE
                 someColor1 = Color.FromArgb(r.Next(4) * 32, r.Next(255), r.Next(255), r.Next(255))
-                pos(0) = New Rectangle(220 - 44, 176, 4 * 16 * 6 + 48, 72)
-                pos(1) = New Rectangle(220 - 44, 176 + 96, 4 * 16 * 6 + 48, 72)
+                pos(0) = New Rectangle(176, 176, 432, 72)
+                pos(1) = New Rectangle(176, 272, 432, 72)
 
             Case game.SCISSORS61
                 For i As Integer = 0 To 4
-                    ' The width range runs from 40 to GAMEINTERVAL, which is 100.
-                    pos(i) = New Rectangle(randGen(0, 700), randGen(0, 400), randGen(40, GAMEINTERVAL), randGen(40, 200))
+                    pos(i) = New Rectangle(randGen(0, 700), randGen(0, 400), randGen(40, 100), randGen(40, 200))
                 Next
 
             Case game.MEMORYZONE
@@ -124,7 +122,7 @@ Partial Public Class Form1
                 pos(0) = New Rectangle(176, 208, 368, 96)
                 ' X is -324 and the width is 416, so the right edge is at 92 and most of the
                 ' rectangle starts left of the screen.
-                pos(1) = New Rectangle(-124 - 200, 200 + 6, 416, 120)
+                pos(1) = New Rectangle(-324, 206, 416, 120)
 
             Case game.THEPEN15CLUB
                 someColor1 = Color.FromArgb(r.Next(4) * 32, r.Next(255), r.Next(255), r.Next(255))
@@ -136,11 +134,10 @@ Partial Public Class Form1
                 pos(5) = New Rectangle(168 * 2, 344, 58 * 2, 33)
             Case game.ZWORDS
                 ' X is -100 with width 224, so part of it starts left of the screen.
-                pos(0) = New Rectangle(-3 * 32 - 4, 162, 7 * 32, 248)
+                pos(0) = New Rectangle(-100, 162, 7 * 32, 248)
                 pos(1) = New Rectangle(22 * 32 - 4, 240, 336, 96)
             Case game.MI1
-                ' 2.5 * 32 is a Double, 80.0; Option Strict Off converts it to Integer 80.
-                pos(0) = New Rectangle(2.5 * 32, 13 * 8, 79 * 8, 44 * 8)
+                pos(0) = New Rectangle(80, 13 * 8, 79 * 8, 44 * 8)
 
             Case game.VECTOR
 				pos(0) = New Rectangle(200, 500, 392, 112)
@@ -237,9 +234,9 @@ Partial Public Class Form1
                 pos(0) = New Rectangle(8, 154, 240, 120)
                 pos(1) = New Rectangle(480, 298, 304, 120)
 
-                pos(2) = New Rectangle(186 * 2, 114 * 2 - 1, 24 * 2, 24 * 2)
-                pos(3) = New Rectangle(171 * 2, 148 * 2 + 1, 24 * 2, 24 * 2)
-                pos(4) = New Rectangle(201 * 2, 148 * 2 + 1, 24 * 2, 24 * 2)
+                pos(2) = New Rectangle(372, 227, 48, 48)
+                pos(3) = New Rectangle(342, 297, 48, 48)
+                pos(4) = New Rectangle(402, 297, 48, 48)
 
                 'random dice number
                 stuff(0) = randGen(1, 6)
@@ -269,7 +266,7 @@ Partial Public Class Form1
                 yourString = "1 letter"
 
             Case game.SIMONSEZ
-                pos(0) = New Rectangle(380, MAXPICTO, 4 * 8, 4 * 8)
+                pos(0) = New Rectangle(380, 270, 4 * 8, 4 * 8)
 
             Case game.RPS
                 pos(0) = New Rectangle(15 * 8, 7 * 8, 16 * 8, 16 * 8)
@@ -312,8 +309,8 @@ Partial Public Class Form1
                 pos(2) = New Rectangle(29 * 8 + 4, 48 * 8, 20 * 16, 16 * 2)
                 pos(3) = New Rectangle(1 * 8, 27 * 8, 108, 108)
                 pos(4) = New Rectangle(54 * 8, 16 * 8, 5 * 8, 5 * 8)
-                pos(5) = New Rectangle(7 * 32, 13 * 32, 32 * 4, 32 * 4)
-                pos(6) = New Rectangle(55 * 8, 13 * 32, 32 * 4, 32 * 4)
+                pos(5) = New Rectangle(7 * 32, 13 * 32, 128, 128)
+                pos(6) = New Rectangle(55 * 8, 13 * 32, 128, 128)
 
 
                 stuff(0) = 0
@@ -344,8 +341,8 @@ Partial Public Class Form1
         ' The label box is always 64x64 from the top-left of pos(0), whatever size pos(0) has.
         GFX.DrawString(shortName(gameClicked), selectScrFont, Brushes.Black, New RectangleF(pos(0).X, pos(0).Y, 64, 64), centered)
 
-        draw3DRect(penX, Color.FromArgb(138, 114, 106), Color.FromArgb(74, 52, 40), New Rectangle(212, 0 + 8 * 8, 47 * 8, 48 * 8), 10)
-        GFX.DrawString(gameName(gameClicked), instFont, Brushes.Silver, New RectangleF(212, 0 + 8 * 8, 47 * 8, 4.5 * 8), centered)
+        draw3DRect(penX, Color.FromArgb(138, 114, 106), Color.FromArgb(74, 52, 40), New Rectangle(212, 64, 47 * 8, 48 * 8), 10)
+        GFX.DrawString(gameName(gameClicked), instFont, Brushes.Silver, New RectangleF(212, 64, 47 * 8, 36), centered)
 
         draw3DRect(penX, Color.FromArgb(250, 247, 139), Color.FromArgb(189, 192, 2), New Rectangle(262, 100, 276, 180), 10)
         draw3DRect(penX, Color.FromArgb(250, 247, 139), Color.FromArgb(189, 192, 2), New Rectangle(262, 290, 276, 70), 10)
@@ -367,9 +364,8 @@ Partial Public Class Form1
         GFX.DrawImage(miscBmp, New Rectangle(36 * 8, 410, 84, 32), 600, 0, 83, 32, GraphicsUnit.Pixel)
         GFX.DrawImage(miscBmp, New Rectangle(54 * 8 - 4, 410, 84, 32), 684, 0, 83, 32, GraphicsUnit.Pixel)
         ' The tint shows only on frames where progress is a multiple of 4, which makes it flash.
-        ' Alpha is 100, the value of GAMEINTERVAL.
-        If progress Mod 4 = 0 Then GFX.FillRectangle(New SolidBrush(Color.FromArgb(GAMEINTERVAL, 200, 0, 0)), New Rectangle(36 * 8, 410, 84, 32))
-        If progress Mod 4 = 0 Then GFX.FillRectangle(New SolidBrush(Color.FromArgb(GAMEINTERVAL, 0, 200, 0)), New Rectangle(54 * 8 - 4, 410, 84, 32))
+        If progress Mod 4 = 0 Then GFX.FillRectangle(New SolidBrush(Color.FromArgb(100, 200, 0, 0)), New Rectangle(36 * 8, 410, 84, 32))
+        If progress Mod 4 = 0 Then GFX.FillRectangle(New SolidBrush(Color.FromArgb(100, 0, 200, 0)), New Rectangle(54 * 8 - 4, 410, 84, 32))
 
 
         ' The replay panel and slider readout are shown only after at least one echelon is beaten.
@@ -381,7 +377,7 @@ Partial Public Class Form1
 
             ' Option Strict Off turns the slider value into text. It is drawn blue when it is
             ' below the beaten level.
-            GFX.DrawString(slider.Value, New Font("Verdana", 24, FontStyle.Regular), IIf(slider.Value < beat(gameClicked), Brushes.Blue, Brushes.Black), 8 * 77, 45 * 8)
+            GFX.DrawString(slider.Value, New Font("Verdana", 24, FontStyle.Regular), IIf(slider.Value < beat(gameClicked), Brushes.Blue, Brushes.Black), 616, 45 * 8)
         End If
 
         If play4fun Then GFX.DrawString("4 fun", New Font("Verdana", 18, FontStyle.Regular), brushCycle(cycleNum), 64 * 8, 410)

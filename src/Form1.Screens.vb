@@ -253,14 +253,14 @@ Partial Public Class Form1
         ' opaque pixel with alpha 255 ends up at about 102.
         cm.Matrix00 = 1 : cm.Matrix11 = 1 : cm.Matrix22 = 1 : cm.Matrix33 = 0.4
         ia.SetColorMatrix(cm)
-        parallax.DrawImage(objBmp, New Rectangle(332, 136, 128, 128), 576, 192, MAXGAMES, MAXGAMES, GraphicsUnit.Pixel, ia)
-        parallax.DrawImage(objBmp, New Rectangle(200, 264, 128, 128), 64, 960, MAXGAMES, MAXGAMES, GraphicsUnit.Pixel, ia)
-        parallax.DrawImage(objBmp, New Rectangle(464, 264, 128, 128), 0, 960, MAXGAMES, MAXGAMES, GraphicsUnit.Pixel, ia)
-        parallax.DrawImage(objBmp, New Rectangle(332, 392, 128, 128), 128, 960, MAXGAMES, MAXGAMES, GraphicsUnit.Pixel, ia)
-        parallax.DrawImage(objBmp, New Rectangle(64, 136, 128, 128), 576, 896, MAXGAMES, MAXGAMES, GraphicsUnit.Pixel, ia)
-        parallax.DrawImage(objBmp, New Rectangle(592, 136, 128, 128), 192, 960, MAXGAMES, MAXGAMES, GraphicsUnit.Pixel, ia)
-        parallax.DrawImage(objBmp, New Rectangle(64, 392, 128, 128), 0, 256, MAXGAMES, MAXGAMES, GraphicsUnit.Pixel, ia)
-        parallax.DrawImage(objBmp, New Rectangle(592, 392, 128, 128), 64, 256, MAXGAMES, MAXGAMES, GraphicsUnit.Pixel, ia)
+        parallax.DrawImage(objBmp, New Rectangle(332, 136, 128, 128), 576, 192, 63, 63, GraphicsUnit.Pixel, ia)
+        parallax.DrawImage(objBmp, New Rectangle(200, 264, 128, 128), 64, 960, 63, 63, GraphicsUnit.Pixel, ia)
+        parallax.DrawImage(objBmp, New Rectangle(464, 264, 128, 128), 0, 960, 63, 63, GraphicsUnit.Pixel, ia)
+        parallax.DrawImage(objBmp, New Rectangle(332, 392, 128, 128), 128, 960, 63, 63, GraphicsUnit.Pixel, ia)
+        parallax.DrawImage(objBmp, New Rectangle(64, 136, 128, 128), 576, 896, 63, 63, GraphicsUnit.Pixel, ia)
+        parallax.DrawImage(objBmp, New Rectangle(592, 136, 128, 128), 192, 960, 63, 63, GraphicsUnit.Pixel, ia)
+        parallax.DrawImage(objBmp, New Rectangle(64, 392, 128, 128), 0, 256, 63, 63, GraphicsUnit.Pixel, ia)
+        parallax.DrawImage(objBmp, New Rectangle(592, 392, 128, 128), 64, 256, 63, 63, GraphicsUnit.Pixel, ia)
         ESCrect(0) = New Rectangle(104, 16, 584, 120)
         pos(0) = New Rectangle(8, 168, 776, 32)
         pos(1) = New Rectangle(8, 216, 776, 80)
@@ -285,7 +285,7 @@ Partial Public Class Form1
         ' A negative totalCool matches no case and leaves stuff(8) unchanged. stuff(7), stuff(8)
         ' and stuff(9) index RANKSTR_MONEY, RANKSTR_COOL and RANKSTR_RATE in drawEnding.
         Select Case totalCool
-            Case 0 To MAXTOTALHELLO
+            Case 0 To 300
                 stuff(8) = 0
             Case 301 To 600
                 stuff(8) = 1
@@ -326,7 +326,7 @@ Partial Public Class Form1
     End Sub
     Private Sub drawEnding()
         Dim someBrush As New SolidBrush(someColor1)
-        Dim totalComp As Single
+        Dim compRate As Single
         Dim tah, tam As Integer
         ' The random ARGB colour, alpha included, is blended over brown. An alpha of 0 leaves the
         ' screen plain brown.
@@ -337,11 +337,11 @@ Partial Public Class Form1
         GFX.DrawImage(miscBmp, pos(22), New Rectangle(517, 192, 31, 31), GraphicsUnit.Pixel)
         GFX.DrawImage(miscBmp, pos(23), New Rectangle(382, 0, 31, 31), GraphicsUnit.Pixel)
         GFX.DrawImageUnscaled(ESCbmp(0), ESCrect(0).X, ESCrect(0).Y)
-        ' Dividing by 627 gives a fraction that P2 shows as a percentage. A getComp() of 627 gives
+        ' Dividing by TOTALCOMP gives a fraction that P2 shows as a percentage. A getComp() of 627 gives
         ' 1, which is 100.00%, and shows the master message.
-        totalComp = getComp() / 627
-        GFX.DrawString("You have completed " & totalComp.ToString("P2") & " of Quixotic Mayhem.", New Font("Verdana", 18, FontStyle.Bold), Brushes.Black, New RectangleF(pos(0).X, pos(0).Y, pos(0).Width, pos(0).Height), centered)
-        If totalComp < 1 Then
+        compRate = getComp() / TOTALCOMP
+        GFX.DrawString("You have completed " & compRate.ToString("P2") & " of Quixotic Mayhem.", New Font("Verdana", 18, FontStyle.Bold), Brushes.Black, New RectangleF(pos(0).X, pos(0).Y, pos(0).Width, pos(0).Height), centered)
+        If compRate < 1 Then
             GFX.DrawString("That's pretty good..." & Environment.NewLine & "Now try for 100% !", New Font("Verdana", 24, FontStyle.Regular), Brushes.Yellow, New RectangleF(pos(1).X, pos(1).Y, pos(1).Width, pos(1).Height), centered)
         Else
             GFX.DrawString("You are the true Quixotic Mayhem master!!!", New Font("Verdana", 24, FontStyle.Regular), brushCycle(cycleNum), New RectangleF(pos(1).X, pos(1).Y, pos(1).Width, pos(1).Height), centered)

@@ -28,7 +28,7 @@ Partial Public Class Form1
                     draw3DRectSEL(penCur, getBGcolor(counter), getBGcolor2(counter), selRect(counter), 10, GFX)
                     ' A beat count above 9 marks the game as finished, the same threshold the
                     ' status screen uses for "DONE".
-                    If beat(counter) > 9 Then GFX.DrawImage(objBmp, selRect(counter), New Rectangle(0, 64, MAXGAMES, MAXGAMES), GraphicsUnit.Pixel)
+                    If beat(counter) > 9 Then GFX.DrawImage(objBmp, selRect(counter), New Rectangle(0, 64, 63, 63), GraphicsUnit.Pixel)
                     ' Cells are 64 px squares shifted 112 px right; column 8 spans x 624 to 688.
                     GFX.DrawString(shortName(counter), selectScrFont, Brushes.Black, New RectangleF(x * 64 + 112, y * 64, 64, 64), centered)
                     penCur.Dispose()

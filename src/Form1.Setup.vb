@@ -490,32 +490,32 @@ Partial Public Class Form1
                     ' Sprite cells are 64 px in a sheet 10 cells wide: ID 23 is column 3, row 2,
                     ' source (192, 128). The loop runs to stuff(11) inclusive, so it draws
                     ' stuff(11) + 1 items.
-                    gr.DrawImage(objBmp, pos(i), New Rectangle((posID(i) Mod 10) * 64, (posID(i) \ 10) * 64, 63, 63), GraphicsUnit.Pixel)
+                    gr.DrawImage(objBmp, pos(i), New Rectangle((posID(i) Mod OBJECTS_PER_ROW) * 64, (posID(i) \ OBJECTS_PER_ROW) * 64, 63, 63), GraphicsUnit.Pixel)
                 Next
             Case game.BLOBCHUNK
                 For i As Integer = 1 To numCorrect
                     ' Every position 1 to numCorrect repeats the single cell of posID(1).
-                    gr.DrawImage(objBmp, pos(i), New Rectangle((posID(1) Mod 10) * 64, (posID(1) \ 10) * 64, 63, 63), GraphicsUnit.Pixel)
+                    gr.DrawImage(objBmp, pos(i), New Rectangle((posID(1) Mod OBJECTS_PER_ROW) * 64, (posID(1) \ OBJECTS_PER_ROW) * 64, 63, 63), GraphicsUnit.Pixel)
                 Next
 
             Case game.WHEREITSAT
                 For i As Integer = 0 To stuff(0) - 1
-                    gr.DrawImage(objBmp, pos(i), New Rectangle((posID(i) Mod 10) * 64, (posID(i) \ 10) * 64, 63, 63), GraphicsUnit.Pixel)
+                    gr.DrawImage(objBmp, pos(i), New Rectangle((posID(i) Mod OBJECTS_PER_ROW) * 64, (posID(i) \ OBJECTS_PER_ROW) * 64, 63, 63), GraphicsUnit.Pixel)
                 Next
 
             Case game.MEMORYZONE
                 For i As Integer = 0 To numCorrect - 1
-                    gr.DrawImage(objBmp, pos(i), New Rectangle((posID(i) Mod 10) * 64, (posID(i) \ 10) * 64, 63, 63), GraphicsUnit.Pixel)
+                    gr.DrawImage(objBmp, pos(i), New Rectangle((posID(i) Mod OBJECTS_PER_ROW) * 64, (posID(i) \ OBJECTS_PER_ROW) * 64, 63, 63), GraphicsUnit.Pixel)
                 Next
             Case game.IN2IT
                 For i As Integer = 0 To correctAns - 1
                     ' Every position repeats the one cell chosen by stuff(0).
-                    gr.DrawImage(objBmp, pos(i), New Rectangle((stuff(0) Mod 10) * 64, (stuff(0) \ 10) * 64, 63, 63), GraphicsUnit.Pixel)
+                    gr.DrawImage(objBmp, pos(i), New Rectangle((stuff(0) Mod OBJECTS_PER_ROW) * 64, (stuff(0) \ OBJECTS_PER_ROW) * 64, 63, 63), GraphicsUnit.Pixel)
                 Next
             Case game.XL2
 
                 For i As Integer = 0 To numCorrect - 1
-                    gr.DrawImage(objBmp, pos(i), New Rectangle((stuff(0) Mod 10) * 64, (stuff(0) \ 10) * 64, 63, 63), GraphicsUnit.Pixel)
+                    gr.DrawImage(objBmp, pos(i), New Rectangle((stuff(0) Mod OBJECTS_PER_ROW) * 64, (stuff(0) \ OBJECTS_PER_ROW) * 64, 63, 63), GraphicsUnit.Pixel)
                 Next
 
         End Select

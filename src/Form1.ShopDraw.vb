@@ -37,19 +37,18 @@ Partial Public Class Form1
                 GFX.DrawRectangle(Pens.LightGreen, pos(10))
                 GFX.DrawImage(miscBmp, pos(3), 800, 0, 77, 115, GraphicsUnit.Pixel)
                 Dim j As Integer
-                ' Letter j uses cost(j), letter(j), stuff(j + GAMEINTERVAL) and pos(j +
-                ' GAMEINTERVAL), so letter 0 is slot 100. The loop bound of 35 must match the 36
-                ' characters of LTRSTR.
+                ' Letter j uses cost(j), letter(j), stuff(j + 100) and pos(j + 100). The loop bound
+                ' of 35 must match the 36 characters of LTRSTR.
                 For j = 0 To 35
                     If letter(j) = 0 Then
                         ' Prices under 10000 get ": $" and a four-wide pad, and larger ones drop
                         ' the space, so 50 shows as "A: $  50" and 12345 as "A:$12345". Both are
                         ' eight characters, which keeps the column even.
-                        GFX.DrawString(LTRSTR.Substring(j, 1) & IIf(cost(j) < 10000, ": $", ":$") & cost(j).ToString.PadLeft(4, " "c), letterFont, CType(IIf(stuff(j + GAMEINTERVAL) > 0, brushCycle(cycleNum), Brushes.Indigo), Brush), New RectangleF(pos(j + GAMEINTERVAL).X, pos(j + GAMEINTERVAL).Y, pos(j + GAMEINTERVAL).Width, pos(j + GAMEINTERVAL).Height), alignLeft)
+                        GFX.DrawString(LTRSTR.Substring(j, 1) & IIf(cost(j) < 10000, ": $", ":$") & cost(j).ToString.PadLeft(4, " "c), letterFont, CType(IIf(stuff(j + 100) > 0, brushCycle(cycleNum), Brushes.Indigo), Brush), New RectangleF(pos(j + 100).X, pos(j + 100).Y, pos(j + 100).Width, pos(j + 100).Height), alignLeft)
                     End If
                     ' The price tag follows the hovered letter, and the last hovered letter in the
                     ' loop wins.
-                    If stuff(j + GAMEINTERVAL) > 0 Then
+                    If stuff(j + 100) > 0 Then
                         GFX.DrawImage(miscBmp, pos(9), New Rectangle(708, 140, 97, 75), GraphicsUnit.Pixel)
                         GFX.DrawString("$" & cost(j), New Font("Verdana", 14, FontStyle.Bold), Brushes.Black, New RectangleF(pos(9).X, pos(9).Y, pos(9).Width, pos(9).Height), centered)
                     End If
@@ -61,11 +60,9 @@ Partial Public Class Form1
                 GFX.DrawString("$" & cost(yourAns), New Font("Verdana", 14, FontStyle.Bold), Brushes.Black, New RectangleF(pos(9).X, pos(9).Y, pos(9).Width, pos(9).Height), centered)
                 ' While confirming, only the chosen letter is listed, and it always uses the
                 ' cycling brush.
-                GFX.DrawString(LTRSTR.Substring(yourAns, 1) & IIf(cost(yourAns) < 10000, ": $", ":$") & cost(yourAns).ToString.PadLeft(4, " "c), letterFont, brushCycle(cycleNum), New RectangleF(pos(yourAns + GAMEINTERVAL).X, pos(yourAns + GAMEINTERVAL).Y, pos(yourAns + GAMEINTERVAL).Width, pos(yourAns + GAMEINTERVAL).Height), alignLeft)
+                GFX.DrawString(LTRSTR.Substring(yourAns, 1) & IIf(cost(yourAns) < 10000, ": $", ":$") & cost(yourAns).ToString.PadLeft(4, " "c), letterFont, brushCycle(cycleNum), New RectangleF(pos(yourAns + 100).X, pos(yourAns + 100).Y, pos(yourAns + 100).Width, pos(yourAns + 100).Height), alignLeft)
                 GFX.DrawImage(miscBmp, pos(7), New Rectangle(662, 216, 143, 83), GraphicsUnit.Pixel)
-                ' MAXTOTALHELLO serves as the source Y of this sprite in miscBmp, so changing it
-                ' shifts the image taken.
-                GFX.DrawImage(miscBmp, pos(8), New Rectangle(662, MAXTOTALHELLO, 143, 83), GraphicsUnit.Pixel)
+                GFX.DrawImage(miscBmp, pos(8), New Rectangle(662, 300, 143, 83), GraphicsUnit.Pixel)
                 If stuff(7) > 0 Then GFX.DrawRectangle(penCycle(cycleNum), pos(7))
                 If stuff(8) > 0 Then GFX.DrawRectangle(penCycle(cycleNum), pos(8))
             Case sm.SM_BUYSKILLS, sm.SM_WISH2BUYSKILL
@@ -104,9 +101,7 @@ Partial Public Class Form1
                 If activeSkill > 0 Then
                     GFX.DrawString(SIZESTR(0), New Font("Arial", 36), CType(IIf(stuff(61) > 0, brushCycle(cycleNum), Brushes.ForestGreen), Brush), New RectangleF(pos(61).X, pos(61).Y, pos(61).Width, pos(61).Height), centered)
                     GFX.DrawString(SIZESTR(1), New Font("Arial", 36), CType(IIf(stuff(62) > 0, brushCycle(cycleNum), Brushes.CadetBlue), Brush), New RectangleF(pos(62).X, pos(62).Y, pos(62).Width, pos(62).Height), centered)
-                    ' MAXGAMES is used here as slot 63 for the third difficulty choice, so
-                    ' changing that constant moves this entry.
-                    GFX.DrawString(SIZESTR(2), New Font("Arial", 36), CType(IIf(stuff(MAXGAMES) > 0, brushCycle(cycleNum), Brushes.IndianRed), Brush), New RectangleF(pos(MAXGAMES).X, pos(MAXGAMES).Y, pos(MAXGAMES).Width, pos(MAXGAMES).Height), centered)
+                    GFX.DrawString(SIZESTR(2), New Font("Arial", 36), CType(IIf(stuff(63) > 0, brushCycle(cycleNum), Brushes.IndianRed), Brush), New RectangleF(pos(63).X, pos(63).Y, pos(63).Width, pos(63).Height), centered)
                     If act >= 3 Then _
                     GFX.DrawString(SIZESTR(3), New Font("Arial", 36), CType(IIf(stuff(64) > 0, brushCycle(cycleNum), Brushes.Blue), Brush), New RectangleF(pos(64).X, pos(64).Y, pos(64).Width, pos(64).Height), centered)
                     ' The fifth difficulty choice needs act 5.
@@ -129,7 +124,7 @@ Partial Public Class Form1
                             GFX.DrawString(CStr(cost(yourAns + 61)), New Font("Verdana", 18, FontStyle.Bold), Brushes.Black, New RectangleF(pos(9).X, pos(9).Y, pos(9).Width, pos(9).Height), centered)
                     End Select
                     GFX.DrawImage(miscBmp, pos(7), New Rectangle(662, 216, 143, 83), GraphicsUnit.Pixel)
-                    GFX.DrawImage(miscBmp, pos(8), New Rectangle(662, MAXTOTALHELLO, 143, 83), GraphicsUnit.Pixel)
+                    GFX.DrawImage(miscBmp, pos(8), New Rectangle(662, 300, 143, 83), GraphicsUnit.Pixel)
                     If stuff(7) > 0 Then GFX.DrawRectangle(penCycle(cycleNum), pos(7))
                     If stuff(8) > 0 Then GFX.DrawRectangle(penCycle(cycleNum), pos(8))
                 End If

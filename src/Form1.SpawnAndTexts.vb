@@ -26,7 +26,7 @@ Partial Public Class Form1
 
                 ' The size range widens by 5 on each side per level; echelon 2 gives 22 to 74 per
                 ' side.
-                pos(idx) = New Rectangle(randGen(0, 400 * 2 - 50), randGen(-100, 450), randGen(32 - currentEchelon * 5, 64 + currentEchelon * 5), randGen(32 - currentEchelon * 5, 64 + currentEchelon * 5))
+                pos(idx) = New Rectangle(randGen(0, 750), randGen(-100, 450), randGen(32 - currentEchelon * 5, 64 + currentEchelon * 5), randGen(32 - currentEchelon * 5, 64 + currentEchelon * 5))
 
 
             Case game.ITSGOING2BREAK
@@ -34,7 +34,7 @@ Partial Public Class Form1
                 posVelocity(idx) = randGen(1, 5) * (currentEchelon + 1)
                 posAccel(idx) = randGen(0, currentEchelon)
 
-                pos(idx) = New Rectangle(randGen(0, 400 * 2 - 50), randGen(-100, 150 + currentEchelon * 10), randGen(78 - currentEchelon * 5, 78 + currentEchelon * 5), randGen(78 - currentEchelon * 5, 78 + currentEchelon * 5))
+                pos(idx) = New Rectangle(randGen(0, 750), randGen(-100, 150 + currentEchelon * 10), randGen(78 - currentEchelon * 5, 78 + currentEchelon * 5), randGen(78 - currentEchelon * 5, 78 + currentEchelon * 5))
 
 
             Case game.OWNED
@@ -129,9 +129,9 @@ Partial Public Class Form1
                 Dim ballSize As Integer = randGen(24, 64)
 
                 posID(idx) = randGen(0, 359)
-                ' The chance of the special id 1000 grows with level out of GAMEINTERVAL, for
+                ' The chance of the special id 1000 grows with level out of 100, for
                 ' example 6 in 100 at echelon 2.
-                If randGen(0, GAMEINTERVAL) <= 2 * (currentEchelon + 1) Then posID(idx) = 1000
+                If randGen(0, 100) <= 2 * (currentEchelon + 1) Then posID(idx) = 1000
 
                 posAccelX(idx) = 0
                 posAccelY(idx) = 0
@@ -153,10 +153,10 @@ Partial Public Class Form1
                 ' Slime spawns at the left edge moving right or at the right edge moving left, and
                 ' its acceleration keeps that direction.
                 If randGen(0, 1) = 0 Then
-                    pos(idx) = New Rectangle(randGen(0, (currentEchelon + 1) * 5), randGen(GAMEINTERVAL, 500), bx, slimeY)
+                    pos(idx) = New Rectangle(randGen(0, (currentEchelon + 1) * 5), randGen(100, 500), bx, slimeY)
                     posVelX(idx) = randGen(1 * (currentEchelon + 1), 4 * (currentEchelon + 1))
                     posAccelX(idx) = randGen(0, currentEchelon)
-                Else : pos(idx) = New Rectangle(randGen(600 - (currentEchelon + 1) * 5, 600), randGen(GAMEINTERVAL, 500), bx, slimeY)
+                Else : pos(idx) = New Rectangle(randGen(600 - (currentEchelon + 1) * 5, 600), randGen(100, 500), bx, slimeY)
                     posVelX(idx) = randGen(-4 * (currentEchelon + 1), -1 * (currentEchelon + 1))
                     posAccelX(idx) = randGen(0 - currentEchelon, 0)
                 End If

@@ -182,7 +182,7 @@ Partial Public Class Form1
                         ' stuff(3) 1, stuff(5) 0, stuff(7) 2 gives (130 \ 50) * 2 + 1 * 100 * 2 +
                         ' 0 + 2 * 100 * 2 = 604. With numLetters() at 20, the last argument is (36
                         ' - 20) \ 2 = 8.
-                        exitGame(True, (((stuff(1) - required) \ 50) * act) + stuff(3) * GAMEINTERVAL * act + stuff(5) * GAMEINTERVAL * act + stuff(7) * GAMEINTERVAL * act, (36 - numLetters()) \ 2)
+                        exitGame(True, (((stuff(1) - required) \ 50) * act) + stuff(3) * 100 * act + stuff(5) * 100 * act + stuff(7) * 100 * act, (36 - numLetters()) \ 2)
                     Else
                         exitGame(False, 0, 0)
                     End If
@@ -315,7 +315,7 @@ Partial Public Class Form1
     Private Sub drawObj(ByVal oNum As Integer, ByVal where As Rectangle)
         ' The sheet is read as a grid of 10 objects per row on a 64-pixel pitch. Object 23 starts
         ' at x 192, y 128.
-        GFX.DrawImage(objBmp, where, New Rectangle((oNum Mod 10) * 64, (oNum \ 10) * 64, MAXGAMES, MAXGAMES), GraphicsUnit.Pixel)
+        GFX.DrawImage(objBmp, where, New Rectangle((oNum Mod OBJECTS_PER_ROW) * 64, (oNum \ OBJECTS_PER_ROW) * 64, 63, 63), GraphicsUnit.Pixel)
     End Sub
 
     'Form overrides dispose to clean up the component list.

@@ -61,18 +61,11 @@ Partial Public Class Form1
     Private Const MAXPOSITIONS As Integer = 500
     Private Const MAXTOTALQUERY As Integer = 1000 'data file size!
     Private Const MAXTOTALMETRIX As Integer = 1000
-    ''' <summary>
-    ''' Also the upper bound of the CHOPTREE two-point band.
-    ''' </summary>
     Private Const MAXTOTALHELLO As Integer = 300
     Private Const MAXTOTALFAKE As Integer = 200
     Private Const MAXTOTALFAKEMETRIX As Integer = 200
     Private Const MAXTOTALMISP As Integer = 500
     Private Const MAXTOTALRPSHINT As Integer = 10
-    ''' <summary>
-    ''' Also the base for letterScore and the top of the 1-to-100 rolls in encode, so changing it
-    ''' changes scores and reveal chances as well.
-    ''' </summary>
     Private Const GAMEINTERVAL As Integer = 100 'effects diffculty.
 
     Private Const MAXPICTO As Integer = 270
@@ -643,12 +636,10 @@ Partial Public Class Form1
     Public Function letterScore(ByVal asciiCode As Integer) As Integer
         'assigns a score to a letter in the alphabet using the ascii character code.
 
-        Dim score As Integer = GAMEINTERVAL 'base score value for a letter.
+        Dim score As Integer = 100 'base score value for a letter.
 
         Select Case asciiCode
 
-            ' Every score is GAMEINTERVAL minus a fixed amount, so changing GAMEINTERVAL shifts
-            ' them all, and a value under 99 makes E negative.
             Case 69 : Return score - 99  ' E
 
             Case 84 : Return score - 97  'T
@@ -738,10 +729,10 @@ Partial Public Class Form1
 
                     If s.Substring(i, 1).ToUpper = "P" OrElse s.Substring(i, 1).ToUpper = "T" OrElse s.Substring(i, 1).ToUpper = "K" Then
 
-                        ' randGen(1, GAMEINTERVAL) gives 1–100, so aspir is a percent chance. An
+                        ' randGen(1, 100) gives 1–100, so aspir is a percent chance. An
                         ' aspir of 30 shows about 30% of unowned P, T and K; 0 or less never shows
                         ' them, and 100 or more always does.
-                        If randGen(1, GAMEINTERVAL) <= aspir Then
+                        If randGen(1, 100) <= aspir Then
                             letters &= s.Substring(i, 1)
                         Else
                             letters &= "*"  'I dont have this letter. so I can't type it.
@@ -757,7 +748,7 @@ Partial Public Class Form1
                         If vox >= 70 Then
 
                             If s.Substring(i, 1).ToUpper = "A" OrElse s.Substring(i, 1).ToUpper = "E" OrElse s.Substring(i, 1).ToUpper = "I" OrElse s.Substring(i, 1).ToUpper = "O" OrElse s.Substring(i, 1).ToUpper = "U" OrElse s.Substring(i, 1).ToUpper = "Y" OrElse s.Substring(i, 1).ToUpper = "W" Then
-                                If randGen(1, GAMEINTERVAL) <= vox Then
+                                If randGen(1, 100) <= vox Then
                                     letters &= s.Substring(i, 1)
                                     Continue For
                                 Else
@@ -777,7 +768,7 @@ Partial Public Class Form1
 
                             If s.Substring(i, 1).ToUpper = "A" OrElse s.Substring(i, 1).ToUpper = "E" OrElse s.Substring(i, 1).ToUpper = "I" OrElse s.Substring(i, 1).ToUpper = "O" OrElse s.Substring(i, 1).ToUpper = "U" OrElse s.Substring(i, 1).ToUpper = "Y" Then
 
-                                If randGen(1, GAMEINTERVAL) <= vox Then
+                                If randGen(1, 100) <= vox Then
                                     letters &= s.Substring(i, 1)
                                     Continue For
                                 Else
@@ -791,7 +782,7 @@ Partial Public Class Form1
 
                         If s.Substring(i, 1).ToUpper = "A" OrElse s.Substring(i, 1).ToUpper = "E" OrElse s.Substring(i, 1).ToUpper = "I" OrElse s.Substring(i, 1).ToUpper = "O" OrElse s.Substring(i, 1).ToUpper = "U" Then
 
-                            If randGen(1, GAMEINTERVAL) <= vox Then
+                            If randGen(1, 100) <= vox Then
                                 letters &= s.Substring(i, 1)
                             Else
                                 letters &= "*"
@@ -816,7 +807,7 @@ Partial Public Class Form1
 
                     ' numer works as a percent chance for unowned digits, the same way aspir does
                     ' for P, T and K.
-                    If randGen(1, GAMEINTERVAL) <= numer Then
+                    If randGen(1, 100) <= numer Then
 
                         letters &= s.Substring(i, 1)
                     Else
@@ -1201,21 +1192,21 @@ Partial Public Class Form1
     Public Function getDirString(ByVal d As Integer) As String
         Select Case d
 
-            Case 1
+            Case DIR_N
                 Return "North"
-            Case 5
+            Case DIR_S
                 Return "South"
-            Case 3
+            Case DIR_E
                 Return "East"
-            Case 7
+            Case DIR_W
                 Return "West"
-            Case 8
+            Case DIR_NW
                 Return "Northwest"
-            Case 2
+            Case DIR_NE
                 Return "Northeast"
-            Case 6
+            Case DIR_SW
                 Return "Southwest"
-            Case 4
+            Case DIR_SE
                 Return "Southeast"
             Case Else
                 'do nothing
@@ -1249,9 +1240,8 @@ Partial Public Class Form1
 
         For i As Integer = n To 3
 
-            ' DZ is 0, so r is uniform over 0–99 and the width of each band below is its percent
-            ' chance.
-            r = randGen(DZ, 99)  'Deluge and wildz and nothingz curserz @#&#!
+            ' r is uniform over 0–99, so the width of each band below is its percent chance.
+            r = randGen(0, 99)  'Deluge and wildz and nothingz curserz @#&#!
 
             ' Each band starts at a fixed value, and its top drops as currentEchelon rises, so the
             ' values freed up fall through to SYM_NOTHING. At echelon 0 the bands are 0–30, 31–54,
