@@ -154,7 +154,7 @@ Partial Public Class Form1
                         ' Only releases at y 448 or below count as drops onto the answer row. A
                         ' release above it with a tile held just plays the pop sound.
                         If e.Y >= 448 Then
-                            For i = 0 To [required] - 1
+                            For i = 0 To required - 1
                                 ' Slots 101 to 101 + required - 1 form the answer row. Only an
                                 ' empty slot accepts the tile, and Exit For stops one drop from
                                 ' filling two slots.
@@ -173,8 +173,8 @@ Partial Public Class Form1
                                     End If
                                 End If
                             Next
-                            If numCorrect >= [required] Then
-                                For i = 0 To [required] - 1
+                            If numCorrect >= required Then
+                                For i = 0 To required - 1
                                     ' Slot order left to right becomes the spelled word, using
                                     ' each stored posID as a character code.
                                     yourString = yourString & Chr(posID(101 + i))

@@ -199,9 +199,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub initWinScreen()
-        Dim temp As Bitmap
-        temp = New Bitmap("txt.png")
-        fntFromBmp = New cGraphicFont(temp, Color.Black)
+        Dim fontBmp As Bitmap
+        fontBmp = New Bitmap("txt.png")
+        fntFromBmp = New cGraphicFont(fontBmp, Color.Black)
         fntFromBmp.Shadow = True
         fntFromBmp.Background = Color.Transparent
 
@@ -213,7 +213,7 @@ Partial Public Class Form1
         fntFromBmp.Foreground = Color.Orange
         HUDBmp(11) = fntFromBmp.getString("bonus")
 
-        temp.Dispose()
+        fontBmp.Dispose()
         fntFromBmp.Dispose()
     End Sub
 

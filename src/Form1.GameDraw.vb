@@ -724,11 +724,11 @@ Partial Public Class Form1
                 If timeLeft > 0 Then
                     GFX.DrawImageUnscaled(HUDBmp(8), 400 - HUDBmp(8).Width \ 2, 24)
                     Dim n As Integer = 1200 \ stuff(1)
-                    Dim letterFont As New Font("Courier New", CInt(stuff(1)), FontStyle.Bold, GraphicsUnit.Pixel), letterBrush As New SolidBrush(someColor1)
-                    For r As Integer = 0 To (correctAns - 1) \ n
-                        GFX.DrawString(correctString.Substring(r * n, Math.Min(n, correctAns - r * n)), letterFont, letterBrush, 8, 96 + r * stuff(1))
+                    Dim runFont As New Font("Courier New", CInt(stuff(1)), FontStyle.Bold, GraphicsUnit.Pixel), letterBrush As New SolidBrush(someColor1)
+                    For row As Integer = 0 To (correctAns - 1) \ n
+                        GFX.DrawString(correctString.Substring(row * n, Math.Min(n, correctAns - row * n)), runFont, letterBrush, 8, 96 + row * stuff(1))
                     Next
-                    letterFont.Dispose() : letterBrush.Dispose()
+                    runFont.Dispose() : letterBrush.Dispose()
                 Else
                     GFX.DrawImageUnscaled(HUDBmp(6), 400 - HUDBmp(6).Width \ 2, 96)
                 End If

@@ -121,9 +121,8 @@ Partial Public Class Form1
             Return d2
         Else
             playSFX("pop.mp3")
-            Dim score As Integer = 0
             errText("No score.", New Rectangle(212, 240, 368, 32))
-            Return score
+            Return 0
         End If
     End Function
 
@@ -135,38 +134,34 @@ Partial Public Class Form1
         ' advances i by one, so the output is as long as the input.
         Dim msg As String = ""
         Dim i As Integer = 0
-        Dim [next] As Integer
-        Dim letter As String
+        Dim ltr As String
         Do
             ' This is a per-letter chance gate: a larger stuff(11) against the bound of 100
             ' converts more letters. Letters that fail the gate are copied unchanged.
             If randGen(0, 100) <= stuff(11) Then
-                letter = wrd.Substring(i, 1)
-                If letter = "a" Then
+                ltr = wrd.Substring(i, 1)
+                If ltr = "a" Then
                     ' The choice for a uses a fixed range and is unaffected by currentEchelon.
-                    [next] = randGen(0, 1)
-                    Select Case [next]
+                    Select Case randGen(0, 1)
                         Case 0
                             msg &= "@"
                         Case Else
                             msg &= "4"
                     End Select
                     i += 1
-                ElseIf letter = "b" Then
+                ElseIf ltr = "b" Then
                     ' Cases 0 to 3 keep the first symbol. The alternate appears only when the draw
                     ' exceeds 3, which the currentEchelon bound has to allow. c, h, i, s and t
                     ' follow the same pattern with their own cut-offs.
-                    [next] = randGen(0, currentEchelon)
-                    Select Case [next]
+                    Select Case randGen(0, currentEchelon)
                         Case 0, 1, 2, 3
                             msg &= "8"
                         Case Else
                             msg &= "6"
                     End Select
                     i += 1
-                ElseIf letter = "c" Then
-                    [next] = randGen(0, currentEchelon)
-                    Select Case [next]
+                ElseIf ltr = "c" Then
+                    Select Case randGen(0, currentEchelon)
                         Case 0, 1, 2, 3
                             msg &= "c"
                         Case 4, 5, 6
@@ -175,55 +170,51 @@ Partial Public Class Form1
                             msg &= "<"
                     End Select
                     i += 1
-                ElseIf letter = "e" Then
+                ElseIf ltr = "e" Then
                     msg &= "3"
                     i += 1
-                ElseIf letter = "g" Then
+                ElseIf ltr = "g" Then
                     msg &= "9"
                     i += 1
-                ElseIf letter = "h" Then
-                    [next] = randGen(0, currentEchelon)
-                    Select Case [next]
+                ElseIf ltr = "h" Then
+                    Select Case randGen(0, currentEchelon)
                         Case 0, 1, 2, 3, 4
                             msg &= "h"
                         Case Else
                             msg &= "#"
                     End Select
                     i += 1
-                ElseIf letter = "l" Then
+                ElseIf ltr = "l" Then
                     msg &= "1"
                     i += 1
-                ElseIf letter = "i" Then
-                    [next] = randGen(0, currentEchelon)
-                    Select Case [next]
+                ElseIf ltr = "i" Then
+                    Select Case randGen(0, currentEchelon)
                         Case 0, 1, 2, 3, 4
                             msg &= "1"
                         Case Else
                             msg &= "!"
                     End Select
                     i += 1
-                ElseIf letter = "o" Then
+                ElseIf ltr = "o" Then
                     msg &= "0"
                     i += 1
-                ElseIf letter = "s" Then
-                    [next] = randGen(0, currentEchelon)
-                    Select Case [next]
+                ElseIf ltr = "s" Then
+                    Select Case randGen(0, currentEchelon)
                         Case 0, 1, 2, 3
                             msg &= "5"
                         Case Else
                             msg &= "$"
                     End Select
                     i += 1
-                ElseIf letter = "t" Then
-                    [next] = randGen(0, currentEchelon)
-                    Select Case [next]
+                ElseIf ltr = "t" Then
+                    Select Case randGen(0, currentEchelon)
                         Case 0, 1, 2, 3
                             msg &= "7"
                         Case Else
                             msg &= "+"
                     End Select
                     i += 1
-                ElseIf letter = "z" Then
+                ElseIf ltr = "z" Then
                     msg &= "2"
                     i += 1
                 Else
@@ -247,7 +238,6 @@ Partial Public Class Form1
         Dim word As String = ""
         Dim ltr As String
         Dim nxtltr As String
-        Dim nnxtltr As String
         Dim i As Integer = 0
         Do
             ltr = wrd.Substring(i, 1)
@@ -302,8 +292,7 @@ Partial Public Class Form1
                 End If
             ElseIf ltr = "s" Then
                 If (wrd.Length - i) >= 2 Then
-                    nnxtltr = wrd.Substring(i, 2)
-                    If nnxtltr = "sh" Then
+                    If wrd.Substring(i, 2) = "sh" Then
                         word &= "zh"
                         i += 2
                     Else
@@ -387,8 +376,7 @@ Partial Public Class Form1
             ' Each call spends one unit of dizzyTime and offsets the pointer by a draw between -5
             ' and 5 times (currentEchelon + 1) per axis, for example -10 to 10 at echelon 1.
             ' Cursor.Position is shared, so this moves the system pointer.
-            Dim p As Point = New Point(Me.Cursor.Position.X + randGen(-5 * (currentEchelon + 1), 5 * (currentEchelon + 1)), Me.Cursor.Position.Y + randGen(-5 * (currentEchelon + 1), 5 * (currentEchelon + 1)))
-            Me.Cursor.Position = p
+            Me.Cursor.Position = New Point(Me.Cursor.Position.X + randGen(-5 * (currentEchelon + 1), 5 * (currentEchelon + 1)), Me.Cursor.Position.Y + randGen(-5 * (currentEchelon + 1), 5 * (currentEchelon + 1)))
         End If
     End Sub
 
@@ -436,14 +424,13 @@ Partial Public Class Form1
         ' rc needs non-zero width and height, because LinearGradientBrush throws on an empty
         ' rectangle.
         Dim lgb As Drawing2D.LinearGradientBrush = New Drawing2D.LinearGradientBrush(rc, c1, c2, Drawing2D.LinearGradientMode.Vertical)
-        Dim blend, data1, data2 As Object
+        Dim blend As Object
         ' Blend positions must begin at 0 and end at 1. With these values, 44% of the way down the
         ' colour has moved only 8% from c1 toward c2, so most of the shift falls in the lower
         ' part.
-        data1 = New Single(2) {0.0!, 0.08!, 1.0!} : data2 = New Single(2) {0.0!, 0.44!, 1.0!}
         blend = New Drawing2D.Blend
-        blend.Factors = data1
-        blend.Positions = data2
+        blend.Factors = New Single(2) {0.0!, 0.08!, 1.0!}
+        blend.Positions = New Single(2) {0.0!, 0.44!, 1.0!}
         lgb.Blend = blend
         round.AddLine(rc.X + radius, rc.Y, rc.X + rc.Width - (radius * 2), rc.Y)
         round.AddArc(rc.X + rc.Width - (radius * 2), rc.Y, radius * 2, radius * 2, 270, 90)
@@ -467,11 +454,10 @@ Partial Public Class Form1
     Sub draw3DRectSEL(ByVal p As Pen, ByVal c1 As Color, ByVal c2 As Color, ByVal rc As Rectangle, ByVal radius As Single, ByVal g2 As Graphics)
         Dim round As Drawing2D.GraphicsPath = New Drawing2D.GraphicsPath
         Dim lgb As Drawing2D.LinearGradientBrush = New Drawing2D.LinearGradientBrush(rc, c1, c2, Drawing2D.LinearGradientMode.Vertical)
-        Dim blend, data1, data2 As Object
-        data1 = New Single(2) {0.0!, 0.08!, 1.0!} : data2 = New Single(2) {0.0!, 0.44!, 1.0!}
+        Dim blend As Object
         blend = New Drawing2D.Blend
-        blend.Factors = data1
-        blend.Positions = data2
+        blend.Factors = New Single(2) {0.0!, 0.08!, 1.0!}
+        blend.Positions = New Single(2) {0.0!, 0.44!, 1.0!}
         lgb.Blend = blend
         round.AddLine(rc.X + radius, rc.Y, rc.X + rc.Width - (radius * 2), rc.Y)
         round.AddArc(rc.X + rc.Width - (radius * 2), rc.Y, radius * 2, radius * 2, 270, 90)
@@ -521,24 +507,23 @@ Partial Public Class Form1
 
     'Utility to find out how many songs we've completed.
     Function getComp() As Integer
-        Dim rtrn As Integer = 0  'count to the total songs completed
+        Dim numComp As Integer = 0  'count to the total songs completed
         ' beat must have at least 63 entries. The total is a count only while each entry is 0 or
         ' 1.
         For i As Integer = 0 To 62
-            rtrn += beat(i)
+            numComp += beat(i)
         Next
 
-        Return rtrn
+        Return numComp
     End Function
 
     '===================================================================================================
     Private Sub createItem()
         ' The slot is picked without checking itemExists, so a live item in that slot is replaced.
         Dim i As Integer = randGen(0, MAXITEMS)
-        Dim it As Integer = DZ
         itemExists(i) = True
-        ' it is always DZ, so every spawned item is the dizzy item.
-        itemID(i) = it
+        ' The ID is always DZ, so every spawned item is the dizzy item.
+        itemID(i) = DZ
         ' Side length grows by 3 pixels per echelon: 32 at echelon 0 and 38 at echelon 2.
         itemLoc(i) = New Rectangle(randGen(0, 768), randGen(0, 568), 32 + (currentEchelon * 3), 32 + (currentEchelon * 3))
         itemTime(i) = randGen(50, 100)

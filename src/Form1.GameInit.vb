@@ -44,12 +44,10 @@ Partial Public Class Form1
 
         GFX.ResetTransform() 'undo any coordinate system transforms
 
-        Dim i As Integer, j As Integer, x As Integer, y As Integer, z As Integer, a As Integer, b As Integer, c As Integer, d As Integer, e As Integer
-        Dim f As Integer, g As Integer, h As Integer, k As Integer, m As Integer, n As Integer, o As Integer, p As Integer, q As Integer, s As Integer
-        Dim t As Integer, u As Integer, tempInt As Integer, tempInteger As Integer
-        Dim r As Integer, tempBrush As LinearGradientBrush
+        Dim i As Integer, j As Integer, x As Integer, y As Integer
+        Dim tempInt As Integer, tempInteger As Integer
+        Dim tempBrush As LinearGradientBrush
         Dim tempGraphics As Graphics
-        Dim alignRect As RectangleF, tempRect As Rectangle, tempRec2 As Rectangle
 
 
         ' Clears the six item flags so nothing from the last round carries over.
@@ -1379,7 +1377,7 @@ Partial Public Class Form1
                 ' loop.
                 Do
                     tempInt = randGen(0, 63)
-                    If CBool(posID(tempInt) <> 1) Then
+                    If posID(tempInt) <> 1 Then
                         posID(tempInt) = 1
                         stuff(0) -= 1
                         If CBool(stuff(0) <= 0) Then Exit Do
@@ -2088,7 +2086,7 @@ Partial Public Class Form1
                 ComboBox1.SelectedItem = 0
                 ComboBox1.Show()
 
-            Case Game.LETTER1
+            Case game.LETTER1
 
                 initTemplate(1) : initTemplate(5)
                 correctString = getWord(currentEchelon \ 3 + 4, currentEchelon + 5)
@@ -2122,7 +2120,7 @@ Partial Public Class Form1
                 Else : required = correctString.Length - 2
                 End If
 
-            Case Game.SIMONSEZ
+            Case game.SIMONSEZ
                 initTemplate(1) : initTemplate(2)
                 pos(2) = New Rectangle(240, 8, 200, 32) 'your score
                 pos(3) = New Rectangle(272, 328, 328, 72) 'sentence
@@ -2133,7 +2131,7 @@ Partial Public Class Form1
                 stuff(4) = 75 - currentEchelon * 5
                 getQuery()
 
-            Case Game.RPS
+            Case game.RPS
                 '************** RPS *****************
                 pos(0) = New Rectangle(272, 328, 72, 72)
                 ' Three move buttons at y = 328, spaced 80 apart.
@@ -2162,7 +2160,7 @@ Partial Public Class Form1
                 LoadMusixData()
                 initTemplate(5)
 
-            Case Game.OWNED
+            Case game.OWNED
 
                 initTemplate(5)
                 Select Case currentEchelon
@@ -2193,7 +2191,7 @@ Partial Public Class Form1
                 GoLeft = False : GoRight = False : GoFast = False : GoDown = False : GoUp = False
                 posExists(0) = True
 
-            Case Game.SWATMAN
+            Case game.SWATMAN
                 initTemplate(1) : initTemplate(2) : initTemplate(5)
 
                 'for now a simple limit for max enemies/screen
@@ -2220,7 +2218,7 @@ Partial Public Class Form1
                 scoreRect = New Rectangle(0, 0, 300, 100)
                 Cursor.Hide()
 
-            Case Game.MO1
+            Case game.MO1
                 initTemplate(5)
                 For i = 0 To 4
                     ' Five 71x96 cards at x = 153 + 104 * i. Each card and each enemy value in
@@ -2240,7 +2238,7 @@ Partial Public Class Form1
                 stuff(31) = 5 - currentEchelon \ 3 '(the bomb sum), random stage # does not show
                 getQuery()
 
-            Case Game.PICTOWORDS
+            Case game.PICTOWORDS
 
                 initTemplate(1)
                 initTemplate(2)
@@ -2266,7 +2264,7 @@ Partial Public Class Form1
                 End Select
                 getQuery()
 
-            Case Game.MZ2K5
+            Case game.MZ2K5
 
                 initTemplate(5)
                 pos(0) = New Rectangle(0, 192, 728, 24) 'time bar

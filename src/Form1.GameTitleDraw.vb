@@ -81,11 +81,11 @@ Partial Public Class Form1
 
                 ' Each box gets its own brush in the colour of someColorArray at the same index,
                 ' so pos and someColorArray need at least three entries.
-                For Show As Integer = 0 To 2
-                    Dim s As New SolidBrush(someColorArray(Show))
-                    GFX.FillRectangle(s, pos(Show))
-                    s.Dispose()
-                Next Show
+                For i As Integer = 0 To 2
+                    Dim boxBrush As New SolidBrush(someColorArray(i))
+                    GFX.FillRectangle(boxBrush, pos(i))
+                    boxBrush.Dispose()
+                Next i
                 If progress >= 3 Then GFX.DrawString("3-space", New Font("Arial", 72, FontStyle.Regular), Brushes.DarkRed, 144, 216)
 
             Case game.EXTENDO
@@ -126,10 +126,10 @@ Partial Public Class Form1
                 Dim titleBrush As New SolidBrush(someColor1)
                 GFX.FillRectangle(Brushes.White, Me.ClientRectangle)
                 GFX.FillRectangle(titleBrush, Me.ClientRectangle)
-                For Show As Integer = 0 To 1
-                    GFX.FillRectangle(Brushes.White, pos(Show))
-                    GFX.DrawRectangle(Pens.Black, pos(Show))
-                Next Show
+                For i As Integer = 0 To 1
+                    GFX.FillRectangle(Brushes.White, pos(i))
+                    GFX.DrawRectangle(Pens.Black, pos(i))
+                Next i
                 ' Three phases share the two white boxes. Up to 5, both show a maroon "S". From 6
                 ' to 10, both show a green "Z". From 11 on, they read "S" and "Z" in blue. The
                 ' endings "afe" and "one" are drawn left-aligned just right of each box on every
@@ -207,9 +207,9 @@ Partial Public Class Form1
                 ' 0 or 1. Each shown frame places eight 96 by 96 outlines at new randGen
                 ' positions.
                 If progress Mod 4 < 2 Then
-                    For Show As Integer = 1 To 8
+                    For i As Integer = 1 To 8
                         GFX.DrawRectangle(Pens.Blue, New Rectangle(randGen(0, 700), randGen(0, 500), 96, 96))
-                    Next Show
+                    Next i
                 End If
                 GFX.DrawString("Squarezia", New Font("Arial", 72, FontStyle.Regular), Brushes.Black, 56, 152)
                 titleHatch.Dispose()
@@ -229,10 +229,10 @@ Partial Public Class Form1
                 ' first, so the letters drawn next land inside them. Each slot shows a random
                 ' letter of correctString until its threshold, then locks. The thresholds 4, 9,
                 ' 14, 19 and 23 give "s", "l", "o", "t", "s" from left to right.
-                For show As Integer = 0 To 4
-                    GFX.FillRectangle(Brushes.White, pos(show))
-                    GFX.DrawRectangle(Pens.Black, pos(show))
-                Next show
+                For i As Integer = 0 To 4
+                    GFX.FillRectangle(Brushes.White, pos(i))
+                    GFX.DrawRectangle(Pens.Black, pos(i))
+                Next i
                 ' IIf is an ordinary function, so both of its arguments are evaluated every frame.
                 ' randGen is called and correctString.Substring runs even after this letter has
                 ' locked. correctString therefore needs a character at every index randGen(0, 4)
@@ -252,9 +252,9 @@ Partial Public Class Form1
                 ' The font size comes from stuff(0), which lets the title change size between
                 ' frames. It must stay above zero for Font to accept it.
                 GFX.DrawString("Where it's at", New Font("Arial", stuff(0), FontStyle.Bold), Brushes.Black, New RectangleF(pos(0).X, pos(0).Y, pos(0).Width, pos(0).Height), centered)
-                For show As Integer = 1 To 5         'Draw interrogative boxes
-                    GFX.DrawString("?", New Font("Arial", 96, FontStyle.Regular), Brushes.Green, New RectangleF(pos(show).X, pos(show).Y, pos(show).Width, pos(show).Height), centered)
-                Next show
+                For i As Integer = 1 To 5         'Draw interrogative boxes
+                    GFX.DrawString("?", New Font("Arial", 96, FontStyle.Regular), Brushes.Green, New RectangleF(pos(i).X, pos(i).Y, pos(i).Width, pos(i).Height), centered)
+                Next i
                 titleHatch.Dispose()
 
             Case game.BRAINMASHER
@@ -285,20 +285,16 @@ Partial Public Class Form1
 
             Case game.SCISSORS61
 
-                ' This is a shared brush from Brushes, so it is not disposed at the end of the
-                ' branch.
-                Dim titleBrush As Brush = Brushes.Yellow
-                GFX.FillRectangle(titleBrush, Me.ClientRectangle)
-                For show As Integer = 0 To 4
-                    drawObj(13, pos(show))
-                Next show
+                GFX.FillRectangle(Brushes.Yellow, Me.ClientRectangle)
+                For i As Integer = 0 To 4
+                    drawObj(13, pos(i))
+                Next i
                 GFX.DrawString("Scissors", New Font("Arial", 96, FontStyle.Regular), Brushes.Brown, 102, 72)
                 If progress > 7 Then GFX.DrawString("61", New Font("Arial", 200, FontStyle.Regular), Brushes.ForestGreen, 184, 200)
 
             Case game.MEMORYZONE
 
-                Dim titleBrush As Brush = Brushes.White
-                GFX.FillRectangle(titleBrush, Me.ClientRectangle)
+                GFX.FillRectangle(Brushes.White, Me.ClientRectangle)
                 If progress < 6 Then GFX.DrawString("I'm Going", New Font("Arial", 36, FontStyle.Regular), Brushes.Black, 184, 112)
                 If progress >= 6 AndAlso progress <= 12 Then GFX.DrawString("M", New Font("Arial", 96, FontStyle.Regular), Brushes.Red, New RectangleF(pos(0).X, pos(0).Y, pos(0).Width, pos(0).Height), centered)
                 If progress >= 13 AndAlso progress <= 19 Then GFX.DrawString("Z", New Font("Arial", 96, FontStyle.Regular), Brushes.Red, New RectangleF(pos(1).X, pos(1).Y, pos(1).Width, pos(1).Height), centered)
@@ -339,8 +335,8 @@ Partial Public Class Form1
                 If progress > 14 Then
                     ' From 8, one object shows at pos(0). From 15, five more appear at pos(1) to
                     ' pos(5), so pos needs six entries here.
-                    For show As Integer = 1 To 5
-                        drawObj(78, pos(show))
+                    For i As Integer = 1 To 5
+                        drawObj(78, pos(i))
                     Next
                 End If
                 GFX.DrawString("Club", New Font("Microsoft Sans Serif", 48, FontStyle.Regular), Brushes.Black, 264, 392)
@@ -371,9 +367,9 @@ Partial Public Class Form1
                 ' two. So 0 and 1 show, 2 and 3 hide, and 4 and 5 show again. Their positions come
                 ' from randGen each time they are drawn.
                 If progress Mod 4 < 2 Then
-                    For show As Integer = 1 To 8
+                    For i As Integer = 1 To 8
                         GFX.DrawString("?", New Font("Courier New", 96, FontStyle.Regular), Brushes.Blue, randGen(0, 700), randGen(0, 500))
-                    Next show
+                    Next i
                 End If
 
             Case game.VECTOR
@@ -387,9 +383,9 @@ Partial Public Class Form1
 
                 Dim titleHatch As New Drawing2D.HatchBrush(Drawing2D.HatchStyle.Cross, Color.Red, Color.MistyRose)
                 GFX.FillRectangle(titleHatch, Me.ClientRectangle)
-                For show As Integer = 0 To 2
-                    drawObj(77, pos(show))
-                Next show
+                For i As Integer = 0 To 2
+                    drawObj(77, pos(i))
+                Next i
                 If progress >= 10 Then GFX.DrawString("The Minez", New Font("Arial", 72, FontStyle.Regular), Brushes.Brown, 140, 240)
                 titleHatch.Dispose()
 
@@ -461,13 +457,13 @@ Partial Public Class Form1
             Case game.FALLINGBLOX
 
                 GFX.FillRectangle(Brushes.Cyan, Me.ClientRectangle)
-                For show As Integer = 0 To 2
-                    Dim f As New SolidBrush(someColorArray(0))
-                    GFX.FillRectangle(f, pos(0))
-                    GFX.FillRectangle(f, pos(1))
-                    GFX.FillRectangle(f, pos(2))
-                    f.Dispose()
-                Next show
+                For i As Integer = 0 To 2
+                    Dim boxBrush As New SolidBrush(someColorArray(0))
+                    GFX.FillRectangle(boxBrush, pos(0))
+                    GFX.FillRectangle(boxBrush, pos(1))
+                    GFX.FillRectangle(boxBrush, pos(2))
+                    boxBrush.Dispose()
+                Next i
                 If progress > 15 Then
                     GFX.DrawString("Falling", New Font("Arial", 72, FontStyle.Regular), Brushes.DarkOrange, 240, 168)
                     GFX.DrawString("Blox", New Font("Arial", 72, FontStyle.Regular), Brushes.DarkOrange, 304, 280)
@@ -533,15 +529,15 @@ Partial Public Class Form1
                 ' There are 51 shapes, indexed 0 to 50, so someColorArray, stuff and pos all need
                 ' at least 51 entries. A stuff value of 1 draws a rectangle, and any other value
                 ' draws an ellipse.
-                For show As Integer = 0 To 50
-                    Dim l As New SolidBrush(someColorArray(show))
-                    If stuff(show) = 1 Then
-                        GFX.FillRectangle(l, pos(show))
+                For i As Integer = 0 To 50
+                    Dim shapeBrush As New SolidBrush(someColorArray(i))
+                    If stuff(i) = 1 Then
+                        GFX.FillRectangle(shapeBrush, pos(i))
                     Else
-                        GFX.FillEllipse(l, pos(show))
+                        GFX.FillEllipse(shapeBrush, pos(i))
                     End If
-                    l.Dispose()
-                Next show
+                    shapeBrush.Dispose()
+                Next i
                 If progress >= 1 Then GFX.DrawString("The", New Font("Arial", 24, FontStyle.Regular), Brushes.Black, 350, 150)
                 If progress >= 4 Then GFX.DrawString("Rite", New Font("Arial", 36, FontStyle.Regular), Brushes.Black, 335, 210)
                 If progress >= 9 Then
@@ -769,17 +765,17 @@ Partial Public Class Form1
                 GFX.FillRectangle(Brushes.LightCyan, Me.ClientRectangle)
                 GFX.FillRectangle(Brushes.White, 136, 96, 520, 112)
                 Dim fillString As String = ""
-                For show As Integer = 0 To yourString.Length - 1
+                For i As Integer = 0 To yourString.Length - 1
                     ' stuff holds one flag per character of yourString. A flag above zero shows
                     ' that character, and anything else leaves a space. Monospaced Courier New
                     ' keeps each shown letter in its final column. stuff needs at least
                     ' yourString.Length entries, and an empty yourString draws an empty string.
-                    If stuff(show) > 0 Then
-                        fillString &= yourString.Substring(show, 1)
+                    If stuff(i) > 0 Then
+                        fillString &= yourString.Substring(i, 1)
                     Else
                         fillString &= " "
                     End If
-                Next show
+                Next i
                 GFX.DrawString(fillString, New Font("Courier New", 72, FontStyle.Bold), Brushes.Blue, 136, 96)
                 If progress > 15 Then GFX.DrawString("@", New Font("Arial", 72, FontStyle.Bold), Brushes.SandyBrown, 332, 224)
                 If progress > 20 Then GFX.DrawString("Time", New Font("Arial", 72, FontStyle.Regular), Brushes.MediumSeaGreen, 264, 352)

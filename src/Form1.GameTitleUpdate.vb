@@ -120,8 +120,8 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
                     ' pos(0) is the growing shape, so only pos(1) to pos(5) are scattered, and pos
                     ' needs six entries.
                     For I = 1 To 5
-                        pos(I).X = CType(randGen(0, 700), Integer)
-                        pos(I).Y = CType(randGen(0, 500), Integer)
+                        pos(I).X = randGen(0, 700)
+                        pos(I).Y = randGen(0, 500)
                     Next
                 End If
                 ' All three statements depend on progress < 30. Inflate(7, 3) followed by the
@@ -363,8 +363,8 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
                     ' Retries random indexes until it hits a slot that is still 0. So stuff needs
                     ' at least yourString.Length entries, and one of them must still be 0 on every
                     ' reveal tick (each multiple of 3 up to 24), or this loop never ends.
-                    Do : Dim a As Integer = randGen(0, yourString.Length - 1)
-                        If stuff(a) = 0 Then stuff(a) = 1 : Exit Do
+                    Do : Dim slot As Integer = randGen(0, yourString.Length - 1)
+                        If stuff(slot) = 0 Then stuff(slot) = 1 : Exit Do
                     Loop
                 End If
                 If progress > 15 Then pressSpace2Play = True

@@ -15,7 +15,7 @@ Partial Public Class Form1
     ''' counts up to a fixed tick before acting.
     ''' </summary>
     Private Sub GameUpdate()
-        Dim i, j, k, glug, z, y, x, t, fff, m, n, q, sX, beh, c, d, e, f, g, h As Integer
+        Dim i, j, k, y, x, n, q, numWilds, c, d, g As Integer
 
         'Hacked items
         If isItemGame() AndAlso wonGame = False Then
@@ -56,7 +56,7 @@ Partial Public Class Form1
                                 ' Win points = (timeLeft \ 10) * (currentEchelon + 1), and the
                                 ' bonus is timeLeft \ 40. With 237 ticks left at echelon 2 that is
                                 ' 23 * 3 = 69 points and a bonus of 5.
-                                exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 40))   'Game is won!!
+                                exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 40)   'Game is won!!
                             Else
                                 getQuery()
                             End If
@@ -118,7 +118,7 @@ Partial Public Class Form1
                     If interm >= 5 Then
                         interm = 0  ' No intermission
                         If numCorrect >= required Then
-                            exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 40))   'Game is won!!
+                            exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 40)   'Game is won!!
                         End If
                     End If
                 End If
@@ -141,7 +141,7 @@ Partial Public Class Form1
                         ' with a bonus of timeLeft \ 50; wrong loses.
                         If interm = 20 Then
                             If yourAns = correctAns Then
-                                exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 50))   'Game is won!!
+                                exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 50)   'Game is won!!
                             Else
                                 exitGame(False, 0, 0)   'Game is lost
                             End If
@@ -194,7 +194,7 @@ Partial Public Class Form1
                     If numCorrect >= required Then
                         ' Points come from the overshoot: (numCorrect - required) \ 100 *
                         ' (currentEchelon + 1). The bonus is the overshoot \ 300.
-                        exitGame(True, CInt(((numCorrect - required) \ 100) * (currentEchelon + 1)), CInt((numCorrect - required) \ 300))  'Game is won!!
+                        exitGame(True, ((numCorrect - required) \ 100) * (currentEchelon + 1), (numCorrect - required) \ 300)  'Game is won!!
                     End If
 
 
@@ -265,7 +265,7 @@ Partial Public Class Form1
                     If numCorrect >= required Then
                         ' Win points come from yourAns: yourAns * (currentEchelon + 1), with a
                         ' bonus of yourAns \ 2.
-                        exitGame(True, CInt(yourAns * (currentEchelon + 1)), CInt(yourAns \ 2))    'Game is won!!
+                        exitGame(True, yourAns * (currentEchelon + 1), yourAns \ 2)    'Game is won!!
                     End If
 
 
@@ -330,7 +330,7 @@ Partial Public Class Form1
                             pos(101) = New Rectangle(320, 0, 152, 48)    'Put edit box far off screen
                             pos(102) = New Rectangle(256, 368, 280, 104)    'Put query box far off screen
                             If numCorrect >= required Then
-                                exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 40))  'Game is won!!
+                                exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 40)  'Game is won!!
                             Else
                                 getQuery()   'Need to get a different query
                             End If
@@ -371,7 +371,7 @@ Partial Public Class Form1
                     ' an X relative to the form.
                     stuff(3) = Cursor.Position.X - Me.Left    'Mouse x coordinate
                     ' The bonus here is timeLeft \ 5, larger than the usual \ 40.
-                    If stuff(0) >= required Then exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 5))
+                    If stuff(0) >= required Then exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 5)
                 End If
 
 
@@ -429,7 +429,7 @@ Partial Public Class Form1
                     ' The win is paid on the tick interm reaches 20. Nothing in this branch sets
                     ' interm back to 0.
                     If interm = 20 Then
-                        exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 40))  'Game is won!!
+                        exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 40)  'Game is won!!
                     End If
                 End If
 
@@ -458,7 +458,7 @@ Partial Public Class Form1
                             If yourAns >= required Then
                                 ' Points = (yourAns - required) \ 100 * (currentEchelon +
                                 ' 1), with a bonus of the overshoot \ 1000.
-                                exitGame(True, CInt(((yourAns - required) \ 100) * (currentEchelon + 1)), CInt((yourAns - required) \ 1000)) 'Game is won!!
+                                exitGame(True, ((yourAns - required) \ 100) * (currentEchelon + 1), (yourAns - required) \ 1000) 'Game is won!!
                             Else
                                 playSFX("wrong.mp3", 3)
                                 exitGame(False, 0, 0)
@@ -516,7 +516,7 @@ Partial Public Class Form1
                             pos(101) = New Rectangle(320, 0, 152, 48)    'Put edit box far off screen
                             pos(102) = New Rectangle(256, 368, 280, 104)    'Put query box far off screen
                             If numCorrect >= required Then
-                                exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 40))  'Game is won!!
+                                exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 40)  'Game is won!!
                             Else
                                 getQuery()   'Need to get a different query
                             End If
@@ -560,7 +560,7 @@ Partial Public Class Form1
                             ' Winning also needs stuff(0) to have reached stuff(1). Otherwise a
                             ' new query is loaded even if numCorrect is enough.
                             If numCorrect >= required AndAlso stuff(0) >= stuff(1) Then
-                                exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 40))  'Game is won!!
+                                exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 40)  'Game is won!!
                             Else
                                 getQuery()
                             End If
@@ -617,7 +617,7 @@ Partial Public Class Form1
                                 End If
                                 ' Points fall as the miss grows. Required 30 with a miss of 8 at
                                 ' echelon 1 gives 22 * 2 = 44.
-                                exitGame(True, CInt((required - Math.Abs(yourAns - correctAns)) * (currentEchelon + 1)), p)   'Game is won!!
+                                exitGame(True, (required - Math.Abs(yourAns - correctAns)) * (currentEchelon + 1), p)   'Game is won!!
                             Else
                                 playSFX("wrong.mp3", 3)
                                 exitGame(False, 0, 0)   'Game is lost
@@ -807,7 +807,7 @@ Partial Public Class Form1
                         Next
                     Next
                     If numCorrect >= required Then
-                        exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 50))  'Game is won!!
+                        exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 50)  'Game is won!!
                     End If
                     For n = 1 To stuff(0)
                         ' The interm = 0 guard starts the collision only once. The block below
@@ -846,10 +846,10 @@ Partial Public Class Form1
                         interm += 1
                         If interm = 23 Then ' Game has ended
 
-                            ' sX counts wilds for the free-roll multiplier.
-                            sX = 0  'The number of wilds in a row
+                            ' numWilds counts wilds for the free-roll multiplier.
+                            numWilds = 0  'The number of wilds in a row
                             For j = 1 To 3
-                                If posID(j) = SYM_WILD Then sX += 1      'Add number of wilds to the pay
+                                If posID(j) = SYM_WILD Then numWilds += 1      'Add number of wilds to the pay
                             Next
 
                             ' Order matters here. The checks run from the best line down and the
@@ -869,69 +869,69 @@ Partial Public Class Form1
                                 correctString = "7 7 7 !!!!!  Excellent!!!!"
                                 ' stuff(11) is the number of celebration items dropped below; it
                                 ' grows with the number of wilds.
-                                stuff(11) = 20 + 10 * sX
-                                If sX = 0 Then
+                                stuff(11) = 20 + 10 * numWilds
+                                If numWilds = 0 Then
                                     stuff(12) = stuff(4) * (currentEchelon + 1)
                                 Else    'FREE ROLLS!! (really good)
                                     ' With wilds the pay doubles per wild. stuff(4) = 100 at
                                     ' echelon 1 with two wilds gives 100 * 2 * 2 * 2 = 800.
-                                    stuff(12) = stuff(4) * (currentEchelon + 1) * 2 * sX
+                                    stuff(12) = stuff(4) * (currentEchelon + 1) * 2 * numWilds
                                 End If
                             ElseIf (posID(1) = SYM_WILD OrElse posID(1) = SYM_BAR) AndAlso (posID(2) = SYM_WILD OrElse posID(2) = SYM_BAR) AndAlso (posID(3) = SYM_WILD OrElse posID(3) = SYM_BAR) Then ' BBBBBBBBBBBB
                                 playSFX("wow.mp3", 2)
                                 correctString = "Bar x3!!!!  Superb!!!!"
-                                stuff(11) = 16 + 8 * sX
-                                If sX = 0 Then
+                                stuff(11) = 16 + 8 * numWilds
+                                If numWilds = 0 Then
                                     stuff(12) = stuff(3) * (currentEchelon + 1)
                                 Else    'FREE ROLLS!! (really good)
-                                    stuff(12) = stuff(3) * (currentEchelon + 1) * 2 * sX
+                                    stuff(12) = stuff(3) * (currentEchelon + 1) * 2 * numWilds
                                 End If
                             ElseIf (posID(1) = SYM_WILD OrElse posID(1) = SYM_PLM) AndAlso (posID(2) = SYM_WILD OrElse posID(2) = SYM_PLM) AndAlso (posID(3) = SYM_WILD OrElse posID(3) = SYM_PLM) Then 'plums
                                 playSFX("cool.mp3")
                                 correctString = "3 Plums!!!  Wonderful!!!"
-                                stuff(11) = 15 + 5 * sX
-                                If sX = 0 Then
+                                stuff(11) = 15 + 5 * numWilds
+                                If numWilds = 0 Then
                                     stuff(12) = stuff(2) * (currentEchelon + 1)
                                 Else 'FREE ROLLS!! (really good)
-                                    stuff(12) = stuff(2) * (currentEchelon + 1) * 2 * sX
+                                    stuff(12) = stuff(2) * (currentEchelon + 1) * 2 * numWilds
                                 End If
                             ElseIf (posID(1) = SYM_WILD OrElse posID(1) = SYM_ORNG) AndAlso (posID(2) = SYM_WILD OrElse posID(2) = SYM_ORNG) AndAlso (posID(3) = SYM_WILD OrElse posID(3) = SYM_ORNG) Then 'oranges
                                 playSFX("wingame.wav")
                                 correctString = "3 Oranges!!  Great!!!"
-                                stuff(11) = 10 + 3 * sX
-                                If sX = 0 Then
+                                stuff(11) = 10 + 3 * numWilds
+                                If numWilds = 0 Then
                                     stuff(12) = stuff(1) * (currentEchelon + 1)
                                 Else 'FREE ROLLS!! (really good)
-                                    stuff(12) = stuff(1) * (currentEchelon + 1) * 2 * sX
+                                    stuff(12) = stuff(1) * (currentEchelon + 1) * 2 * numWilds
                                 End If
                             ElseIf (posID(1) = SYM_WILD OrElse posID(1) = SYM_CHRY) AndAlso (posID(2) = SYM_WILD OrElse posID(2) = SYM_CHRY) AndAlso (posID(3) = SYM_WILD OrElse posID(3) = SYM_CHRY) Then 'CHERRIES!
                                 playSFX("wingame.wav")
                                 correctString = "3 Cherries!  Nice!!"
-                                stuff(11) = 5 + 2 * sX
-                                If sX = 0 Then
+                                stuff(11) = 5 + 2 * numWilds
+                                If numWilds = 0 Then
                                     stuff(12) = stuff(0) * (currentEchelon + 1)
                                 Else 'FREE ROLLS!! (really good)
-                                    stuff(12) = stuff(0) * (currentEchelon + 1) * 2 * sX
+                                    stuff(12) = stuff(0) * (currentEchelon + 1) * 2 * numWilds
                                 End If
                             ElseIf ((posID(1) = SYM_WILD OrElse posID(1) = SYM_CHRY) AndAlso (posID(2) = SYM_WILD OrElse posID(2) = SYM_CHRY)) OrElse ((posID(1) = SYM_WILD OrElse posID(1) = SYM_CHRY) AndAlso (posID(3) = SYM_WILD OrElse posID(3) = SYM_CHRY)) OrElse ((posID(2) = SYM_WILD OrElse posID(2) = SYM_CHRY) AndAlso (posID(3) = SYM_WILD OrElse posID(3) = SYM_CHRY)) Then  'CHERRIES!
                                 playSFX("correct.mp3")
                                 correctString = "2 Cherries:  Good!"
-                                stuff(11) = 2 + sX
-                                If sX = 0 Then
+                                stuff(11) = 2 + numWilds
+                                If numWilds = 0 Then
                                     ' Partial cherry lines pay a fraction of stuff(0): a third for
                                     ' two, a fifteenth for one.
                                     stuff(12) = (stuff(0) / 3) * (currentEchelon + 1)
                                 Else 'FREE ROLLS!! (really good)
-                                    stuff(12) = (stuff(0) / 3) * (currentEchelon + 1) * 2 * sX
+                                    stuff(12) = (stuff(0) / 3) * (currentEchelon + 1) * 2 * numWilds
                                 End If
                             ElseIf (posID(1) = SYM_WILD OrElse posID(1) = SYM_CHRY) OrElse (posID(2) = SYM_WILD OrElse posID(2) = SYM_CHRY) OrElse (posID(3) = SYM_WILD OrElse posID(3) = SYM_CHRY) Then 'CHERRIES!
                                 playSFX("saved.wav")
                                 correctString = "1 Cherry: OK"
-                                stuff(11) = 1 + sX
-                                If sX = 0 Then
+                                stuff(11) = 1 + numWilds
+                                If numWilds = 0 Then
                                     stuff(12) = (stuff(0) / 15) * (currentEchelon + 1)
                                 Else 'FREE ROLLS!! (really good)
-                                    stuff(12) = (stuff(0) / 15) * (currentEchelon + 1) * 2 * sX
+                                    stuff(12) = (stuff(0) / 15) * (currentEchelon + 1) * 2 * numWilds
                                 End If
                             Else  'LOST STUFF
                                 playSFX("buzz.wav")
@@ -955,7 +955,7 @@ Partial Public Class Form1
                                 End If
                                 ' The session is won only if some roll paid. The bonus is
                                 ' numCorrect \ ((currentEchelon + 1) * 100).
-                                exitGame(IIf(numCorrect > 0, True, False), numCorrect, CInt(numCorrect \ ((currentEchelon + 1) * 100)))
+                                exitGame(IIf(numCorrect > 0, True, False), numCorrect, numCorrect \ ((currentEchelon + 1) * 100))
                             Else
                                 interm = 0
                                 spinReels()
@@ -1102,13 +1102,13 @@ Partial Public Class Form1
                     If stuff(0) = 0 Then 'It's te bomb guy!
                         stuff(0) = stuff(1)
                         If posExists(0) = True Then
-                            pos(0) = New Rectangle(randgen(0, 800 - 116), randgen(0, 600 - 156), 116, 156)
+                            pos(0) = New Rectangle(randGen(0, 800 - 116), randGen(0, 600 - 156), 116, 156)
                         End If
                         If posExists(1) = True Then
-                            pos(1) = New Rectangle(randgen(0, 800 - 116), randgen(0, 600 - 156), 116, 156)
+                            pos(1) = New Rectangle(randGen(0, 800 - 116), randGen(0, 600 - 156), 116, 156)
                         End If
                         If posExists(2) = True Then
-                            pos(2) = New Rectangle(randgen(0, 800 - 116), randgen(0, 600 - 156), 116, 156)
+                            pos(2) = New Rectangle(randGen(0, 800 - 116), randGen(0, 600 - 156), 116, 156)
                         End If
                     End If
                 End If
@@ -1151,7 +1151,7 @@ Partial Public Class Form1
                                 playSFX("blox5.wav")
                                 ytxt("Burnt!", pos(i))
                                 If Not posExists(0) AndAlso Not posExists(1) AndAlso Not posExists(2) Then
-                                    exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 60))
+                                    exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 60)
                                     Exit For
                                 End If
                             End If
@@ -1205,7 +1205,7 @@ Partial Public Class Form1
                         ' The answer is judged once, at interm 20, before interm is raised.
                         If interm = 20 Then
                             If yourAns = correctAns Then
-                                exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 40))
+                                exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 40)
                             Else
                                 exitGame(False, 0, 0)
                             End If
@@ -1272,17 +1272,17 @@ Partial Public Class Form1
                                 ' they are in.
                                 If pos(101).IntersectsWith(pos(i)) AndAlso posExists(i) = True Then
                                     If pos(i).X + pos(i).Width / 2 <= pos(0).X + pos(0).Width / 2 AndAlso pos(i).Y + pos(i).Height / 2 <= pos(0).Y + pos(0).Height / 2 Then ' UL
-                                        posAccelX(i) = randgen(2, 8)
-                                        posAccelY(i) = randgen(2, 8)
+                                        posAccelX(i) = randGen(2, 8)
+                                        posAccelY(i) = randGen(2, 8)
                                     ElseIf pos(i).X + pos(i).Width / 2 <= pos(0).X + pos(0).Width / 2 AndAlso pos(i).Y + pos(i).Height / 2 > pos(0).Y + pos(0).Height / 2 Then ' DL
-                                        posAccelX(i) = randgen(2, 8)
-                                        posAccelY(i) = randgen(-8, -2)
+                                        posAccelX(i) = randGen(2, 8)
+                                        posAccelY(i) = randGen(-8, -2)
                                     ElseIf pos(i).X + pos(i).Width / 2 > pos(0).X + pos(0).Width / 2 AndAlso pos(i).Y + pos(i).Height / 2 <= pos(0).Y + pos(0).Height / 2 Then ' UR
-                                        posAccelX(i) = randgen(-8, -2)
-                                        posAccelY(i) = randgen(2, 8)
+                                        posAccelX(i) = randGen(-8, -2)
+                                        posAccelY(i) = randGen(2, 8)
                                     ElseIf pos(i).X + pos(i).Width / 2 > pos(0).X + pos(0).Width / 2 AndAlso pos(i).Y + pos(i).Height / 2 > pos(0).Y + pos(0).Height / 2 Then ' DR
-                                        posAccelX(i) = randgen(-8, -2)
-                                        posAccelY(i) = randgen(-8, -2)
+                                        posAccelX(i) = randGen(-8, -2)
+                                        posAccelY(i) = randGen(-8, -2)
                                     End If
                                 End If
                             Next
@@ -1303,11 +1303,11 @@ Partial Public Class Form1
                                             numCorrect += (yourAns - 1)
                                         End If
                                         posExists(i) = False
-                                        If numCorrect >= required Then exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 40)) : Exit For 'Game is won!!
+                                        If numCorrect >= required Then exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 40) : Exit For 'Game is won!!
                                     Else  'Scissor blox key (green with small scissor in it)
                                         ' The penalty is currentEchelon \ 2 + 1, so 3 at echelon
                                         ' 5. numCorrect never goes below 0.
-                                        Dim loseNum As Integer = CInt((currentEchelon \ 2) + 1)
+                                        Dim loseNum As Integer = (currentEchelon \ 2) + 1
                                         playSFX("blox5.wav")
                                         stuff(2) += 1
                                         errText("Ouch! Lost " & loseNum & " scissors!", Me.ClientRectangle)
@@ -1365,7 +1365,7 @@ Partial Public Class Form1
                         If interm = 20 Then
                             If yourAns = correctAns Then
                                 ' Points here use timeLeft \ 15.
-                                exitGame(True, CInt((timeLeft \ 15) * (currentEchelon + 1)), CInt(timeLeft \ 40))
+                                exitGame(True, (timeLeft \ 15) * (currentEchelon + 1), timeLeft \ 40)
                             Else
                                 exitGame(False, 0, 0)
                             End If
@@ -1444,7 +1444,7 @@ Partial Public Class Form1
                                     exitGame(False, 0, 0)
                                 End If
                                 If stuff(2) = 20 AndAlso stuff(3) = 1 Then
-                                    exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 40))   'They won the game!
+                                    exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 40)   'They won the game!
                                 End If
                             End If
                             interm += 1
@@ -1459,7 +1459,7 @@ Partial Public Class Form1
                         ' A wait starts when stuff(0) = stuff(4). The target then gets a random
                         ' spot of size stuff(1) x stuff(2), wholly inside the field.
                         If stuff(0) = stuff(4) Then
-                            pos(0) = New Rectangle(randgen(0, 800 - stuff(1)), randgen(0, 600 - stuff(2)), stuff(1), stuff(2))
+                            pos(0) = New Rectangle(randGen(0, 800 - stuff(1)), randGen(0, 600 - stuff(2)), stuff(1), stuff(2))
                         End If
                         stuff(0) -= 1
                         ' Alpha rises from 0 to 1 over the wait. The decrement comes first, so
@@ -1469,7 +1469,7 @@ Partial Public Class Form1
                         If stuff(0) <= 0 Then   'Start the z motion!
                             interm += 1
                             'Randomly do a sound (used to see how good people are at figuring it out)
-                            Select Case randgen(0, 11)
+                            Select Case randGen(0, 11)
                                 Case 0 : playSFX("swoosh.mp3")
                                 Case 1 : playSFX("wind.wav")   'WOWOWOW
                                 Case 2 : playSFX("skill.wav") 'ZOOM
@@ -1488,60 +1488,60 @@ Partial Public Class Form1
                             ' all of the direction.
                             Select Case currentEchelon
                                 Case 0, 1, 2 'X - moves at set intervals away or to the mouse (away 80% of the time is always worse than 50% of the time...)
-                                    If randgen(0, 1) = 0 Then
-                                        posVelX(0) = randgen(8, 16) * (currentEchelon + 1)
+                                    If randGen(0, 1) = 0 Then
+                                        posVelX(0) = randGen(8, 16) * (currentEchelon + 1)
                                     Else
-                                        posVelX(0) = randgen(-16, -8) * (currentEchelon + 1)
+                                        posVelX(0) = randGen(-16, -8) * (currentEchelon + 1)
                                     End If
 
-                                    If randgen(0, 1) = 0 Then   'Y - moves only towards mouse
-                                        posVelY(0) = randgen(8, 16) * (currentEchelon + 1)
+                                    If randGen(0, 1) = 0 Then   'Y - moves only towards mouse
+                                        posVelY(0) = randGen(8, 16) * (currentEchelon + 1)
                                     Else
-                                        posVelY(0) = randgen(-16, -8) * (currentEchelon + 1)
+                                        posVelY(0) = randGen(-16, -8) * (currentEchelon + 1)
                                     End If
 
                                 Case 3, 4    'X - moves at set intervals ONLY away or to the mouse
-                                    If randgen(0, 1) = 0 Then
-                                        If randgen(0, 1) = 0 Then
-                                            posVelX(0) = randgen(8, 16) * (currentEchelon + 1)
+                                    If randGen(0, 1) = 0 Then
+                                        If randGen(0, 1) = 0 Then
+                                            posVelX(0) = randGen(8, 16) * (currentEchelon + 1)
                                         Else
-                                            posVelX(0) = randgen(-16, -8) * (currentEchelon + 1)
+                                            posVelX(0) = randGen(-16, -8) * (currentEchelon + 1)
                                         End If
                                     Else
                                         ' The cursor point is made relative to the form, with Y
                                         ' reduced by 20 more, the same as in every cursor test
                                         ' here.
                                         If Cursor.Position.X - Me.Left >= pos(0).Left + pos(0).Width / 2 Then
-                                            posVelX(0) = randgen(8, 16) * (currentEchelon + 1)
+                                            posVelX(0) = randGen(8, 16) * (currentEchelon + 1)
                                         Else
-                                            posVelX(0) = randgen(-16, -8) * (currentEchelon + 1)
+                                            posVelX(0) = randGen(-16, -8) * (currentEchelon + 1)
                                         End If
                                     End If
 
-                                    If randgen(0, 1) = 0 Then   'Y - moves only towards mouse
-                                        If randgen(0, 1) = 0 Then
-                                            posVelY(0) = randgen(8, 16) * (currentEchelon + 1)
+                                    If randGen(0, 1) = 0 Then   'Y - moves only towards mouse
+                                        If randGen(0, 1) = 0 Then
+                                            posVelY(0) = randGen(8, 16) * (currentEchelon + 1)
                                         Else
-                                            posVelY(0) = randgen(-16, -8) * (currentEchelon + 1)
+                                            posVelY(0) = randGen(-16, -8) * (currentEchelon + 1)
                                         End If
                                     Else
                                         If Cursor.Position.Y - Me.Top - 20 >= pos(0).Top + pos(0).Height / 2 Then
-                                            posVelY(0) = randgen(8, 16) * (currentEchelon + 1)
+                                            posVelY(0) = randGen(8, 16) * (currentEchelon + 1)
                                         Else
-                                            posVelY(0) = randgen(-16, -8) * (currentEchelon + 1)
+                                            posVelY(0) = randGen(-16, -8) * (currentEchelon + 1)
                                         End If
                                     End If
                                 Case 5, 6 'X - random and is bad  Y - random and is good
                                     If Cursor.Position.X - Me.Left >= pos(0).Left + pos(0).Width / 2 Then
-                                        posVelX(0) = randgen(8, 16) * (currentEchelon + 1) '(GOOD)
+                                        posVelX(0) = randGen(8, 16) * (currentEchelon + 1) '(GOOD)
                                     Else
-                                        posVelX(0) = randgen(-16, -8) * (currentEchelon + 1) '(BAD)
+                                        posVelX(0) = randGen(-16, -8) * (currentEchelon + 1) '(BAD)
                                     End If
 
                                     If Cursor.Position.Y - Me.Top - 20 >= pos(0).Top + pos(0).Height / 2 Then
-                                        posVelY(0) = randgen(8, 16) * (currentEchelon + 1) '(BAD)
+                                        posVelY(0) = randGen(8, 16) * (currentEchelon + 1) '(BAD)
                                     Else
-                                        posVelY(0) = randgen(-16, -8) * (currentEchelon + 1) '(GOOD)
+                                        posVelY(0) = randGen(-16, -8) * (currentEchelon + 1) '(GOOD)
                                     End If
                             End Select
                         End If
@@ -1563,15 +1563,15 @@ Partial Public Class Form1
                             ' currentEchelon - 4, i.e. 3..5.
                             Case 7, 8, 9
                                 If Cursor.Position.X - Me.Left >= pos(0).Left + pos(0).Width / 2 Then
-                                    posVelX(0) = randgen(8, 16) * (currentEchelon - 4) '(GOOD) KEEP
+                                    posVelX(0) = randGen(8, 16) * (currentEchelon - 4) '(GOOD) KEEP
                                 Else
-                                    posVelX(0) = randgen(-16, -8) * (currentEchelon - 4) '(BAD) KEEP
+                                    posVelX(0) = randGen(-16, -8) * (currentEchelon - 4) '(BAD) KEEP
                                 End If
 
                                 If Cursor.Position.Y - Me.Top - 20 >= pos(0).Top + pos(0).Height / 2 Then
-                                    posVelY(0) = randgen(8, 16) * (currentEchelon - 4) '(BAD) KEEP
+                                    posVelY(0) = randGen(8, 16) * (currentEchelon - 4) '(BAD) KEEP
                                 Else
-                                    posVelY(0) = randgen(-16, -8) * (currentEchelon - 4) '(GOOD) KEEP
+                                    posVelY(0) = randGen(-16, -8) * (currentEchelon - 4) '(GOOD) KEEP
                                 End If
                         End Select
                         'Pos movement
@@ -1642,7 +1642,7 @@ Partial Public Class Form1
                         playSFX("wrong.mp3", 3)
                     End If
                     If interm = 20 Then
-                        exitGame(piss, yourAns, CInt(yourAns \ 20))  'End game fast and dexterously
+                        exitGame(piss, yourAns, yourAns \ 20)  'End game fast and dexterously
                     End If
                     interm += 1
                 End If
@@ -1729,7 +1729,7 @@ Partial Public Class Form1
                     For i = 0 To 14
                         ' 768 and 536 are 800 - 32 and 600 - 64, so each 32 x 64 item lies inside
                         ' the field.
-                        pos(i) = New Rectangle(randgen(0, 768), randgen(0, 536), 32, 64)
+                        pos(i) = New Rectangle(randGen(0, 768), randGen(0, 536), 32, 64)
                     Next
                 Else
                     ' The result is decided on the first tick at which interm has reached 10.
@@ -1740,7 +1740,7 @@ Partial Public Class Form1
                             ' Points = (numCorrect - required) \ (75 * (currentEchelon + 1)). An
                             ' overshoot of 1000 at echelon 1 gives 6, with a bonus of 1000 \ 120 =
                             ' 8.
-                            exitGame(True, CInt((numCorrect - required) \ (75 * (currentEchelon + 1))), CInt((numCorrect - required) \ 120))   'Game is won!!
+                            exitGame(True, (numCorrect - required) \ (75 * (currentEchelon + 1)), (numCorrect - required) \ 120)   'Game is won!!
                         Else
                             exitGame(False, 0, 0)   'Game is lost
                             playSFX("wrong.mp3", 3)
@@ -1799,7 +1799,7 @@ Partial Public Class Form1
                     If interm > 50 Then  '5 seconds in air is enough...
                         'AI attemps to jump into the tree.  Sometimes he makes it and sometimes he doesn't...  If he does, the level is won...
                         If pos(1).IntersectsWith(pos(2)) Then  'Win
-                            exitGame(True, CInt(numCorrect * 15 * (currentEchelon + 1)), CInt(numCorrect))    'Game is won!!
+                            exitGame(True, numCorrect * 15 * (currentEchelon + 1), numCorrect)    'Game is won!!
                         Else  'Lose
                             playSFX("buzz.wav")
                             numCorrect -= 1
@@ -1845,12 +1845,12 @@ Partial Public Class Form1
                         stuff(6) = 1
                         ' This reads correctAns, which is set at tick 1 of each round. If stuff(5)
                         ' = 1, this line runs first in that tick and reads 0.
-                        stuff(25) = randgen(0, MAXRPSHINT(correctAns))   'This is how many taps he has to see if you got right
+                        stuff(25) = randGen(0, MAXRPSHINT(correctAns))   'This is how many taps he has to see if you got right
                     End If
                     If stuff(4) = 1 Then
                         playSFX("1.wav")
                         ' The opponent's choice is drawn at tick 1, from 1..7 here (1..3 in RPS).
-                        correctAns = randgen(RPS_ROCK, RPS_SPO)
+                        correctAns = randGen(RPS_ROCK, RPS_SPO)
                     End If
                     If stuff(4) = 11 Then
                         playSFX("2.wav")
@@ -2015,7 +2015,7 @@ Partial Public Class Form1
                         ' 94 x 202 size.
                         stuff(3) = 15 - currentEchelon    'Delay
                         If Not wonGame Then
-                            pos(0) = New Rectangle(randgen(0, 800 - 94), randgen(0, 600 - 202), 94, 202)
+                            pos(0) = New Rectangle(randGen(0, 800 - 94), randGen(0, 600 - 202), 94, 202)
                         End If
                     End If
                 End If
@@ -2043,10 +2043,10 @@ Partial Public Class Form1
                     If stuff(3) = 0 Then
                         stuff(3) = 15 - currentEchelon    'Delay
                         If posExists(0) = True Then
-                            pos(0) = New Rectangle(randgen(0, 800 - 112), randgen(0, 600 - 176), 112, 176)
+                            pos(0) = New Rectangle(randGen(0, 800 - 112), randGen(0, 600 - 176), 112, 176)
                         End If
                         If posExists(1) = True Then
-                            pos(1) = New Rectangle(randgen(0, 800 - 112), randgen(0, 600 - 176), 112, 176)
+                            pos(1) = New Rectangle(randGen(0, 800 - 112), randGen(0, 600 - 176), 112, 176)
                         End If
                     End If
                 End If
@@ -2077,25 +2077,25 @@ Partial Public Class Form1
                                         playSFX("death1.wav")  'Ow, ugh!
                                         For k = 100 To 104  'Give axes to the enemy
                                             posExists(k) = True
-                                            pos(k).X = pos(j).Left + randgen(-40, 152)
-                                            pos(k).Y = pos(j).Bottom + randgen(-10, 20)
+                                            pos(k).X = pos(j).Left + randGen(-40, 152)
+                                            pos(k).Y = pos(j).Bottom + randGen(-10, 20)
                                         Next
                                     Case 10 To 24
                                         playSFX("claw.mp3")  'attacks!
                                         For k = 100 To 104  'Give claws to the enemy (some)
-                                            If randgen(0, 10) <= 3 Then
+                                            If randGen(0, 10) <= 3 Then
                                                 posExists(k) = True
-                                                pos(k).X = pos(j).Left + randgen(-40, 152)
-                                                pos(k).Y = pos(j).Bottom + randgen(-10, 20)
+                                                pos(k).X = pos(j).Left + randGen(-40, 152)
+                                                pos(k).Y = pos(j).Bottom + randGen(-10, 20)
                                             End If
                                         Next
                                     Case Else '1 - 9
                                         playSFX("blox1.wav")  'weak attacks!
                                         For k = 100 To 104  'Give claws to the enemy (few)
-                                            If randgen(0, 10) <= 0 Then
+                                            If randGen(0, 10) <= 0 Then
                                                 posExists(k) = True
-                                                pos(k).X = pos(j).Left + randgen(-40, 152)
-                                                pos(k).Y = pos(j).Bottom + randgen(-10, 20)
+                                                pos(k).X = pos(j).Left + randGen(-40, 152)
+                                                pos(k).Y = pos(j).Bottom + randGen(-10, 20)
                                             End If
                                         Next
                                 End Select
@@ -2106,7 +2106,7 @@ Partial Public Class Form1
                                     playSFX("blox5.wav")
                                     ytxt("Crax!", pos(j))
                                     If Not posExists(0) AndAlso Not posExists(1) Then   'both broken...
-                                        exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 60))
+                                        exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 60)
                                         Exit Select
                                     End If
                                 End If
@@ -2131,7 +2131,7 @@ Partial Public Class Form1
                             For i = 0 To stuff(2)
                                 ' Block size is 64 + 16 * currentEchelon (96 px at echelon 2),
                                 ' placed wholly inside the field.
-                                pos(i) = New Rectangle(randgen(0, 800 - (64 + (16 * currentEchelon))), randgen(0, 600 - (64 + (16 * currentEchelon))), (64 + (16 * currentEchelon)), (64 + (16 * currentEchelon)))
+                                pos(i) = New Rectangle(randGen(0, 800 - (64 + (16 * currentEchelon))), randGen(0, 600 - (64 + (16 * currentEchelon))), (64 + (16 * currentEchelon)), (64 + (16 * currentEchelon)))
                             Next
                             numCorrect += 1
                             stuff(3) = 0   'Reset it to not win
@@ -2147,7 +2147,7 @@ Partial Public Class Form1
                         ' px item fits.
                         If posExists(x) = False AndAlso randGen(0, 200) < 2 Then ' Speed of vanilla food item (THE CAKE!)
                             posExists(x) = True
-                            pos(x) = New Rectangle(randgen(0, 768), randgen(0, 568), 32, 32)
+                            pos(x) = New Rectangle(randGen(0, 768), randGen(0, 568), 32, 32)
                         End If
                     Next
                     For i = 0 To stuff(2)
@@ -2188,10 +2188,10 @@ Partial Public Class Form1
                         ' 1..stuff(1) are sized 72 + 6 * currentEchelon by 42 + 3 *
                         ' currentEchelon.
                         stuff(0) = 15 - currentEchelon    'New z location (use timer object)
-                        pos(0) = New Rectangle(randgen(0, 800 - 144), randgen(0, 600 - 84), 144, 84)
+                        pos(0) = New Rectangle(randGen(0, 800 - 144), randGen(0, 600 - 84), 144, 84)
                         If currentEchelon > 0 Then  'SHUFFLE the coulmn
                             For i = 1 To stuff(1)
-                                pos(i) = New Rectangle(randgen(0, 800 - (currentEchelon * 6)), randgen(0, 600 - (currentEchelon * 3)), (72 + (currentEchelon * 6)), (42 + (currentEchelon * 3)))
+                                pos(i) = New Rectangle(randGen(0, 800 - (currentEchelon * 6)), randGen(0, 600 - (currentEchelon * 3)), (72 + (currentEchelon * 6)), (42 + (currentEchelon * 3)))
                             Next
                         End If
                         ' pos(50) keeps a copy of the button's new rectangle.
@@ -2254,7 +2254,7 @@ Partial Public Class Form1
                             ElseIf Math.Abs(yourAns - correctAns) <= required / 2 Then
                                 p = 2
                             End If
-                            exitGame(True, CInt((required - Math.Abs(yourAns - correctAns)) * (currentEchelon + 1)), p)   'Game is won!!
+                            exitGame(True, (required - Math.Abs(yourAns - correctAns)) * (currentEchelon + 1), p)   'Game is won!!
                         Else
                             playSFX("wrong.mp3", 3)
                             exitGame(False, 0, 0)   'Game is lost
@@ -2307,7 +2307,7 @@ Partial Public Class Form1
 
                 If timeLeft <= 80 AndAlso timeLeft Mod 20 = 0 AndAlso interm = 0 AndAlso wonGame = False Then playSFX("time.wav", 2)
                 If numCorrect >= required AndAlso wonGame = False Then
-                    exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 30)) 'You win the game
+                    exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 30) 'You win the game
                 End If
 
                 If interm > 0 AndAlso wonGame = False Then
@@ -2360,7 +2360,7 @@ Partial Public Class Form1
                             getQuery() 'Get a new query
                         End If
                         If numCorrect >= required Then  'Game is won!!
-                            exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 150))
+                            exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 150)
                         End If
                     End If
                 End If
@@ -2396,7 +2396,7 @@ Partial Public Class Form1
                         pos(6) = New Rectangle(256, 368, 280, 104)     'Move the text box out of the way now
                         If numCorrect < required Then getQuery() 'Get a new query
                         If numCorrect >= required Then  'Game is won!!
-                            exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 150))
+                            exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 150)
                         End If
                     End If
                     ' A wrong answer keeps the clock running through the intermission.
@@ -2436,7 +2436,7 @@ Partial Public Class Form1
                         If numCorrect >= required Then
                             ' Points = (numCorrect - required) \ (50 * (currentEchelon + 1)), with
                             ' a bonus of the overshoot \ 100.
-                            exitGame(True, CInt((numCorrect - required) \ (50 * (currentEchelon + 1))), CInt((numCorrect - required) \ 100))   'Game is won!!
+                            exitGame(True, (numCorrect - required) \ (50 * (currentEchelon + 1)), (numCorrect - required) \ 100)   'Game is won!!
                         Else
                             exitGame(False, 0, 0)   'Game is lost
                             playSFX("wrong.mp3", 3)
@@ -2486,7 +2486,7 @@ Partial Public Class Form1
                         pos(6) = New Rectangle(256, 368, 280, 104)     'Move the text box out of the way now
                         If numCorrect < required Then getQuery() 'Get a new query
                         If numCorrect >= required Then  'Game is won!!
-                            exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 150))
+                            exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 150)
                         End If
                     End If
                     If yourAns <> correctAns AndAlso interm > 0 Then
@@ -2523,7 +2523,7 @@ Partial Public Class Form1
                             ElseIf Math.Abs(yourAns - correctAns) <= required / 2 Then
                                 p = 1
                             End If
-                            exitGame(True, CInt((required - Math.Abs(yourAns - correctAns)) * (currentEchelon + 1)), p)   'Game is won!!
+                            exitGame(True, (required - Math.Abs(yourAns - correctAns)) * (currentEchelon + 1), p)   'Game is won!!
                         Else
                             playSFX("wrong.mp3", 3)
                             exitGame(False, 0, 0)   'Game is lost
@@ -2602,7 +2602,7 @@ Partial Public Class Form1
                             ElseIf Math.Abs(yourAns - correctAns) <= required / 2 Then
                                 p = 1
                             End If
-                            exitGame(True, CInt((required - Math.Abs(yourAns - correctAns)) * (currentEchelon + 1)), p)   'Game is won!!
+                            exitGame(True, (required - Math.Abs(yourAns - correctAns)) * (currentEchelon + 1), p)   'Game is won!!
                         Else
                             playSFX("wrong.mp3", 3)
                             exitGame(False, 0, 0)   'Game is lost
@@ -2695,7 +2695,7 @@ Partial Public Class Form1
                         ' overshoot \ 3.
                         If numCorrect > 5 Then
                             If yourAns >= required Then
-                                exitGame(True, CInt((yourAns - required) * 2 * (currentEchelon + 1)), CInt((yourAns - required) \ 3))   'Game is won!!
+                                exitGame(True, (yourAns - required) * 2 * (currentEchelon + 1), (yourAns - required) \ 3)   'Game is won!!
                             Else
                                 exitGame(False, 0, 0)
                             End If
@@ -2721,7 +2721,7 @@ Partial Public Class Form1
                     ' A right answer wins at interm 20; a wrong one loses at 30.
                     If yourAns = correctAns Then
                         If interm = 20 Then
-                            exitGame(True, CInt((timeLeft \ 5) * (currentEchelon + 1)), CInt(timeLeft \ 10))   'Game is won!!
+                            exitGame(True, (timeLeft \ 5) * (currentEchelon + 1), timeLeft \ 10)   'Game is won!!
                         End If
                     ElseIf interm = 30 Then
                         exitGame(False, 0, 0)
@@ -2822,7 +2822,7 @@ Partial Public Class Form1
                         interm = 0 ' No intermission
                         pos(4) = New Rectangle(272, 32, 240, 56) 'Move the text box out of the way now
                         If yourString = correctString Then  'Win!!
-                            exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), CInt(timeLeft \ 50))
+                            exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 50)
                         Else  'You effed up, buddy boy
                             exitGame(False, 0, 0)
                         End If
@@ -2866,7 +2866,7 @@ Partial Public Class Form1
                         If yourString = correctString Then  'WIN!!
                             ' Points = (letters - clues) * (currentEchelon + 1) * 15. Eight
                             ' letters and 3 clues at echelon 1 give 150, with a bonus of 4.
-                            exitGame(True, CInt((correctString.Length - yourAns) * (currentEchelon + 1) * 15), correctString.Length - yourAns - 1)
+                            exitGame(True, (correctString.Length - yourAns) * (currentEchelon + 1) * 15, correctString.Length - yourAns - 1)
                         End If
                     End If
                 End If
@@ -2947,11 +2947,11 @@ Partial Public Class Form1
                     End If
                     If stuff(4) = stuff(5) Then   ' End of His waiting
                         stuff(6) = 1
-                        stuff(25) = randgen(0, MAXRPSHINT(correctAns))   'This is how many taps he has to see if you got right
+                        stuff(25) = randGen(0, MAXRPSHINT(correctAns))   'This is how many taps he has to see if you got right
                     End If
                     If stuff(4) = 1 Then
                         playSFX("1.wav")
-                        correctAns = randgen(RPS_ROCK, RPS_SCIS)
+                        correctAns = randGen(RPS_ROCK, RPS_SCIS)
                     End If
                     If stuff(4) = 11 Then
                         playSFX("2.wav")
@@ -3083,7 +3083,7 @@ Partial Public Class Form1
                     If yourAns >= required Then
                         ' The bonus divisor is (currentEchelon + 1) ^ 2 * 100, e.g. 900 at echelon
                         ' 2.
-                        exitGame(True, CInt((yourAns - required) \ 10), CInt((yourAns - required) \ CLng((((currentEchelon + 1) ^ 2) * 100))))
+                        exitGame(True, (yourAns - required) \ 10, CInt((yourAns - required) \ CLng((((currentEchelon + 1) ^ 2) * 100))))
                     Else
                         playSFX("wrong.mp3", 3)
                         exitGame(False, 0, 0)
@@ -3118,7 +3118,7 @@ Partial Public Class Form1
                         ' VB applies * before \, so this is (correctAns - required) \ (10 *
                         ' (currentEchelon + 1)). An overshoot of 100 at echelon 1 gives 100 \ 20 =
                         ' 5 points and a bonus of 100 \ 10 = 10.
-                        exitGame(True, CInt((correctAns - required) \ 10 * (currentEchelon + 1)), CInt((correctAns - required) \ 10))   'Game is won!!
+                        exitGame(True, (correctAns - required) \ 10 * (currentEchelon + 1), (correctAns - required) \ 10)   'Game is won!!
                     Else
                         playSFX("wrong.mp3", 3)
                         exitGame(False, 0, 0)   'Game is lost
@@ -3164,7 +3164,7 @@ Partial Public Class Form1
                             TextBox1.Enabled = False
                             ' Points = (timeLeft \ 20) * (currentEchelon + 1), with a bonus of
                             ' timeLeft \ 200.
-                            exitGame(True, CInt((timeLeft \ 20) * (currentEchelon + 1)), CInt(timeLeft \ 200))
+                            exitGame(True, (timeLeft \ 20) * (currentEchelon + 1), timeLeft \ 200)
                         End If
                     End If
                 End If

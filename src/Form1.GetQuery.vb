@@ -14,7 +14,7 @@ Partial Public Class Form1
 
 
 
-        Dim NumDig1, NumDig2, i, j, m As Integer
+        Dim minLen, maxLen, i, j, m As Integer
         Dim a, b, c, d, rN1, rN2 As Integer
         Select Case gameClicked
             Case game.DEL33T    '0 ==> del33t
@@ -428,34 +428,34 @@ Partial Public Class Form1
             Case game.UNSCRAMBLE
                 Select Case currentEchelon
                     Case 0
-                        NumDig1 = 3
-                        NumDig2 = 3
+                        minLen = 3
+                        maxLen = 3
                     Case 1
-                        NumDig1 = 3
-                        NumDig2 = 4
+                        minLen = 3
+                        maxLen = 4
                     Case 2, 3
-                        NumDig1 = 3
-                        NumDig2 = 5
+                        minLen = 3
+                        maxLen = 5
                     Case 4
-                        NumDig1 = 4
-                        NumDig2 = 4
+                        minLen = 4
+                        maxLen = 4
                     Case 5
-                        NumDig1 = 4
-                        NumDig2 = 5
+                        minLen = 4
+                        maxLen = 5
                     Case 6
-                        NumDig1 = 5
-                        NumDig2 = 5
+                        minLen = 5
+                        maxLen = 5
                     Case 7
-                        NumDig1 = 5
-                        NumDig2 = 6
+                        minLen = 5
+                        maxLen = 6
                     Case 8
-                        NumDig1 = 5
-                        NumDig2 = 7
+                        minLen = 5
+                        maxLen = 7
                     Case 9
-                        NumDig1 = 6
-                        NumDig2 = 99
+                        minLen = 6
+                        maxLen = 99
                 End Select
-                correctString = getWord(NumDig1, NumDig2).ToUpper
+                correctString = getWord(minLen, maxLen).ToUpper
                 scrambled = scramble(correctString).ToUpper
                 getQueryBMP()
                 TextBox1.Enabled = True
@@ -468,37 +468,37 @@ Partial Public Class Form1
                 ' widening the pool of words.
                 Select Case currentEchelon
                     Case 0
-                        NumDig1 = 6
-                        NumDig2 = 9
+                        minLen = 6
+                        maxLen = 9
                     Case 1
-                        NumDig1 = 6
-                        NumDig2 = 10
+                        minLen = 6
+                        maxLen = 10
                     Case 2
-                        NumDig1 = 5
-                        NumDig2 = 10
+                        minLen = 5
+                        maxLen = 10
                     Case 3
-                        NumDig1 = 5
-                        NumDig2 = 11
+                        minLen = 5
+                        maxLen = 11
                     Case 4
-                        NumDig1 = 5
-                        NumDig2 = 12
+                        minLen = 5
+                        maxLen = 12
                     Case 5
-                        NumDig1 = 5
-                        NumDig2 = 13
+                        minLen = 5
+                        maxLen = 13
                     Case 6
-                        NumDig1 = 4
-                        NumDig2 = 14
+                        minLen = 4
+                        maxLen = 14
                     Case 7
-                        NumDig1 = 4
-                        NumDig2 = 15
+                        minLen = 4
+                        maxLen = 15
                     Case 8
-                        NumDig1 = 3
-                        NumDig2 = 99
+                        minLen = 3
+                        maxLen = 99
                     Case 9
-                        NumDig1 = 2
-                        NumDig2 = 99
+                        minLen = 2
+                        maxLen = 99
                 End Select
-                correctString = getWord(NumDig1, NumDig2)
+                correctString = getWord(minLen, maxLen)
                 ' The first letter is hidden by "_" and the rest is shown in capitals, so the word
                 ' needs at least one character.
                 scrambled = "_" + correctString.Substring(1, correctString.Length - 1).ToUpper()
@@ -769,10 +769,10 @@ Partial Public Class Form1
             Case game.MZ2K5
                 Dim w As Integer
                 w = 1
-                Dim correctIdeal(5) As String
-                correctIdeal(1) = ""
-                correctIdeal(2) = ""
-                correctIdeal(3) = ""
+                Dim usedDecoy(5) As String
+                usedDecoy(1) = ""
+                usedDecoy(2) = ""
+                usedDecoy(3) = ""
 
 
                 stuff(9) = randGen(0, 1) 'need to think of harder
@@ -812,10 +812,10 @@ Partial Public Class Form1
                                     If randGen(1, 100) <= 24 - currentEchelon * 2 Then
                                         choiceString(i) = artistF(randGen(0, MAXFAKE))
                                     End If
-                                Loop While Abs(diff(rN2) - currentEchelon) > 1 OrElse choiceString(i) = correctIdeal(1) OrElse choiceString(i) = correctIdeal(2) OrElse choiceString(i) = correctIdeal(3) OrElse String.Compare(choiceString(i), artist(rN1), True) = 0
+                                Loop While Abs(diff(rN2) - currentEchelon) > 1 OrElse choiceString(i) = usedDecoy(1) OrElse choiceString(i) = usedDecoy(2) OrElse choiceString(i) = usedDecoy(3) OrElse String.Compare(choiceString(i), artist(rN1), True) = 0
                                 ' Only slots 1 to 3 are ever compared, because the fourth
                                 ' distractor is the last one drawn and needs no later check.
-                                correctIdeal(w) = choiceString(i)
+                                usedDecoy(w) = choiceString(i)
                                 w += 1
                             Else
                                 choiceString(i) = artist(rN1)
@@ -843,8 +843,8 @@ Partial Public Class Form1
                                     If randGen(1, 100) <= 24 - currentEchelon * 2 Then
                                         choiceString(i) = songF(randGen(0, MAXFAKE))
                                     End If
-                                Loop While Abs(diff(rN2) - currentEchelon) > 1 OrElse choiceString(i) = correctIdeal(1) OrElse choiceString(i) = correctIdeal(2) OrElse choiceString(i) = correctIdeal(3) OrElse String.Compare(choiceString(i), song(rN1), True) = 0
-                                correctIdeal(w) = choiceString(i)
+                                Loop While Abs(diff(rN2) - currentEchelon) > 1 OrElse choiceString(i) = usedDecoy(1) OrElse choiceString(i) = usedDecoy(2) OrElse choiceString(i) = usedDecoy(3) OrElse String.Compare(choiceString(i), song(rN1), True) = 0
+                                usedDecoy(w) = choiceString(i)
                                 w += 1
                             Else
                                 choiceString(i) = song(rN1)
@@ -872,8 +872,8 @@ Partial Public Class Form1
                                     If randGen(1, 100) <= 24 - currentEchelon * 2 Then
                                         choiceString(i) = quanF(randGen(0, MAXFAKEMETRIX))
                                     End If
-                                Loop While Abs(CType(diffMet(rN2), Double) - currentEchelon) > 1 OrElse choiceString(i) = correctIdeal(1) OrElse choiceString(i) = correctIdeal(2) OrElse choiceString(i) = correctIdeal(3) OrElse String.Compare(choiceString(i), quan(rN1), True) = 0
-                                correctIdeal(w) = choiceString(i)
+                                Loop While Abs(CType(diffMet(rN2), Double) - currentEchelon) > 1 OrElse choiceString(i) = usedDecoy(1) OrElse choiceString(i) = usedDecoy(2) OrElse choiceString(i) = usedDecoy(3) OrElse String.Compare(choiceString(i), quan(rN1), True) = 0
+                                usedDecoy(w) = choiceString(i)
                                 w += 1
                             Else
                                 choiceString(i) = quan(rN1)
@@ -900,8 +900,8 @@ Partial Public Class Form1
                                     If randGen(1, 100) <= 24 - currentEchelon * 2 Then
                                         choiceString(i) = "The number of " + measF(randGen(0, MAXFAKEMETRIX))
                                     End If
-                                Loop While Abs(CType(diffMet(rN2), Double) - currentEchelon) > 1 OrElse choiceString(i) = correctIdeal(1) OrElse choiceString(i) = correctIdeal(2) OrElse choiceString(i) = correctIdeal(3) OrElse String.Compare(choiceString(i), "The number of " + meas(rN1), True) = 0
-                                correctIdeal(w) = choiceString(i)
+                                Loop While Abs(CType(diffMet(rN2), Double) - currentEchelon) > 1 OrElse choiceString(i) = usedDecoy(1) OrElse choiceString(i) = usedDecoy(2) OrElse choiceString(i) = usedDecoy(3) OrElse String.Compare(choiceString(i), "The number of " + meas(rN1), True) = 0
+                                usedDecoy(w) = choiceString(i)
                                 w += 1
                             Else
                                 choiceString(i) = "The number of " + meas(rN1)

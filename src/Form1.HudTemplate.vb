@@ -1,7 +1,7 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
+#Region " HUD templates "
 
     Private Sub initTemplate(ByVal whatTem As Integer)
         'whatTem says which hud do I need to look through?
@@ -55,16 +55,16 @@ Partial Public Class Form1
                 Select Case gameClicked
                     ' Each unit word is placed as an offset from (640, 0). For example, "grams"
                     ' lands at (696, 56) and "broken" at (632, 8).
-                    Case game.space3 : fntFromBmp.Recolor = True : fntFromBmp.Foreground = Color.Red : HUDBmp(3) = fntFromBmp.getString("grams") : g.DrawImageUnscaled(HUDBmp(3), (640 + 56), (0 + 48)) : HUDBmp(3).Dispose()
-                    Case game.slots : fntFromBmp.Recolor = True : fntFromBmp.Foreground = Color.Green : HUDBmp(3) = fntFromBmp.getString("bux") : g.DrawImageUnscaled(HUDBmp(3), (640 + 40), (0 + 8)) : HUDBmp(3).Dispose()
-                    Case game.squareZia : fntFromBmp.Recolor = True : fntFromBmp.Foreground = Color.Orange : HUDBmp(3) = fntFromBmp.getString("placed") : g.DrawImageUnscaled(HUDBmp(3), (640 + 32), (0 + 8)) : HUDBmp(3).Dispose()
-                    Case game.Cold2 : fntFromBmp.Recolor = True : fntFromBmp.Foreground = Color.Blue : HUDBmp(3) = fntFromBmp.getString("broken") : g.DrawImageUnscaled(HUDBmp(3), (640 - 8), (0 + 8)) : HUDBmp(3).Dispose()
+                    Case game.SPACE3 : fntFromBmp.Recolor = True : fntFromBmp.Foreground = Color.Red : HUDBmp(3) = fntFromBmp.getString("grams") : g.DrawImageUnscaled(HUDBmp(3), (640 + 56), (0 + 48)) : HUDBmp(3).Dispose()
+                    Case game.SLOTS : fntFromBmp.Recolor = True : fntFromBmp.Foreground = Color.Green : HUDBmp(3) = fntFromBmp.getString("bux") : g.DrawImageUnscaled(HUDBmp(3), (640 + 40), (0 + 8)) : HUDBmp(3).Dispose()
+                    Case game.SQUAREZIA : fntFromBmp.Recolor = True : fntFromBmp.Foreground = Color.Orange : HUDBmp(3) = fntFromBmp.getString("placed") : g.DrawImageUnscaled(HUDBmp(3), (640 + 32), (0 + 8)) : HUDBmp(3).Dispose()
+                    Case game.COLD2 : fntFromBmp.Recolor = True : fntFromBmp.Foreground = Color.Blue : HUDBmp(3) = fntFromBmp.getString("broken") : g.DrawImageUnscaled(HUDBmp(3), (640 - 8), (0 + 8)) : HUDBmp(3).Dispose()
                     ' Shadow stays off for the rest of this call once it is cleared here.
-                    Case game.scissors61 : fntFromBmp.Recolor = True : fntFromBmp.Foreground = Color.Black : fntFromBmp.Shadow = False : HUDBmp(3) = fntFromBmp.getString("scissors") : g.DrawImageUnscaled(HUDBmp(3), (640 - 16), (0 + 8)) : HUDBmp(3).Dispose()
-                    Case game.pencilGame, game.thePen15Club : fntFromBmp.Recolor = True : fntFromBmp.Foreground = Color.Black : fntFromBmp.Shadow = False : HUDBmp(3) = fntFromBmp.getString("px") : g.DrawImageUnscaled(HUDBmp(3), (640 + 72), (0 + 8)) : HUDBmp(3).Dispose()
+                    Case game.SCISSORS61 : fntFromBmp.Recolor = True : fntFromBmp.Foreground = Color.Black : fntFromBmp.Shadow = False : HUDBmp(3) = fntFromBmp.getString("scissors") : g.DrawImageUnscaled(HUDBmp(3), (640 - 16), (0 + 8)) : HUDBmp(3).Dispose()
+                    Case game.PENCILGAME, game.THEPEN15CLUB : fntFromBmp.Recolor = True : fntFromBmp.Foreground = Color.Black : fntFromBmp.Shadow = False : HUDBmp(3) = fntFromBmp.getString("px") : g.DrawImageUnscaled(HUDBmp(3), (640 + 72), (0 + 8)) : HUDBmp(3).Dispose()
                     ' These games get no unit word. Games not named anywhere in this Select fall
                     ' through and also get none, so the list only records the choice.
-                    Case game.q3, game.Inkeys, game.numberCraze, game.OWNED, game.vector, game.brokenvisage, game.safezone, game.burn3zines, game.mo2, game.DiceGame, game.zpointer, game.quickquiz, game.Unscramble, game.in2it, game.rps7, game.BrainMasher, game.Mi1, game.abcmania, game.mz2k5, game.side2side, game.fallingblox, game.Mo1, game.match22, game.whereItsAt, game.SimonSez, game.rps, game.Eieio, game.swatman, game.XL2, game.P4, game.dishout, game.soupey, game.Zpicture, game.The316Game, game.PictoWords, game.Nukelele, game.Choptree, game.nuqular, game.Extendo, game.slime, game.pressZButton, game.letter1, game.zwords, game.blobchunk
+                    Case game.Q3, game.INKEYS, game.NUMBERCRAZE, game.OWNED, game.VECTOR, game.BROKENVISAGE, game.SAFEZONE, game.BURN3ZINES, game.MO2, game.DICEGAME, game.ZPOINTER, game.QUICKQUIZ, game.UNSCRAMBLE, game.IN2IT, game.RPS7, game.BRAINMASHER, game.MI1, game.ABCMANIA, game.MZ2K5, game.SIDE2SIDE, game.FALLINGBLOX, game.MO1, game.MATCH22, game.WHEREITSAT, game.SIMONSEZ, game.RPS, game.EIEIO, game.SWATMAN, game.XL2, game.P4, game.DISHOUT, game.SOUPEY, game.ZPICTURE, game.THE316GAME, game.PICTOWORDS, game.NUKELELE, game.CHOPTREE, game.NUQULAR, game.EXTENDO, game.SLIME, game.PRESSZBUTTON, game.LETTER1, game.ZWORDS, game.BLOBCHUNK
                         'nothing here
                     Case game.ITSGOING2BREAK
                         ' ITSGOING2BREAK also has its own case 5 branch for the "Allowed2Break:"
@@ -96,7 +96,7 @@ Partial Public Class Form1
             ' drawing.
             Case 5
                 Select Case gameClicked
-                    Case game.eieio
+                    Case game.EIEIO
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -104,7 +104,7 @@ Partial Public Class Form1
                         HUDBmp(1) = fntFromBmp.getString("Time:")
                         g.DrawImageUnscaled(HUDBmp(1), 170, 8)
                         HUDBmp(1).Dispose()
-                    Case game.phonoreversi, game.Del33t
+                    Case game.PHONOREVERSI, game.DEL33T
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -120,7 +120,7 @@ Partial Public Class Form1
                         ' Slot 6 is only rendered here, not drawn or disposed. Later drawing code
                         ' uses it, so it must not be disposed in this method.
                         HUDBmp(6) = fntFromBmp.getString("Click on the column you think is the heaviest.")
-                    Case game.Extendo
+                    Case game.EXTENDO
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -128,7 +128,7 @@ Partial Public Class Form1
                         HUDBmp(5) = fntFromBmp.getString("Ammo:")
                         g.DrawImageUnscaled(HUDBmp(5), 304, 8)
                         HUDBmp(5).Dispose()
-                    Case game.mi1
+                    Case game.MI1
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -136,7 +136,7 @@ Partial Public Class Form1
                         HUDBmp(5) = fntFromBmp.getString("is hello in what language?")
                         g.DrawImageUnscaled(HUDBmp(5), 32, 418)
                         HUDBmp(5).Dispose()
-                    Case game.choptree
+                    Case game.CHOPTREE
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -144,7 +144,7 @@ Partial Public Class Form1
                         HUDBmp(5) = fntFromBmp.getString("Time:")
                         g.DrawImageUnscaled(HUDBmp(5), 584, 8)
                         HUDBmp(5).Dispose()
-                    Case game.dishout
+                    Case game.DISHOUT
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -152,7 +152,7 @@ Partial Public Class Form1
                         HUDBmp(5) = fntFromBmp.getString("HP:")
                         g.DrawImageUnscaled(HUDBmp(5), 264 + 38, 48)
                         HUDBmp(5).Dispose()
-                    Case game.AudioWords
+                    Case game.AUDIOWORDS
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -165,7 +165,7 @@ Partial Public Class Form1
                         ' rendered at size 2.
                         fntFromBmp.RenderSize = 2
                         HUDBmp(8) = fntFromBmp.getString("Listen Phase")
-                    Case game.TheElementz
+                    Case game.THEELEMENTZ
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -196,28 +196,28 @@ Partial Public Class Form1
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
-                        fntFromBmp.Foreground = Color.blue
+                        fntFromBmp.Foreground = Color.Blue
                         HUDBmp(5) = fntFromBmp.getString("Your value:")
                         g.DrawImageUnscaled(HUDBmp(5), 488 + 8, 8)
                         HUDBmp(5).Dispose()
                         fntFromBmp.Recolor = True
-                        fntFromBmp.Foreground = Color.red
+                        fntFromBmp.Foreground = Color.Red
                         HUDBmp(5) = fntFromBmp.getString("Max allowed:")
                         g.DrawImageUnscaled(HUDBmp(5), 488, 40)
                         HUDBmp(5).Dispose()
                         fntFromBmp.Recolor = True
-                        fntFromBmp.Foreground = Color.black
+                        fntFromBmp.Foreground = Color.Black
                         HUDBmp(5) = fntFromBmp.getString("Multiple:")
                         g.DrawImageUnscaled(HUDBmp(5), 288, 40)
                         HUDBmp(5).Dispose()
-                    Case game.slime
+                    Case game.SLIME
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
                         fntFromBmp.Foreground = Color.Green
                         fntFromBmp.RenderSize = 1.5
                         HUDBmp(6) = fntFromBmp.getString("goal")
-                    Case game.slots
+                    Case game.SLOTS
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -225,7 +225,7 @@ Partial Public Class Form1
                         HUDBmp(5) = fntFromBmp.getString("spins:")
                         g.DrawImageUnscaled(HUDBmp(5), 488, 70)
                         HUDBmp(5).Dispose()
-                    Case game.brainmasher
+                    Case game.BRAINMASHER
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -235,7 +235,7 @@ Partial Public Class Form1
                         fntFromBmp.Foreground = Color.Plum
                         fntFromBmp.RenderSize = 2
                         HUDBmp(8) = fntFromBmp.getString("Listen Phase")
-                    Case game.burn3zines
+                    Case game.BURN3ZINES
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -243,7 +243,7 @@ Partial Public Class Form1
                         HUDBmp(5) = fntFromBmp.getString("Pow:")
                         g.DrawImageUnscaled(HUDBmp(5), (336 - 6), 64)
                         HUDBmp(5).Dispose()
-                    Case game.brokenvisage
+                    Case game.BROKENVISAGE
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -256,7 +256,7 @@ Partial Public Class Form1
                         fntFromBmp.Foreground = Color.Green
                         fntFromBmp.RenderSize = 1.5
                         HUDBmp(8) = fntFromBmp.getString("Watch Phase")
-                    Case game.memoryzone
+                    Case game.MEMORYZONE
                         fntFromBmp.Shadow = True
                         fntFromBmp.Recolor = True
                         fntFromBmp.Foreground = Color.Yellow
@@ -267,7 +267,7 @@ Partial Public Class Form1
                         fntFromBmp.Foreground = Color.Green
                         fntFromBmp.RenderSize = 1.5
                         HUDBmp(8) = fntFromBmp.getString("Watch Phase")
-                    Case game.finalfortune
+                    Case game.FINALFORTUNE
                         fntFromBmp.Shadow = True
                         fntFromBmp.Recolor = True
                         fntFromBmp.Foreground = Color.Yellow
@@ -292,7 +292,7 @@ Partial Public Class Form1
                         HUDBmp(5) = fntFromBmp.getString("Your letters")
                         g.DrawImageUnscaled(HUDBmp(5), 576, 321)
                         HUDBmp(5).Dispose()
-                    Case game.zwords
+                    Case game.ZWORDS
                         fntFromBmp.Recolor = True
                         fntFromBmp.Foreground = Color.Black
                         ' 0.6 applies to both slot 6 and slot 7 here.
@@ -301,7 +301,7 @@ Partial Public Class Form1
                         ' A single space gives slot 7 a fresh blank image for this game, instead
                         ' of leaving whatever an earlier call put there.
                         HUDBmp(7) = fntFromBmp.getString(" ")
-                    Case game.vector
+                    Case game.VECTOR
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -314,7 +314,7 @@ Partial Public Class Form1
                         HUDBmp(5) = fntFromBmp.getString("tries left:")
                         g.DrawImageUnscaled(HUDBmp(5), 280, 8)
                         HUDBmp(5).Dispose()
-                    Case game.themineZ
+                    Case game.THEMINEZ
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -329,7 +329,7 @@ Partial Public Class Form1
                         HUDBmp(5) = fntFromBmp.getString("Mines allowed:")
                         g.DrawImageUnscaled(HUDBmp(5), 8, 256)
                         HUDBmp(5).Dispose()
-                    Case game.match22
+                    Case game.MATCH22
                         fntFromBmp.Shadow = True
                         fntFromBmp.Recolor = True
                         fntFromBmp.Foreground = Color.DarkBlue
@@ -337,7 +337,7 @@ Partial Public Class Form1
                         ' The leading space is part of the rendered text and widens the image by
                         ' one character.
                         HUDBmp(6) = fntFromBmp.getString(" mo")
-                    Case game.rps, game.rps7
+                    Case game.RPS, game.RPS7
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -362,20 +362,20 @@ Partial Public Class Form1
                         fntFromBmp.Recolor = True
                         fntFromBmp.Foreground = Color.Yellow
                         HUDBmp(6) = fntFromBmp.getString("Select:")
-                    Case game.q3
+                    Case game.Q3
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
                         fntFromBmp.Foreground = Color.Blue
                         fntFromBmp.RenderSize = 1
                         HUDBmp(6) = fntFromBmp.getString("Which way did the quick qube go?")
-                    Case game.in2it, game.p4
+                    Case game.IN2IT, game.P4
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
                         fntFromBmp.Foreground = Color.White
                         fntFromBmp.RenderSize = 1
-                        If gameClicked = game.p4 Then
+                        If gameClicked = game.P4 Then
                             ' Chr throws ArgumentException for a code outside -32768 to 65535. So
                             ' stuff(0) must hold a character code before p4 reaches this line.
                             HUDBmp(6) = fntFromBmp.getString("How many " + Chr(stuff(0)) + "'s were there?")
@@ -388,7 +388,7 @@ Partial Public Class Form1
                         fntFromBmp.Foreground = Color.Green
                         fntFromBmp.RenderSize = 2
                         HUDBmp(8) = fntFromBmp.getString("Watch Phase")
-                    Case game.riteColor
+                    Case game.RITECOLOR
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -406,7 +406,7 @@ Partial Public Class Form1
                         fntFromBmp.Recolor = True
                         fntFromBmp.Foreground = Color.Black
                         HUDBmp(9) = fntFromBmp.getString("blue")
-                    Case game.numberCraze
+                    Case game.NUMBERCRAZE
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -417,7 +417,7 @@ Partial Public Class Form1
                         HUDBmp(5) = fntFromBmp.getString("Results")
                         g.DrawImageUnscaled(HUDBmp(5), 0, 56)
                         HUDBmp(5).Dispose()
-                    Case game.the316Game
+                    Case game.THE316GAME
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -446,14 +446,14 @@ Partial Public Class Form1
                         ' The object name is taken from stuff(0) when this runs. The prompt in
                         ' slot 6 is not rebuilt if stuff(0) changes later.
                         HUDBmp(6) = fntFromBmp.getString("Click on the largest " + objName(stuff(0)) + "!")
-                    Case game.Zpicture
+                    Case game.ZPICTURE
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
                         fntFromBmp.Foreground = Color.Yellow
                         fntFromBmp.RenderSize = 0.6
                         HUDBmp(6) = fntFromBmp.getString("What do you think the picture is?")
-                    Case game.letter1
+                    Case game.LETTER1
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -467,7 +467,7 @@ Partial Public Class Form1
                         HUDBmp(5) = fntFromBmp.getString("Survive for:")
                         g.DrawImageUnscaled(HUDBmp(5), 240, 8)
                         HUDBmp(5).Dispose()
-                    Case game.swatman
+                    Case game.SWATMAN
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -478,7 +478,7 @@ Partial Public Class Form1
                     ' Mo1 draws its own Time and Score labels at x 130 and 538, where cases 1 and
                     ' 2 use 320 and 488. Running those cases as well would stamp a second copy of
                     ' each.
-                    Case game.Mo1
+                    Case game.MO1
                         fntFromBmp.Shadow = True
                         fntFromBmp.Background = Color.Transparent
                         fntFromBmp.Recolor = True
@@ -500,7 +500,7 @@ Partial Public Class Form1
                         HUDBmp(2) = fntFromBmp.getString("Score:")
                         g.DrawImageUnscaled(HUDBmp(2), 538, 8)
                         HUDBmp(2).Dispose()
-                    Case game.mz2k5
+                    Case game.MZ2K5
                         ' Copies the 48x48 tile at (421, 233) of miscBmp into thex. That tile
                         ' becomes the fill pattern of musixTex.
                         Dim thex As New Bitmap(48, 48)

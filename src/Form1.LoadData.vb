@@ -9,8 +9,7 @@ Partial Public Class Form1
         Dim mySR As StreamReader = Nothing
         Dim sData As String
         Dim s() As String
-        Dim sLine As String = ""
-        Dim uniqueiface As Integer = 0
+        Dim lineNo As Integer = 0
         'First song file name
         Try
             ' Any throw inside this Try ends the whole file. That includes a line with too few
@@ -26,21 +25,21 @@ Partial Public Class Form1
                 ' shifts every later section into the wrong arrays.
                 If (String.Compare(sData, "*", True) <> 0) Then
                     s = sData.Split("~"c)
-                    diff(uniqueiface) = Int(s(0))
-                    artist(uniqueiface) = s(1)
-                    song(uniqueiface) = s(2)
+                    diff(lineNo) = Int(s(0))
+                    artist(lineNo) = s(1)
+                    song(lineNo) = s(2)
                 End If
-                uniqueiface += 1
+                lineNo += 1
                 If (String.Compare(sData, "*", True) = 0) Then
                     Exit While
                 End If
             End While
-            ' uniqueiface also counted the closing "*" line, so subtracting 2 gives the index of
+            ' lineNo also counted the closing "*" line, so subtracting 2 gives the index of
             ' the last entry, not a count. For example, three song lines and then "*" give
-            ' uniqueiface 4 and MAXQUERY 2. If a section instead runs to the end of the file with
+            ' lineNo 4 and MAXQUERY 2. If a section instead runs to the end of the file with
             ' no "*", the result is one lower than the last index.
-            MAXQUERY = uniqueiface - 2
-            uniqueiface = 0
+            MAXQUERY = lineNo - 2
+            lineNo = 0
             While mySR.Peek >= 0
                 sData = mySR.ReadLine()
                 If (String.Compare(sData, "*", True) <> 0) Then
@@ -48,43 +47,43 @@ Partial Public Class Form1
                     ' Fields are split on single spaces and field 0 is not stored, so the symbol
                     ' and the name must be the second and third fields. A name containing a space
                     ' keeps only its first word.
-                    sym(uniqueiface) = s(1)
-                    elem(uniqueiface) = s(2)
+                    sym(lineNo) = s(1)
+                    elem(lineNo) = s(2)
                 End If
-                uniqueiface += 1
+                lineNo += 1
                 If (String.Compare(sData, "*", True) = 0) Then
                     Exit While
                 End If
             End While
-            uniqueiface = 0
+            lineNo = 0
             While mySR.Peek >= 0
                 sData = mySR.ReadLine()
                 If (String.Compare(sData, "*", True) <> 0) Then
                     s = sData.Split("~"c)
-                    hello(uniqueiface) = s(0)
-                    lang(uniqueiface) = s(1)
+                    hello(lineNo) = s(0)
+                    lang(lineNo) = s(1)
                 End If
-                uniqueiface += 1
+                lineNo += 1
                 If (String.Compare(sData, "*", True) = 0) Then
                     Exit While
                 End If
             End While
-            MAXHELLO = uniqueiface - 2
-            uniqueiface = 0
+            MAXHELLO = lineNo - 2
+            lineNo = 0
             While mySR.Peek >= 0
                 sData = mySR.ReadLine()
                 s = sData.Split("~"c)
                 ' diffMet is a String array, so the number Int produces is stored back as text.
                 ' Int rounds down, so a fraction is dropped.
-                diffMet(uniqueiface) = Int(s(0))
-                quan(uniqueiface) = s(1)
-                meas(uniqueiface) = s(2)
-                uniqueiface += 1
+                diffMet(lineNo) = Int(s(0))
+                quan(lineNo) = s(1)
+                meas(lineNo) = s(2)
+                lineNo += 1
             End While
             ' This last section has no "*" terminator and reads to the end of the file, so only 1
-            ' is subtracted. For example, five lines give uniqueiface 5 and MAXMETRIX 4. A
+            ' is subtracted. For example, five lines give lineNo 5 and MAXMETRIX 4. A
             ' trailing blank line also counts as a line, and its empty first field throws in Int.
-            MAXMETRIX = uniqueiface - 1
+            MAXMETRIX = lineNo - 1
 
         Catch oop As Exception
             MsgBox("File could not be opened or read." & vbNewLine _
@@ -97,7 +96,7 @@ Partial Public Class Form1
                 mySR.Close()
             End If
         End Try
-        uniqueiface = 0
+        lineNo = 0
         'Second song file name
         Try
             ' If OpenText throws here, mySR still refers to the musix.txt reader, and Finally
@@ -107,134 +106,134 @@ Partial Public Class Form1
                 sData = mySR.ReadLine()
                 If (String.Compare(sData, "*", True) <> 0) Then
                     s = sData.Split("~"c)
-                    artistF(uniqueiface) = s(0)
-                    songF(uniqueiface) = s(1)
+                    artistF(lineNo) = s(0)
+                    songF(lineNo) = s(1)
                 End If
-                uniqueiface += 1
+                lineNo += 1
                 If (String.Compare(sData, "*", True) = 0) Then
                     Exit While
                 End If
             End While
             ' This uses the same derivation as MAXQUERY: the closing "*" line was counted, hence
             ' the minus 2.
-            MAXFAKE = uniqueiface - 2
-            uniqueiface = 0
+            MAXFAKE = lineNo - 2
+            lineNo = 0
             While mySR.Peek >= 0
                 sData = mySR.ReadLine()
                 If (String.Compare(sData, "*", True) <> 0) Then
                     s = sData.Split("~"c)
-                    quanF(uniqueiface) = s(0)
-                    measF(uniqueiface) = s(1)
+                    quanF(lineNo) = s(0)
+                    measF(lineNo) = s(1)
                 End If
-                uniqueiface += 1
+                lineNo += 1
                 If (String.Compare(sData, "*", True) = 0) Then
                     Exit While
                 End If
             End While
-            MAXFAKEMETRIX = uniqueiface - 2
-            uniqueiface = 0
+            MAXFAKEMETRIX = lineNo - 2
+            lineNo = 0
             While mySR.Peek >= 0
                 sData = mySR.ReadLine()
                 If (String.Compare(sData, "*", True) <> 0) Then
                     ' The whole line is stored without splitting, so these lines need no separator
                     ' and a "~" stays as plain text.
-                    misp(uniqueiface) = sData
+                    misp(lineNo) = sData
                 End If
-                uniqueiface += 1
+                lineNo += 1
                 If (String.Compare(sData, "*", True) = 0) Then
                     Exit While
                 End If
             End While
-            MAXMISP = uniqueiface - 2
+            MAXMISP = lineNo - 2
 
             'This file has a bunch in it 
-            uniqueiface = 0
+            lineNo = 0
             ' The seven hint sections fill rows 1 to 7 of rpsHint, and row 0 is never written
             ' here. rpsHint therefore needs at least 8 rows and MAXRPSHINT at least 8 entries.
             ' Each MAXRPSHINT(n) is the last index in row n, computed like MAXQUERY.
             While mySR.Peek >= 0
                 sData = mySR.ReadLine()
                 If (String.Compare(sData, "*", True) <> 0) Then
-                    rpsHint(1, uniqueiface) = sData
+                    rpsHint(1, lineNo) = sData
                 End If
-                uniqueiface += 1
+                lineNo += 1
                 If (String.Compare(sData, "*", True) = 0) Then
                     Exit While
                 End If
             End While
-            MAXRPSHINT(1) = uniqueiface - 2
-            uniqueiface = 0
+            MAXRPSHINT(1) = lineNo - 2
+            lineNo = 0
             While mySR.Peek >= 0
                 sData = mySR.ReadLine()
                 If (String.Compare(sData, "*", True) <> 0) Then
-                    rpsHint(2, uniqueiface) = sData
+                    rpsHint(2, lineNo) = sData
                 End If
-                uniqueiface += 1
+                lineNo += 1
                 If (String.Compare(sData, "*", True) = 0) Then
                     Exit While
                 End If
             End While
-            MAXRPSHINT(2) = uniqueiface - 2
-            uniqueiface = 0
+            MAXRPSHINT(2) = lineNo - 2
+            lineNo = 0
             While mySR.Peek >= 0
                 sData = mySR.ReadLine()
                 If (String.Compare(sData, "*", True) <> 0) Then
-                    rpsHint(3, uniqueiface) = sData
+                    rpsHint(3, lineNo) = sData
                 End If
-                uniqueiface += 1
+                lineNo += 1
                 If (String.Compare(sData, "*", True) = 0) Then
                     Exit While
                 End If
             End While
-            MAXRPSHINT(3) = uniqueiface - 2
-            uniqueiface = 0
+            MAXRPSHINT(3) = lineNo - 2
+            lineNo = 0
             While mySR.Peek >= 0
                 sData = mySR.ReadLine()
                 If (String.Compare(sData, "*", True) <> 0) Then
-                    rpsHint(4, uniqueiface) = sData
+                    rpsHint(4, lineNo) = sData
                 End If
-                uniqueiface += 1
+                lineNo += 1
                 If (String.Compare(sData, "*", True) = 0) Then
                     Exit While
                 End If
             End While
-            MAXRPSHINT(4) = uniqueiface - 2
-            uniqueiface = 0
+            MAXRPSHINT(4) = lineNo - 2
+            lineNo = 0
             While mySR.Peek >= 0
                 sData = mySR.ReadLine()
                 If (String.Compare(sData, "*", True) <> 0) Then
-                    rpsHint(5, uniqueiface) = sData
+                    rpsHint(5, lineNo) = sData
                 End If
-                uniqueiface += 1
+                lineNo += 1
                 If (String.Compare(sData, "*", True) = 0) Then
                     Exit While
                 End If
             End While
-            MAXRPSHINT(5) = uniqueiface - 2
-            uniqueiface = 0
+            MAXRPSHINT(5) = lineNo - 2
+            lineNo = 0
             While mySR.Peek >= 0
                 sData = mySR.ReadLine()
                 If (String.Compare(sData, "*", True) <> 0) Then
-                    rpsHint(6, uniqueiface) = sData
+                    rpsHint(6, lineNo) = sData
                 End If
-                uniqueiface += 1
+                lineNo += 1
                 If (String.Compare(sData, "*", True) = 0) Then
                     Exit While
                 End If
             End While
-            MAXRPSHINT(6) = uniqueiface - 2
-            uniqueiface = 0
+            MAXRPSHINT(6) = lineNo - 2
+            lineNo = 0
             While mySR.Peek >= 0
                 sData = mySR.ReadLine()
                 If (String.Compare(sData, "*", True) <> 0) Then
-                    rpsHint(7, uniqueiface) = sData
+                    rpsHint(7, lineNo) = sData
                 End If
-                uniqueiface += 1
+                lineNo += 1
                 If (String.Compare(sData, "*", True) = 0) Then
                     Exit While
                 End If
             End While
-            MAXRPSHINT(7) = uniqueiface - 2
+            MAXRPSHINT(7) = lineNo - 2
         Catch oop As Exception
             MsgBox("File could not be opened or read." & vbNewLine _
                    & "Please verify that the filename is correct, and " _
@@ -254,10 +253,9 @@ Partial Public Class Form1
         Dim sData As String
         Dim s() As String
         Dim idx As Integer
-        Dim sLine As String = ""
-        ' uniqueiface starts at 1, but the games loop ignores it and indexes by the first field
+        ' lineNo starts at 1, but the games loop ignores it and indexes by the first field
         ' instead.
-        Dim uniqueiface As Integer = 1
+        Dim lineNo As Integer = 1
         'NOTE: adjust these counts accordingly
         'Games
         Try
@@ -291,18 +289,18 @@ Partial Public Class Form1
             End If
         End Try
         ' Objects in scene
-        uniqueiface = 0
+        lineNo = 0
         Try
             mySR = File.OpenText(Application.StartupPath & "\objects.txt")
             While mySR.Peek >= 0
                 sData = mySR.ReadLine()
                 s = sData.Split(","c)
-                objName(uniqueiface) = s(0)
+                objName(lineNo) = s(0)
                 ' Objects are stored in file order from index 0. Weight and type must be numeric,
                 ' and Int drops any fraction.
-                objWeight(uniqueiface) = Int(s(1))
-                objType(uniqueiface) = Int(s(2))
-                uniqueiface += 1
+                objWeight(lineNo) = Int(s(1))
+                objType(lineNo) = Int(s(2))
+                lineNo += 1
             End While
         Catch oop As Exception
             MsgBox("File could not be opened or read." & vbNewLine _
@@ -315,7 +313,7 @@ Partial Public Class Form1
                 mySR.Close()
             End If
         End Try
-        uniqueiface = 0
+        lineNo = 0
         Try
             'Instrumental names
             mySR = File.OpenText(Application.StartupPath & "\inst.txt")
@@ -323,9 +321,9 @@ Partial Public Class Form1
                 sData = mySR.ReadLine()
                 ' Each line needs at least two "~" fields, and any further fields are ignored.
                 s = sData.Split("~"c)
-                inst1(uniqueiface) = s(0)
-                inst2(uniqueiface) = s(1)
-                uniqueiface += 1
+                inst1(lineNo) = s(0)
+                inst2(lineNo) = s(1)
+                lineNo += 1
             End While
         Catch oop As Exception
             MsgBox("File could not be opened or read." & vbNewLine _
@@ -338,19 +336,19 @@ Partial Public Class Form1
                 mySR.Close()
             End If
         End Try
-        uniqueiface = 0
+        lineNo = 0
         wordcount = 0
         Try
             mySR = File.OpenText(Application.StartupPath & "\wordlist.txt")
             While mySR.Peek >= 0
                 sData = mySR.ReadLine()
-                myword(uniqueiface) = sData
+                myword(lineNo) = sData
                 ' Trim removes only leading and trailing "%" characters, and inner ones stay.
                 ' Blank lines are stored too, so wordcount equals the number of lines read and the
                 ' last filled index is wordcount - 1. If reading stops on an error, wordcount
                 ' holds only the lines already stored.
-                myword(uniqueiface) = myword(uniqueiface).Trim("%"c)
-                uniqueiface += 1
+                myword(lineNo) = myword(lineNo).Trim("%"c)
+                lineNo += 1
                 wordcount += 1
             End While
         Catch oop As Exception
@@ -364,13 +362,13 @@ Partial Public Class Form1
                 mySR.Close()
             End If
         End Try
-        uniqueiface = 0
+        lineNo = 0
         ' Every row up to MAXPICTO inclusive gets "~" in column 1, meaning no alternate answer, so
         ' pictoWord needs at least 271 rows. This must run before the alternates below, since they
         ' overwrite "~" for their own rows.
-        While uniqueiface <= MAXPICTO
-            pictoWord(uniqueiface, 1) = "~"
-            uniqueiface += 1
+        While lineNo <= MAXPICTO
+            pictoWord(lineNo, 1) = "~"
+            lineNo += 1
         End While
         ' Column 0 holds the answer for each puzzle number. Rows 10, 99, 100, 191 to 200 and 270
         ' get no answer here.
@@ -691,12 +689,10 @@ Partial Public Class Form1
     ''' AddHandler.
     ''' </summary>
     Private Sub dalredor_Closed(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim TA As String = "CLOSE ALL"
-        Dim A As String = String.Empty
         ' "CLOSE ALL" closes every MCI device this process opened, which stops any sound still
         ' playing. No reply text is wanted, so an empty buffer of length 0 is passed, and callback
         ' 0 means no notification window. The return code is ignored.
-        mciSendString(TA, A, 0, 0)
+        mciSendString("CLOSE ALL", "", 0, 0)
     End Sub
 
 End Class

@@ -72,7 +72,7 @@ Partial Public Class Form1
             End If
             ' Cases 0-4 cover every I, so a new brush always exists here and is freed before the
             ' next slot makes its own.
-            CType(nBr, Drawing2D.LinearGradientBrush).Dispose()
+            nBr.Dispose()
         Next I
         For I = 0 To 4
             ' Slots whose stuff(I + 1) is above zero get the color-cycling thick outline; the rest

@@ -103,9 +103,7 @@ Partial Public Class Form1
                             HUDBmp(1).Dispose()
                             gameMode = mode.SELECTSCREEN_XITION
                         ElseIf numLetters() <= 8 Then
-                            Dim confirmInput As MsgBoxResult
-                            confirmInput = MsgBox("It doesn't look like you bought enough letters.  Are you sure you wish to continue?", MsgBoxStyle.YesNo, "Musix Zone 2005")
-                            If confirmInput = MsgBoxResult.Yes Then
+                            If MsgBox("It doesn't look like you bought enough letters.  Are you sure you wish to continue?", MsgBoxStyle.YesNo, "Musix Zone 2005") = MsgBoxResult.Yes Then
                                 deltaX = (400 - (selx * 64 + 32 + 112)) / 8
                                 deltaY = (32 - (sely * 64 + 32)) / 8
                                 progress = 0
@@ -146,9 +144,7 @@ Partial Public Class Form1
                     ' End stops the process at once without the usual form closing events, so the
                     ' HUD bitmaps are disposed first.
                     Beep()
-                    Dim confirmInput As MsgBoxResult
-                    confirmInput = MsgBox("Really wish to quit game?", MsgBoxStyle.YesNo, "Confirm Exit")
-                    If confirmInput = MsgBoxResult.Yes Then
+                    If MsgBox("Really wish to quit game?", MsgBoxStyle.YesNo, "Confirm Exit") = MsgBoxResult.Yes Then
                         HUDBmp(1).Dispose()
                         HUDBmp(2).Dispose()
                         End
@@ -559,11 +555,11 @@ Partial Public Class Form1
                                     ' and below the clicked tile with a 1-pixel gap. Only X and Y
                                     ' are set, so each keeps the Width and Height already stored
                                     ' in its slot.
-                                    For LTRCTR As Integer = 0 To 3
+                                    For side As Integer = 0 To 3
                                         If roomformore() Then
                                             Dim thisOne = getIndex()
                                             posExists(thisOne) = True
-                                            Select Case LTRCTR
+                                            Select Case side
                                                 Case 0
                                                     pos(thisOne).X = pos(i).X - pos(i).Width - 1
                                                     pos(thisOne).Y = pos(i).Y
@@ -730,7 +726,7 @@ Partial Public Class Form1
                                         numCorrect += 1
                                         If numCorrect >= required Then
                                             ' Example: timeLeft 600 at echelon 0 gives 60 and 20.
-                                            exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), timeLeft \ 30)
+                                            exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 30)
                                         Else
                                             getQuery()
                                         End If
@@ -813,7 +809,7 @@ Partial Public Class Form1
                                 stuff(0) -= stuff(1)
                                 stuff(1) = 1
                                 If stuff(0) <= 0 Then
-                                    exitGame(True, CInt((timeLeft \ 10) * (currentEchelon + 1)), timeLeft \ 40)
+                                    exitGame(True, (timeLeft \ 10) * (currentEchelon + 1), timeLeft \ 40)
                                 End If
                             End If
                         ElseIf (wonGame = False) AndAlso (e.Button = MouseButtons.Right) Then 'You right clicked
@@ -854,7 +850,7 @@ Partial Public Class Form1
                                         If numCorrect >= required Then
                                             ' The win reward depends only on the last press, e.g.
                                             ' Clicks 3 at echelon 1 gives 6 and 1.
-                                            exitGame(True, CInt(e.Clicks * (currentEchelon + 1)), e.Clicks \ 3)
+                                            exitGame(True, e.Clicks * (currentEchelon + 1), e.Clicks \ 3)
                                         End If
                                         Exit For
                                     Else
@@ -894,7 +890,7 @@ Partial Public Class Form1
                                             If numCorrect >= required AndAlso (Not wonGame) Then
                                                 ' Example: timeLeft 450 at echelon 1 gives 30 × 2 =
                                                 ' 60 and 11.
-                                                exitGame(True, CInt((timeLeft \ 15) * (currentEchelon + 1)), timeLeft \ 40)
+                                                exitGame(True, (timeLeft \ 15) * (currentEchelon + 1), timeLeft \ 40)
                                             End If
                                         Else
                                             playSFX("buzz.wav")
@@ -965,7 +961,7 @@ Partial Public Class Form1
                                 ytxt("Rescued a " & objName(posID(i)), New Rectangle(clickx - 75, clicky + 16, 150, 50))
                                 ' The reward comes from correctAns, and the second value is
                                 ' negative when correctAns is below 8.
-                                If numCorrect >= required Then exitGame(True, CInt((correctAns * (currentEchelon + 1) * 5)), CInt((correctAns - 8)))
+                                If numCorrect >= required Then exitGame(True, correctAns * (currentEchelon + 1) * 5, correctAns - 8)
                             End If
                         Next
                     Case game.XL2
@@ -1162,7 +1158,7 @@ Partial Public Class Form1
                                 ' gives 50 + 30 × 2 = 110, and 500 \ (2 ^ 2 × 100) = 1. The ^
                                 ' operator returns a Double, and \ converts both sides to Long
                                 ' before dividing.
-                                exitGame(True, CInt(((yourAns - required) \ 10) + ((timeLeft \ 10) * (currentEchelon + 1))), CInt((yourAns - required) \ ((currentEchelon + 1) ^ 2 * 100)))
+                                exitGame(True, ((yourAns - required) \ 10) + ((timeLeft \ 10) * (currentEchelon + 1)), CInt((yourAns - required) \ ((currentEchelon + 1) ^ 2 * 100)))
                             ElseIf (numCorrect = 0) AndAlso (yourAns <= required) Then
                                 playSFX("wrong.mp3", 3)
                                 exitGame(False, 0, 0)

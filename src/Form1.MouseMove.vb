@@ -7,7 +7,7 @@ Partial Public Class Form1
 
         ' A 1x1 rectangle at the cursor, so each IntersectsWith test below is true only when the
         ' cursor pixel lies inside the target.
-        Dim mmm2 As New Rectangle(e.X, e.Y, 1, 1)
+        Dim mRect As New Rectangle(e.X, e.Y, 1, 1)
 
         Select Case gameMode
             Case mode.INGAME
@@ -111,14 +111,14 @@ Partial Public Class Form1
                         For a As Integer = 1 To 5
                             ' The hit box is the piece's own size, moved 30 pixels left. Flags go
                             ' to stuff(31) through stuff(35).
-                            If New Rectangle(pos(a).X - 30, pos(a).Y, pos(a).Width, pos(a).Height).IntersectsWith(mmm2) Then
+                            If New Rectangle(pos(a).X - 30, pos(a).Y, pos(a).Width, pos(a).Height).IntersectsWith(mRect) Then
                                 stuff(30 + a) = 1
                             Else
                                 stuff(30 + a) = 0
                             End If
                         Next a
                         For b As Integer = 11 To 13
-                            If pos(b).IntersectsWith(mmm2) Then
+                            If pos(b).IntersectsWith(mRect) Then
                                 ' pos(11) to pos(13) flag stuff(37) to stuff(39).
                                 stuff(26 + b) = 1
                             Else
@@ -157,7 +157,7 @@ Partial Public Class Form1
                 End Select
             Case mode.SHOP
                 For a As Integer = 10 To 12
-                    If pos(a).IntersectsWith(mmm2) Then
+                    If pos(a).IntersectsWith(mRect) Then
                         stuff(a) = 1
                     Else
                         stuff(a) = 0
@@ -167,7 +167,7 @@ Partial Public Class Form1
                     Case sm.SM_BUYLETTERS
                         ' pos and stuff need at least 136 entries for this range.
                         For f As Integer = 100 To 135
-                            If pos(f).IntersectsWith(mmm2) Then
+                            If pos(f).IntersectsWith(mRect) Then
                                 stuff(f) = 1
                             Else
                                 stuff(f) = 0
@@ -175,7 +175,7 @@ Partial Public Class Form1
                         Next f
                     Case sm.SM_WISH2BUYSKILL, sm.SM_WISH2BUYLETTER
                         For f As Integer = 7 To 8
-                            If pos(f).IntersectsWith(mmm2) Then
+                            If pos(f).IntersectsWith(mRect) Then
                                 stuff(f) = 1
                             Else
                                 stuff(f) = 0
@@ -183,30 +183,30 @@ Partial Public Class Form1
                         Next f
                     Case sm.SM_BUYSKILLS
                         For f As Integer = 21 To 23
-                            If pos(f).IntersectsWith(mmm2) Then
+                            If pos(f).IntersectsWith(mRect) Then
                                 stuff(f) = 1
                             Else
                                 stuff(f) = 0
                             End If
                         Next f
-                        For fff7 As Integer = 61 To 65
-                            If pos(fff7).IntersectsWith(mmm2) Then
-                                stuff(fff7) = 1
+                        For sz As Integer = 61 To 65
+                            If pos(sz).IntersectsWith(mRect) Then
+                                stuff(sz) = 1
                             Else
-                                stuff(fff7) = 0
+                                stuff(sz) = 0
                             End If
-                        Next fff7
+                        Next sz
                 End Select
             Case mode.LOADGAME
                 For b As Integer = 0 To 5
-                    If pos(b).IntersectsWith(mmm2) Then
+                    If pos(b).IntersectsWith(mRect) Then
                         stuff(b) = 1
                     Else
                         stuff(b) = 0
                     End If
                 Next b
                 ' The button is never highlighted while selectedOption is 1.
-                If pos(100).IntersectsWith(mmm2) AndAlso selectedOption <> 1 Then
+                If pos(100).IntersectsWith(mRect) AndAlso selectedOption <> 1 Then
                     stuff(100) = 1
                 Else
                     stuff(100) = 0
@@ -216,69 +216,69 @@ Partial Public Class Form1
                 ' entries. Tile flags use stuff(0) to stuff(63), and button flags use stuff(70) to
                 ' stuff(73).
                 For a As Integer = 0 To MAXGAMES
-                    If selRect(a).IntersectsWith(mmm2) Then
+                    If selRect(a).IntersectsWith(mRect) Then
                         stuff(a) = 1000
                     Else
                         stuff(a) = 0
                     End If
                 Next a
-                If buttonShop.IntersectsWith(mmm2) Then
+                If buttonShop.IntersectsWith(mRect) Then
                     stuff(71) = 1000
                 Else
                     stuff(71) = 0
                 End If
-                If buttonStatus.IntersectsWith(mmm2) Then
+                If buttonStatus.IntersectsWith(mRect) Then
                     stuff(70) = 1000
                 Else
                     stuff(70) = 0
                 End If
-                If buttonExit.IntersectsWith(mmm2) Then
+                If buttonExit.IntersectsWith(mRect) Then
                     stuff(72) = 1000
                 Else
                     stuff(72) = 0
                 End If
-                If buttonOption.IntersectsWith(mmm2) Then
+                If buttonOption.IntersectsWith(mRect) Then
                     stuff(73) = 1000
                 Else
                     stuff(73) = 0
                 End If
             Case mode.GAMEINST
-                If New Rectangle(288, 410, 84, 32).IntersectsWith(mmm2) Then
+                If New Rectangle(288, 410, 84, 32).IntersectsWith(mRect) Then
                     stuff(0) = 500
                 Else
                     stuff(0) = 0
                 End If
 
-                If New Rectangle(428, 410, 84, 32).IntersectsWith(mmm2) Then
+                If New Rectangle(428, 410, 84, 32).IntersectsWith(mRect) Then
                     stuff(1) = 500
                 Else
                     stuff(1) = 0
                 End If
             Case mode.TITLESCREEN
-                For i5 As Integer = 0 To NUMTITLEOPTIONS - 1
+                For opt As Integer = 0 To NUMTITLEOPTIONS - 1
                     ' Moving off every entry keeps the last selection. If entries overlap, the
                     ' highest index wins.
-                    If menuLoc(i5).IntersectsWith(mmm2) Then
-                        selectedOption = i5
+                    If menuLoc(opt).IntersectsWith(mRect) Then
+                        selectedOption = opt
                     End If
-                Next i5
+                Next opt
             Case mode.INGAMEESC
-                For ii2 As Integer = 0 To 1
-                    If ESCrect(ii2).IntersectsWith(mmm2) Then
-                        mOverEsc(ii2) = True
+                For btn As Integer = 0 To 1
+                    If ESCrect(btn).IntersectsWith(mRect) Then
+                        mOverEsc(btn) = True
                     Else
-                        mOverEsc(ii2) = False
+                        mOverEsc(btn) = False
                     End If
-                Next ii2
+                Next btn
             Case mode.OPTIONSCREEN, mode.CREDITS
                 ' Only the second button exists here, so mOverEsc(0) is left as it was.
-                If ESCrect(1).IntersectsWith(mmm2) Then
+                If ESCrect(1).IntersectsWith(mRect) Then
                     mOverEsc(1) = True
                 Else
                     mOverEsc(1) = False
                 End If
             Case mode.STATUSSCREEN
-                If New Rectangle(80, 440, 72, 24).IntersectsWith(mmm2) Then
+                If New Rectangle(80, 440, 72, 24).IntersectsWith(mRect) Then
                     mOverEsc(0) = True
                 Else
                     mOverEsc(0) = False

@@ -12,22 +12,22 @@ Partial Public Class Form1
 
 #Region "ESCMENU"
     Private Sub drawOptionScreen()
-        Dim a As New SolidBrush(color.FromArgb(35, 40, 40, 40))
+        Dim shadeBrush As New SolidBrush(Color.FromArgb(35, 40, 40, 40))
         ' The translucent shade stops at y 464, just above the HUD band at 468, and the HUD is
         ' redrawn on top afterwards.
-        GFX.FillRectangle(a, New Rectangle(0, 0, 800, 464))
+        GFX.FillRectangle(shadeBrush, New Rectangle(0, 0, 800, 464))
         GFX.DrawImageUnscaled(ESCbmp(0), ESCrect(0).X, ESCrect(0).Y)
-        draw3DRect(Pens.Gray, color.FromArgb(175, 25, 192, 25), color.FromArgb(175, 25, 255, 25), ESCrect(1), 8)
+        draw3DRect(Pens.Gray, Color.FromArgb(175, 25, 192, 25), Color.FromArgb(175, 25, 255, 25), ESCrect(1), 8)
         GFX.DrawImageUnscaled(ESCbmp(1), ESCrect(1).X + 15, ESCrect(1).Y - 8)
         If mOverEsc(1) = True Then GFX.DrawRectangle(penCycle(cycleNum), ESCrect(1))
-        a.Dispose()
+        shadeBrush.Dispose()
         drawHUD()
     End Sub
     Private Sub initEscMenu()
         ' The image is loaded by a relative path, so it is resolved against the working directory.
-        Dim ESCtemp As Bitmap = New Bitmap("txtlarge.png")
+        Dim bmpFont As Bitmap = New Bitmap("txtlarge.png")
         'set font bmp
-        fntFromBmp = New cGraphicFont(ESCtemp, Color.Black)
+        fntFromBmp = New cGraphicFont(bmpFont, Color.Black)
         fntFromBmp.Shadow = True
         fntFromBmp.RenderSize = 1
         fntFromBmp.Background = Transparent
@@ -48,7 +48,7 @@ Partial Public Class Form1
         ESCrect(0) = New Rectangle(232, 224, 328, 50)
         ESCrect(1) = New Rectangle(312, 280, 168, 50)
         'clean up
-        ESCtemp.Dispose()
+        bmpFont.Dispose()
         fntFromBmp.Dispose()
     End Sub
     ''' <summary>
@@ -63,9 +63,9 @@ Partial Public Class Form1
         'draw outline and fill menu body
         GFX.FillRectangle(Brushes.Black, Me.ClientRectangle)
         'rect for quit option: red
-        draw3DRect(Pens.Gray, color.FromArgb(107, 37, 37), color.FromArgb(113, 49, 49), ESCrect(1), 15)
+        draw3DRect(Pens.Gray, Color.FromArgb(107, 37, 37), Color.FromArgb(113, 49, 49), ESCrect(1), 15)
         'rect for return option: green
-        draw3DRect(Pens.Gray, color.FromArgb(45, 91, 64), color.FromArgb(69, 123, 92), ESCrect(0), 15)
+        draw3DRect(Pens.Gray, Color.FromArgb(45, 91, 64), Color.FromArgb(69, 123, 92), ESCrect(0), 15)
         'draw bitmap text
         For i As Integer = 0 To 2
             ' The title at index 2 relies on ESCrect(2) having been set in initEscMenu.
@@ -91,7 +91,7 @@ Partial Public Class Form1
 #Region "HUD"
     Private Sub initHUD()
         'Calculate letter inventory string creation
-        Dim letterR As New Rectangle(620, 12, 152, 34), txtLarge As Bitmap = New Bitmap("txt.png"), str As String = "", v As Single
+        Dim skillR As New Rectangle(620, 12, 152, 34), bmpFont As Bitmap = New Bitmap("txt.png"), str As String = "", successRate As Single
         Dim hudGfx As Graphics
         ' The loop runs 0 to 35 to match the 36 characters of LTRSTR, so letter needs at least 36
         ' entries. Each slot yields its letter or a space, which keeps every character at a fixed
@@ -106,17 +106,17 @@ Partial Public Class Form1
         'add number of completed gamez
         comp = getComp()
         'calculate success rate
-        If attempts > 0 Then v = succ / attempts Else v = 0
+        If attempts > 0 Then successRate = succ / attempts Else successRate = 0
         'draw help-text to backGr_HUD (juuust to save ~3-4mb of memory)
-        fntFromBmp = New cGraphicFont(txtLarge, Color.Black)
+        fntFromBmp = New cGraphicFont(bmpFont, Color.Black)
         fntFromBmp.Shadow = True
         fntFromBmp.RenderSize = 1
         fntFromBmp.Background = Transparent
         'act counter
         fntFromBmp.Recolor = True
         fntFromBmp.Foreground = White
-        HUDbmp(2) = New Bitmap(800, 112)
-        hudGfx = Graphics.FromImage(HUDbmp(2))
+        HUDBmp(2) = New Bitmap(800, 112)
+        hudGfx = Graphics.FromImage(HUDBmp(2))
         With hudGfx
             .SmoothingMode = SmoothingMode.HighQuality
             .DrawImageUnscaled(fntFromBmp.getString("act: " & act), 7, 8)
@@ -133,22 +133,22 @@ Partial Public Class Form1
             'success rate
             fntFromBmp.Recolor = True
             fntFromBmp.Foreground = Yellow
-            ' v is succ / attempts, so 3 of 4 shows about "75.00 %". The guard matches the one
-            ' that set v.
-            If attempts > 0 Then .DrawImageUnscaled(fntFromBmp.getString("rate: " & v.ToString("P2")), 432, 8)
+            ' successRate is succ / attempts, so 3 of 4 shows about "75.00 %". The guard matches
+            ' the one that set successRate.
+            If attempts > 0 Then .DrawImageUnscaled(fntFromBmp.getString("rate: " & successRate.ToString("P2")), 432, 8)
             If numLetters() > 0 Then
                 fntFromBmp.Recolor = True
                 fntFromBmp.Foreground = White
                 .DrawImageUnscaled(fntFromBmp.getString("letter inventory:"), 4, 52)
                 ' A monospaced font keeps each inventory character in the same column whatever
                 ' else is held.
-                Dim letterFont As New Font("Courier New", 18, FontStyle.Bold)
-                .DrawString(str, letterFont, Brushes.White, New RectangleF(198, 60, 562, 23), alignLeft)
-                letterFont.Dispose()
+                Dim inventoryFont As New Font("Courier New", 18, FontStyle.Bold)
+                .DrawString(str, inventoryFont, Brushes.White, New RectangleF(198, 60, 562, 23), alignLeft)
+                inventoryFont.Dispose()
             End If
             'active skill bar fill
             If activeSkill > 0 Then
-                Dim lb As New LinearGradientBrush(letterR, FromArgb(255, 128, 128, 128), FromArgb(255, 192, 192, 192), LinearGradientMode.Horizontal)
+                Dim lb As New LinearGradientBrush(skillR, FromArgb(255, 128, 128, 128), FromArgb(255, 192, 192, 192), LinearGradientMode.Horizontal)
                 Dim drawPen As New Pen(lb, 2)
                 'rect, skill icon, total mass
                 Dim len As Integer
@@ -156,27 +156,27 @@ Partial Public Class Form1
                     ' VB "/" divides as floating point, so the meter is a percentage of the 152 px
                     ' bar. For example, numer 50 gives 0.5 * 152 = 76 px. Values over 100 draw
                     ' past the frame.
-                    Case 1 : len = numer / 100 * letterR.Width
-                    Case 2 : len = aspir / 100 * letterR.Width
-                    Case 3 : len = vox / 100 * letterR.Width
+                    Case 1 : len = numer / 100 * skillR.Width
+                    Case 2 : len = aspir / 100 * skillR.Width
+                    Case 3 : len = vox / 100 * skillR.Width
                 End Select
                 ' The source tiles are stacked in 48 px rows: skill 1 reads y 200, skill 2 reads y
-                ' 248, and skill 3 reads y 296. The icon overlaps letterR and is drawn first, so
+                ' 248, and skill 3 reads y 296. The icon overlaps skillR and is drawn first, so
                 ' the fill and outline paint over it.
                 .DrawImage(miscBmp, New Rectangle(674, 4, 48, 48), New Rectangle(614, 200 + 48 * (activeSkill - 1), 48, 48), GraphicsUnit.Pixel)
                 'draw 3d rectangle
                 If len > 0 Then
                     ' The fill is skipped at zero length so no zero-width rectangle is drawn.
-                    draw3DRectSEL(Pens.Transparent, FromArgb(170, 164, 255, 164), FromArgb(170, 0, 128, 0), New Rectangle(letterR.X, letterR.Y, len, letterR.Height), 4, hudGfx)
+                    draw3DRectSEL(Pens.Transparent, FromArgb(170, 164, 255, 164), FromArgb(170, 0, 128, 0), New Rectangle(skillR.X, skillR.Y, len, skillR.Height), 4, hudGfx)
                 End If
-                draw3DRectSEL(drawPen, Transparent, Transparent, letterR, 4, hudGfx)
+                draw3DRectSEL(drawPen, Transparent, Transparent, skillR, 4, hudGfx)
                 lb.Dispose()
                 drawPen.Dispose()
             End If
         End With
         'clean up
         hudGfx.Dispose()
-        txtLarge.Dispose()
+        bmpFont.Dispose()
         fntFromBmp.Dispose()
     End Sub
     Private Sub drawHUD()
@@ -188,9 +188,9 @@ Partial Public Class Form1
         myPen.Dispose()
     End Sub
     Private Sub getQueryBMP()
-        Dim sklTemp As Bitmap = New Bitmap("txtlarge.png")
+        Dim bmpFont As Bitmap = New Bitmap("txtlarge.png")
         'set font bmp
-        fntFromBmp = New cGraphicFont(sklTemp, Color.Black)
+        fntFromBmp = New cGraphicFont(bmpFont, Color.Black)
         fntFromBmp.Recolor = True
         ' There is no Case Else, so an unlisted game leaves HUDBmp(8) as it was.
         Select Case gameClicked
@@ -281,7 +281,7 @@ Partial Public Class Form1
         End Select
         'clean up
         fntFromBmp.Dispose()
-        sklTemp.Dispose()
+        bmpFont.Dispose()
     End Sub
 #End Region
 

@@ -2,8 +2,8 @@ Option Strict Off
 Option Explicit On
 
 Imports System.Drawing.Drawing2D
-Imports System.io
-Imports microsoft.win32.registry
+Imports System.IO
+Imports Microsoft.Win32.Registry
 Imports System.Math
 
 
@@ -413,9 +413,6 @@ Partial Public Class Form1
 	End Sub
 
     Private Sub drawSelectScreenMain()
-        Dim cycleOperator As Integer
-
-        cycleOperator = 0
 
         ' The background goes down first so the highlight rectangles drawn after it stay visible.
         GFX.DrawImageUnscaled(HUDBmp(1), 0, 0)

@@ -361,8 +361,7 @@ Partial Public Class Form1
             If System.IO.File.Exists(Application.StartupPath & "\save" & i + 1 & ".s62") Then
 
                 Dim f As New System.IO.FileStream(Application.StartupPath & "\save" & i + 1 & ".s62", IO.FileMode.Open)
-                ' Inside this block r is the reader and hides the Random field of the same name.
-                Dim r As New System.IO.BinaryReader(f)
+                Dim reader As New System.IO.BinaryReader(f)
 
 
                 Dim x1 As Integer
@@ -371,24 +370,24 @@ Partial Public Class Form1
 
                 For j As Integer = 0 To 62
 
-                    x1 = r.ReadInt32 'beaten flag
+                    x1 = reader.ReadInt32 'beaten flag
                     ' This sums the beaten flags of all 63 games for the slot summary.
                     stuff(i * 10 + 12) += x1
                     ' Only game index 31 feeds the bar value, as its beaten flag plus one, capped
                     ' at 7 (3 gives 4, 9 gives 7).
                     If j = 31 Then stuff(i * 10 + 13) = Math.Min(x1 + 1, 7)
-                    attCon = r.ReadInt32 'att count
-                    q1 = r.ReadInt32  'play time count
+                    attCon = reader.ReadInt32 'att count
+                    q1 = reader.ReadInt32  'play time count
                 Next
 
                 For j As Integer = 0 To 35
-                    x1 = r.ReadInt32 'letters earned
+                    x1 = reader.ReadInt32 'letters earned
                 Next
-                stuff(i * 10 + 14) = r.ReadInt32 'money
-                q1 = r.ReadInt32  'total money
-                x1 = r.ReadInt32 'succs
+                stuff(i * 10 + 14) = reader.ReadInt32 'money
+                q1 = reader.ReadInt32  'total money
+                x1 = reader.ReadInt32 'succs
 
-                attCon = r.ReadInt32
+                attCon = reader.ReadInt32
                 If attCon > 0 Then
                     ' x1 / attCon uses floating division, so the win rate is stored as a fraction
                     ' (30 wins of 40 attempts gives 0.75). The guard avoids a division by zero for
@@ -404,18 +403,18 @@ Partial Public Class Form1
 
                 ' This slot holds activeSkill as written by saveGame; it is read and discarded
                 ' here.
-                tcc = r.ReadInt32 'act
-                tcc = r.ReadInt32  'numer
-                tcc = r.ReadInt32 'aspir
-                tcc = r.ReadInt32  'vox
-                c = r.ReadInt32  'cool
-                tcc = r.ReadInt32  'total cool
-                stuff(i * 10 + 15) = r.ReadInt32 'play time
-                q1 = r.ReadInt32 'enable music
-                q1 = r.ReadInt32 'enable title scr
-                stuff(i * 10 + 18) = r.ReadInt32  'cleared
+                tcc = reader.ReadInt32 'act
+                tcc = reader.ReadInt32  'numer
+                tcc = reader.ReadInt32 'aspir
+                tcc = reader.ReadInt32  'vox
+                c = reader.ReadInt32  'cool
+                tcc = reader.ReadInt32  'total cool
+                stuff(i * 10 + 15) = reader.ReadInt32 'play time
+                q1 = reader.ReadInt32 'enable music
+                q1 = reader.ReadInt32 'enable title scr
+                stuff(i * 10 + 18) = reader.ReadInt32  'cleared
 
-                r.Close()
+                reader.Close()
                 f.Close()
 
                 ' A value of 1 marks the slot as having a save file. The other per-slot stuff
@@ -445,36 +444,36 @@ Partial Public Class Form1
         ' 63 games of three Int32 each, 36 letters, then 14 Int32 from money to cleared. That is
         ' 239 values or 956 bytes. Any change must be made in both places in the same order.
         Dim f As New System.IO.FileStream(Application.StartupPath & "\save" & selectedSlot & ".s62", IO.FileMode.Create)
-        Dim r As New System.IO.BinaryWriter(f)
+        Dim writer As New System.IO.BinaryWriter(f)
 
         For i As Integer = 0 To 62
 
-            r.Write(beat(i)) 'beaten flag
-            r.Write(attemptCount(i)) 'att count
-            r.Write(playTime(i))  'play time count
+            writer.Write(beat(i)) 'beaten flag
+            writer.Write(attemptCount(i)) 'att count
+            writer.Write(playTime(i))  'play time count
         Next
 
         For i As Integer = 0 To 35
 
-            r.Write(letter(i)) 'letters earned
+            writer.Write(letter(i)) 'letters earned
         Next
-        r.Write(money) 'money
-        r.Write(totalMoney) 'total money
-        r.Write(succ)
+        writer.Write(money) 'money
+        writer.Write(totalMoney) 'total money
+        writer.Write(succ)
 
-        r.Write(attempts)
-        r.Write(activeSkill)
-        r.Write(numer)
-        r.Write(aspir)
-        r.Write(vox)
-        r.Write(cool)
-        r.Write(totalCool)
-        r.Write(totalPlayTime)
-        r.Write(enableMusic)
-        r.Write(enableTitleScr)
-        r.Write(cleared)
+        writer.Write(attempts)
+        writer.Write(activeSkill)
+        writer.Write(numer)
+        writer.Write(aspir)
+        writer.Write(vox)
+        writer.Write(cool)
+        writer.Write(totalCool)
+        writer.Write(totalPlayTime)
+        writer.Write(enableMusic)
+        writer.Write(enableTitleScr)
+        writer.Write(cleared)
 
-        r.Close()
+        writer.Close()
         f.Close()
     End Sub
 

@@ -148,23 +148,23 @@ Partial Public Class Form1
                 posVelY(idx) = randGen(2, 8)
 
             Case game.SLIME
-                Dim bx As Integer = randGen(32, 64)
-                Dim slimeY As Integer = randGen(24, 48)
+                Dim slimeW As Integer = randGen(32, 64)
+                Dim slimeH As Integer = randGen(24, 48)
                 ' Slime spawns at the left edge moving right or at the right edge moving left, and
                 ' its acceleration keeps that direction.
                 If randGen(0, 1) = 0 Then
-                    pos(idx) = New Rectangle(randGen(0, (currentEchelon + 1) * 5), randGen(100, 500), bx, slimeY)
+                    pos(idx) = New Rectangle(randGen(0, (currentEchelon + 1) * 5), randGen(100, 500), slimeW, slimeH)
                     posVelX(idx) = randGen(1 * (currentEchelon + 1), 4 * (currentEchelon + 1))
                     posAccelX(idx) = randGen(0, currentEchelon)
-                Else : pos(idx) = New Rectangle(randGen(600 - (currentEchelon + 1) * 5, 600), randGen(100, 500), bx, slimeY)
+                Else : pos(idx) = New Rectangle(randGen(600 - (currentEchelon + 1) * 5, 600), randGen(100, 500), slimeW, slimeH)
                     posVelX(idx) = randGen(-4 * (currentEchelon + 1), -1 * (currentEchelon + 1))
                     posAccelX(idx) = randGen(0 - currentEchelon, 0)
                 End If
                 posID(idx) = randGen(0, 199)
 
             Case game.DISHOUT
-                Dim ballSize As Integer = randGen(48, 72), slimeY As Integer = randGen(24, 64)
-                Do : pos(idx) = New Rectangle(randGen(0, 800 - ballSize), randGen(0, 600 - slimeY), ballSize, slimeY)
+                Dim plateW As Integer = randGen(48, 72), plateH As Integer = randGen(24, 64)
+                Do : pos(idx) = New Rectangle(randGen(0, 800 - plateW), randGen(0, 600 - plateH), plateW, plateH)
                 Loop Until Not pos(idx).IntersectsWith(pos(0))
 
             Case game.SPACE3
@@ -178,7 +178,7 @@ Partial Public Class Form1
                 posID(idx) = randGen(0, 199)
 
             Case game.NUQULAR
-                Dim f2 As New Font("Arial", 18, FontStyle.Regular)
+                Dim wordFont As New Font("Arial", 18, FontStyle.Regular)
                 ' posID 0 marks a real word and posID 1 marks a non-word.
                 If randGen(0, 1) = 0 Then
                     posString(idx) = getWord(3, 12).ToUpper : posID(idx) = 0
@@ -207,8 +207,7 @@ Partial Public Class Form1
 
                 ' The text is measured with a 1024 px layout width; 12 px of padding on each side
                 ' makes 100 px of text a 124 px box.
-                Dim stringSize As SizeF = GFX.MeasureString(posString(idx), f2, 1024)
-                Dim sx As Integer = stringSize.Width + 12 + 12, sy As Integer = 64
+                Dim sx As Integer = GFX.MeasureString(posString(idx), wordFont, 1024).Width + 12 + 12, sy As Integer = 64
                 ' The box starts on one of the four edges with velocity pointing into the field.
                 Select Case randGen(0, 3)
                     Case 0
@@ -232,7 +231,7 @@ Partial Public Class Form1
                         posVelY(idx) = 0
                 End Select
 
-                f2.Dispose()
+                wordFont.Dispose()
         End Select
     End Sub
 #Region "display Subs"

@@ -48,12 +48,11 @@ Partial Public Class Form1
     ''' Returns 9, the highest beat value the two colour lookups map to a colour.
     ''' </summary>
     Public Function getMaxEchelon() As Integer
-        Dim tmp As Integer = 9
-        Return tmp
+        Return 9
     End Function
 
     Private Function getAswanText() As String
-        Dim tmp As String = ""
+        Dim aswanText As String = ""
         ' stuff(11) at 0 means the intro dialogue, where stuff(0) picks the line to show. Once
         ' stuff(0) runs past the last scripted line, the prompt appears and pressSpace2Play is
         ' set. Nothing here clears it again.
@@ -62,44 +61,44 @@ Partial Public Class Form1
                 Select Case act
                     Case 1
                         Select Case stuff(0)
-                            Case 0 : tmp = "Hello, I'm Aswan Dynamic, phonologist extraordinaire.  Welcome to the game."
-                            Case 1 : tmp = "We call this event 'Musix Zone 2005'.  Your goal is to guess who made a given song, or vice versa."
-                            Case 2 : tmp = "After the question appears, you will select 1 of 5 choices.  Type or click the letter of the correct answer."
-                            Case 3 : tmp = "There are 3 umm.. 'effects' that you can use.  Click one of the boxes at the bottom to use these."
-                            Case 4 : tmp = "First is the 50-50.  When this is used, all answers except 2 will be eliminated, 1 of which is correct."
-                            Case 5 : tmp = "Next is RSTLNE.  When this is used, the letters RSTLNE will be revealed even if you haven't bought them."
-                            Case 6 : tmp = "Finally, you can ask the audience.  When this is used, a percent will be displayed next to each response which represents the portion of the audience who would've selected it."
-                            Case 7 : tmp = "Keep in mind that only the letters you bought will be shown!  Otherwise, they'll be displayed as *'s."
-                            Case 8 : tmp = "You'll play this for 60 seconds, then I shall evaluate your performance."
-                            Case 9 : tmp = "If you succeed, you'll be granted passage to the next act.  Fail, and you will have to do better next time!"
-                            Case 10 : tmp = "That's all I'll say.  Okay, good luck!"
-                            Case Else : tmp = "What'll it be:  Musix Zone or Metrix Zone?  Click below to select." : pressSpace2Play = True
+                            Case 0 : aswanText = "Hello, I'm Aswan Dynamic, phonologist extraordinaire.  Welcome to the game."
+                            Case 1 : aswanText = "We call this event 'Musix Zone 2005'.  Your goal is to guess who made a given song, or vice versa."
+                            Case 2 : aswanText = "After the question appears, you will select 1 of 5 choices.  Type or click the letter of the correct answer."
+                            Case 3 : aswanText = "There are 3 umm.. 'effects' that you can use.  Click one of the boxes at the bottom to use these."
+                            Case 4 : aswanText = "First is the 50-50.  When this is used, all answers except 2 will be eliminated, 1 of which is correct."
+                            Case 5 : aswanText = "Next is RSTLNE.  When this is used, the letters RSTLNE will be revealed even if you haven't bought them."
+                            Case 6 : aswanText = "Finally, you can ask the audience.  When this is used, a percent will be displayed next to each response which represents the portion of the audience who would've selected it."
+                            Case 7 : aswanText = "Keep in mind that only the letters you bought will be shown!  Otherwise, they'll be displayed as *'s."
+                            Case 8 : aswanText = "You'll play this for 60 seconds, then I shall evaluate your performance."
+                            Case 9 : aswanText = "If you succeed, you'll be granted passage to the next act.  Fail, and you will have to do better next time!"
+                            Case 10 : aswanText = "That's all I'll say.  Okay, good luck!"
+                            Case Else : aswanText = "What'll it be:  Musix Zone or Metrix Zone?  Click below to select." : pressSpace2Play = True
                         End Select
                     Case 2, 3, 4, 5, 6
                         Select Case stuff(0)
-                            Case 0 : tmp = "Hello again.  Welcome back."
-                            Case 1 : tmp = "Hope you have bought enough letters, the questions will be tougher."
-                            Case 2 : tmp = "You'll still have, as always, those 3 effects you can use."
-                            Case 3 : tmp = "You'll play this for 60 seconds, then I shall evaluate your performance."
-                            Case 4 : tmp = "If you succeed, you'll be granted passage to the next act.  Fail, and you will have to do better next time!"
-                            Case 5 : tmp = "That's all I'll say.  Okay, good luck!"
-                            Case Else : tmp = "What'll it be:  Musix Zone or Metrix Zone?  Click below to select." : pressSpace2Play = True
+                            Case 0 : aswanText = "Hello again.  Welcome back."
+                            Case 1 : aswanText = "Hope you have bought enough letters, the questions will be tougher."
+                            Case 2 : aswanText = "You'll still have, as always, those 3 effects you can use."
+                            Case 3 : aswanText = "You'll play this for 60 seconds, then I shall evaluate your performance."
+                            Case 4 : aswanText = "If you succeed, you'll be granted passage to the next act.  Fail, and you will have to do better next time!"
+                            Case 5 : aswanText = "That's all I'll say.  Okay, good luck!"
+                            Case Else : aswanText = "What'll it be:  Musix Zone or Metrix Zone?  Click below to select." : pressSpace2Play = True
                         End Select
                     Case 7
                         Select Case stuff(0)
-                            Case 0 : tmp = "Oh my.  Still going at it, eh?"
-                            Case 1 : tmp = "This is the final stage.  The questions are at their toughest!"
-                            Case 2 : tmp = "You'll play this for 60 seconds, then I shall evaluate your performance."
-                            Case 3 : tmp = "If you succeed, you'll be the newest MZ2K5 champion!!  Fail, and you will have to do better next time!"
-                            Case 4 : tmp = "That's all I'll say.  Okay, good luck!"
-                            Case Else : tmp = "What'll it be:  Musix Zone or Metrix Zone?  Click below to select." : pressSpace2Play = True
+                            Case 0 : aswanText = "Oh my.  Still going at it, eh?"
+                            Case 1 : aswanText = "This is the final stage.  The questions are at their toughest!"
+                            Case 2 : aswanText = "You'll play this for 60 seconds, then I shall evaluate your performance."
+                            Case 3 : aswanText = "If you succeed, you'll be the newest MZ2K5 champion!!  Fail, and you will have to do better next time!"
+                            Case 4 : aswanText = "That's all I'll say.  Okay, good luck!"
+                            Case Else : aswanText = "What'll it be:  Musix Zone or Metrix Zone?  Click below to select." : pressSpace2Play = True
                         End Select
                 End Select
             Else
                 ' In fun mode the intro is one line, then the prompt.
                 Select Case stuff(0)
-                    Case 0 : tmp = "I see you're just playing for fun now."
-                    Case Else : tmp = "Good luck." : pressSpace2Play = True
+                    Case 0 : aswanText = "I see you're just playing for fun now."
+                    Case Else : aswanText = "Good luck." : pressSpace2Play = True
                 End Select
             End If
         ElseIf gameClicked = game.MZ2K5 AndAlso stuff(11) > 0 Then
@@ -111,70 +110,70 @@ Partial Public Class Form1
                     ' required 400, a score of 601 gets the "Wow" line, while 600 falls to the
                     ' middle tier.
                     If stuff(1) > required * 1.5 Then
-                        tmp = stuff(1) & " EP!!!!!  Wow!"
+                        aswanText = stuff(1) & " EP!!!!!  Wow!"
                     ElseIf stuff(1) >= required Then
-                        tmp = "Hmmm.... " & stuff(1) & " EP... "
+                        aswanText = "Hmmm.... " & stuff(1) & " EP... "
                     ElseIf stuff(1) < required Then
-                        tmp = "Uhhhh, only " & stuff(1) & " EP, eh?"
+                        aswanText = "Uhhhh, only " & stuff(1) & " EP, eh?"
                     End If
                 Case 1
                     If stuff(1) > required * 1.5 Then
-                        tmp = "That's superb!  Never seen anything like that!"
+                        aswanText = "That's superb!  Never seen anything like that!"
                     ElseIf stuff(1) >= required Then
-                        tmp = "Pretty good, but not the best."
+                        aswanText = "Pretty good, but not the best."
                     ElseIf stuff(1) < required Then
-                        tmp = "You'll need to brush up on your musix skills."
+                        aswanText = "You'll need to brush up on your musix skills."
                     End If
                 Case 2
                     If play4fun Then
                         If stuff(1) > required * 1.5 Then
-                            tmp = "Congrats, you did well, but this was just a trial run."
+                            aswanText = "Congrats, you did well, but this was just a trial run."
                         ElseIf stuff(1) >= required Then
-                            tmp = "You did ok, but this was just a trial run."
+                            aswanText = "You did ok, but this was just a trial run."
                         ElseIf stuff(1) < required Then
-                            tmp = "It was just a trial run, maybe next time you'll do better."
+                            aswanText = "It was just a trial run, maybe next time you'll do better."
                         End If
                     Else
                         ' Below act 7, a pass names the next act as act + 1.
                         If act < 7 Then
                             If stuff(1) > required * 1.5 Then
-                                tmp = "You definitely pass this act!  On to act " & act + 1 & "!"
+                                aswanText = "You definitely pass this act!  On to act " & act + 1 & "!"
                             ElseIf stuff(1) >= required Then
-                                tmp = "Okay, I guess you pass this act.  On to act " & act + 1 & "."
+                                aswanText = "Okay, I guess you pass this act.  On to act " & act + 1 & "."
                             ElseIf stuff(1) < required Then
-                                tmp = "Maybe next time you'll do better."
+                                aswanText = "Maybe next time you'll do better."
                             End If
                         Else
                             ' The final act has no top tier, only pass or fail.
                             If stuff(1) >= required Then
-                                tmp = "Well done!  You are the best!  You've completed all acts!"
+                                aswanText = "Well done!  You are the best!  You've completed all acts!"
                             ElseIf stuff(1) < required Then
-                                tmp = "Maybe next time you'll do better."
+                                aswanText = "Maybe next time you'll do better."
                             End If
                         End If
                     End If
                 Case 3
                     If play4fun Then
-                        tmp = "TT4N."
+                        aswanText = "TT4N."
                     Else
                         If act < 7 Then
                             If stuff(1) >= required Then
-                                tmp = "I will now take posession of your letters!  Good luck getting 'em back, they're pricier now."
+                                aswanText = "I will now take posession of your letters!  Good luck getting 'em back, they're pricier now."
                             ElseIf stuff(1) < required Then
-                                tmp = "TT4N."
+                                aswanText = "TT4N."
                             End If
                         Else
                             If stuff(1) >= required Then
-                                tmp = "Anyway, I'll let you keep those letters and let you play for fun now.  Laters!"
+                                aswanText = "Anyway, I'll let you keep those letters and let you play for fun now.  Laters!"
                             ElseIf stuff(1) < required Then
-                                tmp = "TT4N."
+                                aswanText = "TT4N."
                             End If
                         End If
                     End If
                 ' Any step past 3 ends the game and returns an empty string. A pass is score >=
                 ' required, so exactly meeting it still wins.
                 Case Else
-                    tmp = ""
+                    aswanText = ""
                     If stuff(1) >= required Then
                         playSFX("winmusix.mp3", 3)
                         ' Integer division truncates the excess, so only each full 50 points over
@@ -188,7 +187,7 @@ Partial Public Class Form1
                     End If
             End Select
         End If
-        Return tmp
+        Return aswanText
     End Function
 
     ''' <summary>
@@ -265,34 +264,33 @@ Partial Public Class Form1
                 count += 1
             End If
         Next
-        ' The division is floating point and the result is rounded when stored. Example: 3 of 7
-        ' letters in RSTLNE gives 42.857, stored as 43.
-        Dim result As Integer = (count / s.Length) * 100
-        Return result
+        ' The division is floating point and the result is rounded when returned. Example: 3 of 7
+        ' letters in RSTLNE gives 42.857, returned as 43.
+        Return (count / s.Length) * 100
     End Function
     
     Private Function getWordRSTLNE(ByVal minR As Integer, ByVal maxR As Integer) As String
-        Dim tmp As String = ""
+        Dim word As String = ""
         Dim percent As Integer
 
         ' At least one word must have an RSTLNE percent between minR and maxR and at most 12
         ' letters, or this loop never ends.
         Do
-            tmp = myword(randGen(0, wordcount - 1))
-            percent = RSTLNEpercent(tmp)
-        Loop Until percent >= minR AndAlso percent <= maxR AndAlso tmp.Length <= 12
+            word = myword(randGen(0, wordcount - 1))
+            percent = RSTLNEpercent(word)
+        Loop Until percent >= minR AndAlso percent <= maxR AndAlso word.Length <= 12
 
-        Return tmp
+        Return word
     End Function
 
     Private Function getWord(ByVal minLen As Integer, ByVal maxLen As Integer) As String
-        Dim tmp As String = ""
+        Dim word As String = ""
         ' At least one word must have a length from minLen to maxLen, or this loop never ends.
         Do
-            tmp = myword(randGen(0, wordcount - 1))
-        Loop Until tmp.Length >= minLen AndAlso tmp.Length <= maxLen
+            word = myword(randGen(0, wordcount - 1))
+        Loop Until word.Length >= minLen AndAlso word.Length <= maxLen
 
-        Return tmp
+        Return word
     End Function
 
     ''' <summary>
@@ -301,15 +299,15 @@ Partial Public Class Form1
     ''' "c", "ac", then "act".
     ''' </summary>
     Private Function scramble(ByVal word As String) As String
-        Dim tmp As String = ""
+        Dim jumbled As String = ""
         For a As Integer = 0 To word.Length - 1
             If randGen(0, 1) = 0 Then
-                tmp = tmp & word.Substring(a, 1)
+                jumbled = jumbled & word.Substring(a, 1)
             Else
-                tmp = word.Substring(a, 1) & tmp
+                jumbled = word.Substring(a, 1) & jumbled
             End If
         Next
-        Return tmp
+        Return jumbled
     End Function
 
     Private Sub drawObj(ByVal oNum As Integer, ByVal where As Rectangle)

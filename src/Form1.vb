@@ -543,8 +543,7 @@ Partial Public Class Form1
         Dim strExtension As String
         ' Only the last four characters are examined, case-insensitively, so a path shorter than
         ' four characters throws.
-        Dim strsubExtension As String = r_strFilePath.Substring(r_strFilePath.Length - 4)
-        strExtension = strsubExtension.ToLower
+        strExtension = r_strFilePath.Substring(r_strFilePath.Length - 4).ToLower
         If strExtension = ".mid" Then
             m_strFormat = "SEQUENCER"
         ElseIf strExtension = ".mp3" Then
@@ -904,9 +903,9 @@ Partial Public Class Form1
     ''' </summary>
     Public Function surroundingMines(ByVal sq As Integer) As Integer
 
-        Dim c As Integer
+        Dim mineCount As Integer
 
-        c = 0
+        mineCount = 0
 
         ' The board is 8 by 8, square sq sits at row sq \ 8 and column sq Mod 8, and posID 1 marks
         ' a mine. Corners are tested first, then the top and bottom rows, then the side columns.
@@ -915,121 +914,121 @@ Partial Public Class Form1
         If sq = 0 Then
 
             If (posID(8) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
             If (posID(1) = 1) Then
-                c += 1
+                mineCount += 1
             End If 'END sq = 0
 
         ElseIf sq = 7 Then
 
             If (posID(6) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
             If (posID(15) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
         ElseIf sq = 56 Then
 
             If (posID(57) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
             If (posID(48) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
         ElseIf sq = 63 Then
 
             If (posID(62) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
             If (posID(55) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
         ElseIf (sq >= 1 AndAlso sq <= 6) Then
 
             If (posID(sq - 1) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
             If (posID(sq + 1) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
             If (posID(sq + 8) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
         ElseIf (sq >= 57 AndAlso sq <= 62) Then
 
             If (posID(sq - 1) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
             If (posID(sq + 1) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
             If (posID(sq - 8) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
         ElseIf sq Mod 8 = 0 Then
 
             If (posID(sq - 8) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
             If (posID(sq + 8) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
             If (posID(sq + 1) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
         ElseIf sq Mod 8 = 7 Then
 
             If (posID(sq - 8) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
             If (posID(sq + 8) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
             If (posID(sq - 1) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
         Else
             'General Case for all other vertices.
 
             If (posID(sq - 8) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
             If (posID(sq + 8) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
             If (posID(sq - 1) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
             If (posID(sq + 1) = 1) Then
-                c += 1
+                mineCount += 1
             End If
 
         End If
 
-        Return c
+        Return mineCount
     End Function
 #End Region
 
@@ -1144,18 +1143,18 @@ Partial Public Class Form1
 
     Public Function numLetters() As Integer
         'counts how many letters ive categorizxed as being 1 or more i.e. enabled/authorihzed/existing/jammin.
-        Dim i As Integer
-        i = 0
+        Dim count As Integer
+        count = 0
 
         ' Indices 0–35 cover the 26 letters and 10 digits, so the count runs from 0 to 36.
         For q As Integer = 0 To 35
 
             If letter(q) > 0 Then
-                i += 1
+                count += 1
             End If
 
         Next q
-        Return i
+        Return count
     End Function
 #End Region
 
@@ -1217,31 +1216,30 @@ Partial Public Class Form1
 #End Region
 
     Public Sub spinReels()
-        ' This local r hides the Random field of the same name inside this method; the roll comes
-        ' from randGen, which uses Rnd.
-        Dim r As Integer
+        ' The roll comes from randGen, which uses Rnd, not the Random field r.
+        Dim roll As Integer
 
-        Dim n As Integer
+        Dim firstReel As Integer
 
-        ' n is the first reel rerolled, and reels below n keep their symbols. An interm of 0 to 6
+        ' Reels below firstReel keep their symbols. An interm of 0 to 6
         ' rerolls reels 1–3, 9 to 13 rerolls reels 2–3, and 14 or more rerolls only reel 3, so the
         ' reels settle one at a time as interm climbs.
         If interm = 0 Then
-            n = 1
+            firstReel = 1
         ElseIf interm > 0 AndAlso interm < 7 Then
             'only two reels
-            n = 1
+            firstReel = 1
         ElseIf interm > 8 AndAlso interm < 14 Then
-            n = 2
+            firstReel = 2
             'three reels
         ElseIf interm >= 14 Then
-            n = 3
+            firstReel = 3
         End If
 
-        For i As Integer = n To 3
+        For i As Integer = firstReel To 3
 
-            ' r is uniform over 0–99, so the width of each band below is its percent chance.
-            r = randGen(0, 99)  'Deluge and wildz and nothingz curserz @#&#!
+            ' roll is uniform over 0–99, so the width of each band below is its percent chance.
+            roll = randGen(0, 99)  'Deluge and wildz and nothingz curserz @#&#!
 
             ' Each band starts at a fixed value, and its top drops as currentEchelon rises, so the
             ' values freed up fall through to SYM_NOTHING. At echelon 0 the bands are 0–30, 31–54,
@@ -1249,22 +1247,22 @@ Partial Public Class Form1
             ' 55–66, 71–79, 84–90 and 95–98, so 23–30, 49–54, 67–70, 80–83, 91–94 and 99 (27
             ' values in all) give nothing. CInt rounds halves to even, so echelon 1 gives an
             ' orange top of 52, not 53.
-            If r >= 0 AndAlso r <= 30 - (currentEchelon * 2) Then
+            If roll >= 0 AndAlso roll <= 30 - (currentEchelon * 2) Then
 
                 posID(i) = SYM_CHRY  'Chrysanthamum
-            ElseIf r >= 31 AndAlso r <= CInt(54 - currentEchelon * 1.5) Then
+            ElseIf roll >= 31 AndAlso roll <= CInt(54 - currentEchelon * 1.5) Then
 
                 posID(i) = SYM_ORNG  'orange
-            ElseIf r >= 55 AndAlso r <= 70 - (currentEchelon) Then
+            ElseIf roll >= 55 AndAlso roll <= 70 - (currentEchelon) Then
 
                 posID(i) = SYM_PLM    'Plum
-            ElseIf r >= 71 AndAlso r <= 83 - (currentEchelon) Then
+            ElseIf roll >= 71 AndAlso roll <= 83 - (currentEchelon) Then
 
                 posID(i) = SYM_BAR  'BAR
-            ElseIf r >= 84 AndAlso r <= 94 - (currentEchelon) Then
+            ElseIf roll >= 84 AndAlso roll <= 94 - (currentEchelon) Then
 
                 posID(i) = SYM_SVN  'Number 7.
-            ElseIf r >= 95 AndAlso r <= 99 - currentEchelon \ 2 + 1 Then
+            ElseIf roll >= 95 AndAlso roll <= 99 - currentEchelon \ 2 + 1 Then
 
                 ' Integer division binds tighter than minus, so the top is 100 minus
                 ' currentEchelon \ 2. While currentEchelon is 0 or 1, all of 95–99 is wild.

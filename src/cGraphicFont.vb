@@ -66,7 +66,7 @@ Public Class cGraphicFont : Implements IDisposable
         Dim trimBlock(srcRect.Width) As Object
         Dim i = 0
         Dim j As Integer
-        Dim trimEnd = 0
+        Dim EndScanCount = 0
         Dim trimStartFast As Boolean = False
         Dim trimEndFast As Boolean = False
         Dim quickX As Integer
@@ -91,7 +91,7 @@ Public Class cGraphicFont : Implements IDisposable
                     End If
                 End If
                 If Not trimEndFast Then             'Only trim the start if we're _sure polite_
-                    trimEnd += 1                       'Increment the number of times we see this particular pixel
+                    EndScanCount += 1                       'Increment the number of times we see this particular pixel
                     scanImage = image.GetPixel((quickX + srcRect.X), (j + srcRect.Y))  'For purposes of not assuming formats, save image in a var
                     'I know, I know, my converting colour object to string is teh f00l but whatever, this was quick, dirty and unportable
                     If scanImage.ToString <> "Color [A=0, R=0, G=0, B=0]" Then         'Masked areas MUST be BLACK
@@ -102,7 +102,7 @@ Public Class cGraphicFont : Implements IDisposable
             Next
             i += 1
         Loop Until i >= (srcRect.Width - 1) / 2 Or (trimStartFast And trimEndFast)
-        If debug Then Console.WriteLine("Forward Quick Scan: " & trimStartFast & " Backward Quick Scan: " & trimEndFast & ", (" & ScanCount & ", " & trimEnd & ")")
+        If debug Then Console.WriteLine("Forward Quick Scan: " & trimStartFast & " Backward Quick Scan: " & trimEndFast & ", (" & ScanCount & ", " & EndScanCount & ")")
         For j = 0 To srcRect.Width - 1 Step 1
             If trimBlock(j) Then trimString &= "." Else trimString &= "x"
         Next
@@ -119,8 +119,7 @@ Public Class cGraphicFont : Implements IDisposable
         If debug Then Console.WriteLine("Size: " & trimSize.X & ", " & trimSize.Y)
         ' Math.Max keeps the width at 1 or more, because copyRect builds a Bitmap of this size and
         ' Bitmap rejects a zero width.
-        Dim output As New RectangleF((trimSize.X + srcRect.X), srcRect.Y, Math.Max((trimSize.Y - trimSize.X), 1), srcRect.Height)
-        returnTrim = output     'Fine toss er
+        returnTrim = New RectangleF((trimSize.X + srcRect.X), srcRect.Y, Math.Max((trimSize.Y - trimSize.X), 1), srcRect.Height)     'Fine toss er
         If debug Then Console.WriteLine("")
         If debug Then Console.WriteLine("Trim results " & trimString)
     End Function
@@ -232,7 +231,7 @@ Public Class cGraphicFont : Implements IDisposable
             ShadowGRF.DrawImage(TextBuffer, New Point(0, 0))
             TextBuffer.Dispose()
             TextBuffer = ShadowBuffer.Clone     'Buffer has been made into the text to be shown
-            shadowBMP.dispose()                 'Get rid of that messy string
+            shadowBMP.Dispose()                 'Get rid of that messy string
             ShadowBuffer.Dispose()              'Get rid of that messy string
             ShadowGRF.Dispose()                 'Get rid of that messy string
         End If
