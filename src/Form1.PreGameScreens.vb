@@ -126,12 +126,12 @@ Partial Public Class Form1
 
             Case game.THEPEN15CLUB
                 someColor1 = Color.FromArgb(r.Next(4) * 32, r.Next(255), r.Next(255), r.Next(255))
-                pos(0) = New Rectangle(116 * 2, 136, 16 * 2, 62 * 4)
-                pos(1) = New Rectangle(176 * 2, 136, 58 * 2, 33)
-                pos(2) = New Rectangle(160 * 2, 136, 16 * 2, 47 * 2)
-                pos(3) = New Rectangle(168 * 2, 224, 58 * 2, 33)
-                pos(4) = New Rectangle(220 * 2, 256, 16 * 2, 47 * 2)
-                pos(5) = New Rectangle(168 * 2, 344, 58 * 2, 33)
+                pos(0) = New Rectangle(232, 136, 32, 248)
+                pos(1) = New Rectangle(352, 136, 116, 33)
+                pos(2) = New Rectangle(320, 136, 32, 94)
+                pos(3) = New Rectangle(336, 224, 116, 33)
+                pos(4) = New Rectangle(440, 256, 32, 94)
+                pos(5) = New Rectangle(336, 344, 116, 33)
             Case game.ZWORDS
                 ' X is -100 with width 224, so part of it starts left of the screen.
                 pos(0) = New Rectangle(-100, 162, 7 * 32, 248)
