@@ -22,7 +22,8 @@ Partial Public Class Form1
                                                            CheckBox1.Hide() : CheckBox1.Enabled = False : CheckBox2.Hide() : CheckBox2.Enabled = False : dispOptionScreen() : drawSelectScreen() : progress = 0 : gameMode = mode.SELECTSCREEN
                     ' Pausing is skipped once the game is won, and for MZ2K5.
                     Case mode.INGAME : If Not wonGame AndAlso gameClicked <> game.MZ2K5 Then pauseGame()
-                    Case mode.INGAMEESC : resumeGame()
+                    ' The key's character is dropped, or the resumed game would read the Esc as typed.
+                    Case mode.INGAMEESC : resumeGame() : e.SuppressKeyPress = True
                     ' The ending can be dismissed only after progress passes 30.
                     Case mode.ENDING : If progress > 30 Then dispEnding() : initHUD() : progress = 0 : drawSelectScreen() : gameMode = mode.SELECTSCREEN
                     Case mode.STATUSSCREEN : drawSelectScreen() : progress = 0 : gameMode = mode.SELECTSCREEN

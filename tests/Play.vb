@@ -60,6 +60,13 @@ Public Class Play
         Run("dalredor_KeyPress", Form, New KeyPressEventArgs(c))
     End Sub
 
+    'a key as the keyboard sends it: its key-down, its character and its key-up, through the form's own message handling
+    Public Sub Press(ByVal k As Keys, ByVal c As Char)
+        For Each msg In {Message.Create(Form.Handle, &H100, k, 0), Message.Create(Form.Handle, &H102, AscW(c), 0), Message.Create(Form.Handle, &H101, k, 0)}
+            Run("WndProc", msg)
+        Next
+    End Sub
+
     Public Sub Click(ByVal x As Integer, ByVal y As Integer, Optional ByVal button As MouseButtons = MouseButtons.Left)
         Dim e As New MouseEventArgs(button, 1, x, y, 0)
         Run("dalredor_MouseMove", Form, New MouseEventArgs(MouseButtons.None, 0, x, y, 0))

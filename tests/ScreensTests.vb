@@ -264,6 +264,15 @@ Public Class ScreensTests
             Assert.Equal(1, CType(p.GetF("attemptCount"), Integer())(Form1.game.ZPICTURE))
             Assert.Equal(0, CType(p.GetF("beat"), Integer())(Form1.game.ZPICTURE))
         End Using
+        'the Esc that continues leaves its character unjudged; the next letter is judged as before
+        Using p = Play.StartGame(Form1.game.ABCMANIA)
+            p.Press(Keys.Escape, ChrW(27))
+            p.Press(Keys.Escape, ChrW(27))
+            Assert.Equal(Form1.mode.INGAME, p.Mode)
+            Assert.Equal(0, p.GetF("interm"))
+            p.Press(Keys.A + p.GetF("correctAns") - AscW("A"), ChrW(p.GetF("correctAns")))
+            Assert.Equal(1, p.GetF("numCorrect"))
+        End Using
     End Sub
 
     <Fact>
